@@ -1,0 +1,52 @@
+Partial Class frm_new
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents gp_register As System.Windows.Forms.GroupBox
+    Friend WithEvents gp_prescptn As System.Windows.Forms.GroupBox
+    Friend WithEvents dgv_medicine As System.Windows.Forms.DataGridView
+    Friend WithEvents gp_multiple As System.Windows.Forms.GroupBox
+    Friend WithEvents gp_contactinfo As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_symptoms As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txt_city As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents txt_contact As System.Windows.Forms.TextBox
+    Friend WithEvents txt_address As System.Windows.Forms.TextBox
+    Friend WithEvents txt_age As System.Windows.Forms.TextBox
+    Friend WithEvents txt_regdate As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txt_dob As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txt_regno As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txt_name As System.Windows.Forms.TextBox
+    Friend WithEvents gp_today As System.Windows.Forms.GroupBox
+    Friend WithEvents gp_todays_new_appmt As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_ptid As System.Windows.Forms.TextBox
+    Friend WithEvents cmb_pttype As System.Windows.Forms.ComboBox
+    Friend WithEvents txt_ptcontactno As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ptemailid As System.Windows.Forms.TextBox
+    Friend WithEvents txt_ptname As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents btn_exit_todays_new_appmt As System.Windows.Forms.Button
+    Friend WithEvents btn_todays_new_appmt_save As System.Windows.Forms.Button
+    Friend WithEvents btn_todays_new_appmt As System.Windows.Forms.Button
+    Friend WithEvents GP_APPOINTMENT As System.Windows.Forms.GroupBox
+    Friend WithEvents gp_newappmt As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_tonight As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txt_fromnight As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txt_toeve As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txt_fromeve As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents txt_tonoon As System.Windows.Forms.MaskedTextBox
+End Class

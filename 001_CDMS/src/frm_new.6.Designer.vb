@@ -1,0 +1,52 @@
+Partial Class frm_new
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents rb_gc As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_attach As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_past As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_family As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_testadvice As System.Windows.Forms.RadioButton
+    Friend WithEvents gp_checkup As System.Windows.Forms.GroupBox
+    Friend WithEvents gp_test As System.Windows.Forms.GroupBox
+    Friend WithEvents gp_family As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_familyhistory As System.Windows.Forms.TextBox
+    Friend WithEvents gp_past As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_pasthistory As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents btn_cancel_reg As System.Windows.Forms.Button
+    Friend WithEvents btn_exit_reg As System.Windows.Forms.Button
+    Friend WithEvents btn_save_reg As System.Windows.Forms.Button
+    Friend WithEvents btn_add_reg As System.Windows.Forms.Button
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewTextBoxColumn30 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn31 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn32 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewCheckBoxColumn1 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn29 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn33 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn34 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents chl_all As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_night As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_eveng As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_noon As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_m As System.Windows.Forms.CheckBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents gp_examine_date As System.Windows.Forms.GroupBox
+    Friend WithEvents cmb_exam_date As System.Windows.Forms.ComboBox
+    Friend WithEvents btn_search As System.Windows.Forms.Button
+    Friend WithEvents btn_okchkup As System.Windows.Forms.Button
+    Friend WithEvents btn_oktest As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmb_appmt_shift As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents cmb_shift As System.Windows.Forms.ComboBox
+End Class
