@@ -1,6 +1,5 @@
 Imports System.Data.Odbc
 Imports System.Data.OleDb
-Imports System.String
 Imports System.Math
 Imports System.Drawing.Printing
 Imports System.IO.Ports
@@ -14,6 +13,7 @@ Module Module1
     Public drsrno As String
     Public drworkas As String
     Public mcon As New dbConnection()
+    Public frm_SetupInstall As New interops.frm_SetupInstall
     Public tmpp_regno As Double
     Public tmpp_drno As Double
     Public tmpp_appid As Double
@@ -255,7 +255,7 @@ Module Module1
         dt = DateAdd("d", 30, dt)
         ' Padding keeps each part fixed-width, so single-digit days and months still give an
         ' eight-character result.
-        strdd = Right("00" & Trim(CStr(Day(dt))), 2)
+        strdd = Right("00" & Trim(CStr(Microsoft.VisualBasic.Day(dt))), 2)
         strmm = Right("00" & Trim(CStr(Microsoft.VisualBasic.DateAndTime.Month(dt))), 2)
         stry = Right("0000" & Trim(CStr(Year(dt))), 4)
         soft_expdate = stry & strmm & strdd

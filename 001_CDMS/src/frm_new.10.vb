@@ -43,13 +43,13 @@ Partial Public Class frm_new
         Dim s As Integer
         Dim current_shift As Integer
 
-        global_date = Left(Trim(cmb_exam_date.Text), 10)
+        global_date = Microsoft.VisualBasic.Left(Trim(cmb_exam_date.Text), 10)
         If global_date = "" Then global_date = Module1.global_date
-        If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Left(global_shift, 1))
+        If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1))
         If tmp_drsrno = 0 Then tmp_drsrno = drsrno
         ' Saving is allowed only for the session's own date, shift and doctor. An empty exam date
         ' or shift falls back to the session values, and tmp_drsrno 0 means the current doctor.
-        If global_date <> Module1.global_date Or Lbl_shift.Text <> UCase(Left(global_shift, 1)) Or tmp_drsrno <> drsrno Then
+        If global_date <> Module1.global_date Or Lbl_shift.Text <> UCase(Microsoft.VisualBasic.Left(global_shift, 1)) Or tmp_drsrno <> drsrno Then
             Exit Sub
         End If
 
@@ -109,9 +109,9 @@ Partial Public Class frm_new
             End If
             If Trim(txt_regno.Text) <> "" Then
                 mode = "EDIT"
-                global_date = Left(Trim(cmb_exam_date.Text), 10)
+                global_date = Microsoft.VisualBasic.Left(Trim(cmb_exam_date.Text), 10)
                 If global_date = "" Then global_date = Module1.global_date
-                If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Left(global_shift, 1))
+                If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1))
 
                 ' Edits are refused for any date other than today's. When save_from_other is set,
                 ' the save still stops, but no message is shown.
@@ -182,8 +182,8 @@ Partial Public Class frm_new
             ' below from the grids, so every grid must hold the full set and not just the changes.
             If mode = "EDIT" And Val(txt_srno.Text) <> 0 Then
                 If global_date = "" Then global_date = Module1.global_date
-                If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Left(global_shift, 1))
-                If global_date = Module1.global_date And Lbl_shift.Text = UCase(Left(global_shift, 1)) And tmp_drsrno = drsrno Then
+                If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1))
+                If global_date = Module1.global_date And Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1)) And tmp_drsrno = drsrno Then
                     aa = "delete from Registration_medicine where pm_checkby=" & Val(txt_srno.Text) & " "
                     IUD(aa)
                     aa = ""
@@ -207,11 +207,11 @@ Partial Public Class frm_new
                 ' A new visit with no pending amount starts with the whole package cost pending.
                 If Val(txt_pending.Text) = 0 Then txt_pending.Text = Val(txt_cost.Text)
                 aa = ""
-                aa = "insert into Registration_d(reg_no,examination_date,fees,check_by,shift,pack_amt,rec_amt,bal_amt,rec_pending,follow_up,reason,recommended)values(" & Val(txt_regno.Text) & " ,'" & Insert_Date(Module1.global_date) & "'," & Val(txt_fees.Text) & "," & drsrno & ",'" & UCase(Left(global_shift, 1)) & "'," & Val(txt_cost.Text) & "," & Val(txt_recpt.Text) & "," & Val(txt_bal.Text) & "," & Val(txt_pending.Text) & ",'" & Insert_Date(txt_followup.Text) & "','" & SqlText(txt_reason.Text) & "','" & SqlText(txt_recommended.Text) & "')"
+                aa = "insert into Registration_d(reg_no,examination_date,fees,check_by,shift,pack_amt,rec_amt,bal_amt,rec_pending,follow_up,reason,recommended)values(" & Val(txt_regno.Text) & " ,'" & Insert_Date(Module1.global_date) & "'," & Val(txt_fees.Text) & "," & drsrno & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "'," & Val(txt_cost.Text) & "," & Val(txt_recpt.Text) & "," & Val(txt_bal.Text) & "," & Val(txt_pending.Text) & ",'" & Insert_Date(txt_followup.Text) & "','" & SqlText(txt_reason.Text) & "','" & SqlText(txt_recommended.Text) & "')"
                 IUD(aa)
                 ' The dsrno of the new visit is read back by patient, date, shift and doctor, and
                 ' the first matching row is used.
-                aa = "Select * from Registration_d where reg_no=" & Val(txt_regno.Text) & " and examination_date='" & Insert_Date(Module1.global_date) & "'and shift='" & UCase(Left(global_shift, 1)) & "' and check_by=" & drsrno & " "
+                aa = "Select * from Registration_d where reg_no=" & Val(txt_regno.Text) & " and examination_date='" & Insert_Date(Module1.global_date) & "'and shift='" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "' and check_by=" & drsrno & " "
                 ds = Getdata(aa)
                 current_shift = Val(ds.Tables(0).Rows(0).Item("dsrno").ToString & "")
             End If
@@ -366,7 +366,7 @@ Partial Public Class frm_new
                 ' and later marks the checkup flags.
                 If Trim(dgv_other.Rows(test_no).Cells(1).Value) = "" Then
                 Else
-                    aa = "insert into Registration_gt(reg_no,pg_code,pg_value,pg_id,pg_examdate,pg_regdc,pg_shift,pg_checkby)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_other.Rows(test_no).Cells(2).Value)) & "','" & SqlText(Trim(dgv_other.Rows(test_no).Cells(1).Value)) & "','G','" & Insert_Date(Module1.global_date) & "','" & SqlText(dgv_other.Rows(test_no).Cells(3).Value) & "','" & UCase(Left(global_shift, 1)) & "'," & current_shift & ")"
+                    aa = "insert into Registration_gt(reg_no,pg_code,pg_value,pg_id,pg_examdate,pg_regdc,pg_shift,pg_checkby)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_other.Rows(test_no).Cells(2).Value)) & "','" & SqlText(Trim(dgv_other.Rows(test_no).Cells(1).Value)) & "','G','" & Insert_Date(Module1.global_date) & "','" & SqlText(dgv_other.Rows(test_no).Cells(3).Value) & "','" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "'," & current_shift & ")"
                     IUD(aa)
                     c_s = c_s + 1
                 End If
@@ -376,7 +376,7 @@ Partial Public Class frm_new
                 ' Only tests ticked in cell 0 are saved. pg_id comes from cell 3, which is 'T' for
                 ' codes added above.
                 If dgv_new_test.Rows(ui).Cells(0).Value = True Then
-                    aa = "insert into Registration_gt(reg_no,pg_code,pg_id,pg_examdate,pg_regdc,pg_checkby,pg_shift,pg_value)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(2).Value)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(3).Value)) & "','" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(4).Value)) & "'," & current_shift & ",'" & UCase(Left(global_shift, 1)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(5).Value)) & "')"
+                    aa = "insert into Registration_gt(reg_no,pg_code,pg_id,pg_examdate,pg_regdc,pg_checkby,pg_shift,pg_value)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(2).Value)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(3).Value)) & "','" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(4).Value)) & "'," & current_shift & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(5).Value)) & "')"
                     IUD(aa)
                     l_s = l_s + 1
                 End If
@@ -385,7 +385,7 @@ Partial Public Class frm_new
                 ' Medicine rows with cell 9 ticked are left out of the visit.
                 If Trim(dgv_medicine.Rows(test_no).Cells(1).Value) <> "" And dgv_medicine.Rows(test_no).Cells(9).Value = False Then
                     aa = "insert into Registration_medicine(pm_regno,pm_medicine,pm_type,pm_does,pm_doseqty,pm_precaution,pm_examdate,pm_days,pm_remark,pm_checkby,pm_shift)values"
-                    aa = aa & "(" & Val(txt_regno.Text) & "," & Val(dgv_medicine.Rows(test_no).Cells(6).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(0).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(4).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(2).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(5).Value) & ",'" & Insert_Date(Module1.global_date) & "'," & Val(dgv_medicine.Rows(test_no).Cells(8).Value) & ",'" & SqlText(Trim(dgv_medicine.Rows(test_no).Cells(3).Value)) & "'," & current_shift & ",'" & UCase(Left(global_shift, 1)) & "')"
+                    aa = aa & "(" & Val(txt_regno.Text) & "," & Val(dgv_medicine.Rows(test_no).Cells(6).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(0).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(4).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(2).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(5).Value) & ",'" & Insert_Date(Module1.global_date) & "'," & Val(dgv_medicine.Rows(test_no).Cells(8).Value) & ",'" & SqlText(Trim(dgv_medicine.Rows(test_no).Cells(3).Value)) & "'," & current_shift & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "')"
                     IUD(aa)
                     m_s = m_s + 1
                 End If
@@ -395,7 +395,7 @@ Partial Public Class frm_new
                 ' to be saved.
                 If dgv_attachment.Rows(ui).Cells(2).Value = True Then
                 ElseIf CStr(dgv_attachment.Rows(ui).Cells(0).Value) <> "" Then
-                    aa = "insert into Attachment(regno,examinedate,path,title,checkby,shift)values(" & Val(txt_regno.Text) & ",'" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(1).Value)) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(0).Value)) & "'," & current_shift & ",'" & UCase(Left(global_shift, 1)) & "')"
+                    aa = "insert into Attachment(regno,examinedate,path,title,checkby,shift)values(" & Val(txt_regno.Text) & ",'" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(1).Value)) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(0).Value)) & "'," & current_shift & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "')"
                     IUD(aa)
                 End If
             Next

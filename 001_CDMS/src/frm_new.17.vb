@@ -1,7 +1,6 @@
 Option Explicit On
 Imports System.Data.SqlClient
 Imports System.Math
-Imports System.String
 Imports System.Object
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Globalization

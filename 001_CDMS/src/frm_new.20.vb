@@ -1,4 +1,3 @@
-Imports System.String
 Imports System.Data.SqlClient
 
 Imports System.Drawing.Printing

@@ -251,7 +251,7 @@ Partial Public Class frm_new
             If lx_sym.Length > 0 Or diagnosis.Length > 0 Then
                 ' Borders the row that is about to become the medicine heading, which is two rows
                 ' below the last symptom or diagnosis line.
-                ws.Range("C" & (impr_cnt + CurrentRow_No + 2) & ":H" & (impr_cnt + CurrentRow_No + 2)).BorderAround(Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
+                ws.Range("C" & (impr_cnt + CurrentRow_No + 2) & ":H" & (impr_cnt + CurrentRow_No + 2)).BorderAround(System.Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
                 CurrentRow_No = CurrentRow_No + 2
             End If
 
@@ -310,12 +310,12 @@ Partial Public Class frm_new
             CurrentRow_No = 45
             E_sr_no = CurrentRow_No
 
-            ws.Range("A" & (impr_cnt + S_sr_no) & ":H" & (impr_cnt + E_sr_no)).BorderAround(Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
+            ws.Range("A" & (impr_cnt + S_sr_no) & ":H" & (impr_cnt + E_sr_no)).BorderAround(System.Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
             ' Frames from the Examine row (i - 1) to the page end. The next line frames only the
             ' left A:B column down to row i + 18.
-            ws.Range("A" & (impr_cnt + i - 1) & ":H" & (impr_cnt + E_sr_no)).BorderAround(Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
-            ws.Range("A" & (impr_cnt + i - 1) & ":B" & (impr_cnt + i + 18)).BorderAround(Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
-            ws.Range("C" & (impr_cnt + E_sr_no_old) & ":H" & (impr_cnt + E_sr_no)).BorderAround(Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
+            ws.Range("A" & (impr_cnt + i - 1) & ":H" & (impr_cnt + E_sr_no)).BorderAround(System.Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
+            ws.Range("A" & (impr_cnt + i - 1) & ":B" & (impr_cnt + i + 18)).BorderAround(System.Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
+            ws.Range("C" & (impr_cnt + E_sr_no_old) & ":H" & (impr_cnt + E_sr_no)).BorderAround(System.Type.Missing, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
 
             CurrentRow_No = CurrentRow_No + 6
             ' Each page takes 46 rows, and the break goes above row impr_cnt (rows 46, 92, ...).

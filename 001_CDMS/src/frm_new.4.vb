@@ -50,11 +50,11 @@ Partial Public Class frm_new
             If dgv_appmt.Rows(rowi).Cells(0).Value = "" Then Continue For
             If Trim(dgv_appmt.Rows(rowi).Cells(7).Value & "") = "" Then
                 mSQLCmd = " insert into Appointment(appmt_time,appmt_with,appmt_contact,appmt_email,appmt_date,appmt_id,appmt_type,appmt_shift,appmt_regno) values"
-                mSQLCmd = mSQLCmd & "(" & SqlText(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & "," & SqlText(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & "," & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & "," & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & "," & SqlText(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & "," & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(5).Value & "")) & "," & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & "," & SqlText(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & "," & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(9).Value & "")) & ")"
+                mSQLCmd = mSQLCmd & "(" & SqlQuote(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & "," & SqlQuote(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & "," & SqlQuote(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(5).Value & "")) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & "," & SqlQuote(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(9).Value & "")) & ")"
                 IUD(mSQLCmd)
             ElseIf Trim(dgv_appmt.Rows(rowi).Cells(7).Value & "") <> "" Then
-                mSQLCmd = vbTab & "update Appointment set appmt_time=" & SqlText(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & ",appmt_with=" & SqlText(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & ",appmt_contact=" & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & ",appmt_email=" & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & ",appmt_date=" & SqlText(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & ",appmt_type=" & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & ",appmt_shift=" & SqlText(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & ","
-                mSQLCmd = mSQLCmd & "appmt_regno=" & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(9).Value & "")) & " where appmt_id=" & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(5).Value & "")) & " and appmt_srno=" & SqlText(Trim(dgv_appmt.Rows(rowi).Cells(7).Value & ""))
+                mSQLCmd = vbTab & "update Appointment set appmt_time=" & SqlQuote(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & ",appmt_with=" & SqlQuote(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & ",appmt_contact=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & ",appmt_email=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & ",appmt_date=" & SqlQuote(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & ",appmt_type=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & ",appmt_shift=" & SqlQuote(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & ","
+                mSQLCmd = mSQLCmd & "appmt_regno=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(9).Value & "")) & " where appmt_id=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(5).Value & "")) & " and appmt_srno=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(7).Value & ""))
                 IUD(mSQLCmd)
             End If
         Next rowi
@@ -63,7 +63,7 @@ Partial Public Class frm_new
         filldate()
     End Sub
 
-    Private Function SqlText(ByVal value As String) As String
+    Private Function SqlQuote(ByVal value As String) As String
         Return "'" & Replace(value & "", "'", "''") & "'"
     End Function
 

@@ -61,7 +61,7 @@ Partial Public Class frm_new
                             d1 = DateAdd("d", 1, d1)
 
 
-                            str_day = Microsoft.VisualBasic.Right("00" & Trim(Day(d1)), 2)
+                            str_day = Microsoft.VisualBasic.Right("00" & Trim(Microsoft.VisualBasic.Day(d1)), 2)
                             str_month = Microsoft.VisualBasic.Right("00" & Trim(Month(d1)), 2)
                             str_year = Microsoft.VisualBasic.Right("0000" & Trim(Year(d1)), 4)
                             rs_date = str_year & str_month & str_day

@@ -28,7 +28,7 @@ Public Class frm_SetupInstall
     ''' The local setup store is a password-protected Jet database file named interpara.dll in the
     ''' startup folder. The connection is created here but opened by each caller when needed.
     ''' </summary>
-    Private Sub Setup_connection()
+    Public Sub Setup_connection()
         Dim Con As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + Application.StartupPath + "\interpara.dll" + _
                  ";jet oledb:database password=YOUR_DB_PASSWORD;Persist Security " + _
                  "Info=True;"
