@@ -7,4 +7,8 @@ export MONO_IOMAP=all
 dotnet build -nologo -v q CDMS.Tests.vbproj
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472)
 cd bin/Debug/net48
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner/xunit.console.exe" CDMS.Tests.dll -parallel none -noshadow -noappdomain "$@"
+# The runner sits beside the tests so that Application.StartupPath is the tests' own folder.
+cp -u "$runner"/* .
+# Drive C: of a Windows host, as the README's start command makes it.
+mkdir -p C:/Reports C:/Uploads C:/Recording C:/Images && for d in c: C:/reports c:/reports; do [ -e "$d" ] || ln -s "$PWD/C:" "$d"; done
+xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe CDMS.Tests.dll -parallel none -noshadow -noappdomain "$@"

@@ -129,14 +129,14 @@ Partial Public Class frm_new
             txt_cancel_appmt.Text = ""
             txt_cancel_appmt.Focus()
         End Try
-        Dim cmd As New SqlCommand
-        Dim da As New SqlDataAdapter
+        Dim cmd As New OleDb.OleDbCommand
+        Dim da As New OleDb.OleDbDataAdapter
         Dim ds As New DataSet
         Dim existdate, str As String
 
         existdate = Insert_Date(txt_cancel_appmt.Text)
-        mcon.opencon()
-        cmd.Connection = mcon.con
+        If con.State = ConnectionState.Closed Then con.Open()
+        cmd.Connection = con
         ds.Clear()
         str = "select * from Appointment where appmt_date= @appmt_date"
         cmd.CommandText = str

@@ -349,10 +349,10 @@ Partial Class frm_new
         '
         Me.dgv_appmt.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgv_appmt.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Column3, Me.Column4, Me.Column5, Me.Column6, Me.Column8, Me.Column9, Me.Column21, Me.Column22, Me.Column23, Me.Column30, Me.col_status, Me.Column51})
-        Me.dgv_appmt.Location = New System.Drawing.Point(164, 17)
+        Me.dgv_appmt.Location = New System.Drawing.Point(164, 50)
         Me.dgv_appmt.Name = "dgv_appmt"
         Me.dgv_appmt.RowHeadersWidth = 25
-        Me.dgv_appmt.Size = New System.Drawing.Size(822, 543)
+        Me.dgv_appmt.Size = New System.Drawing.Size(822, 510)
         Me.dgv_appmt.TabIndex = 2
         '
         'Column1

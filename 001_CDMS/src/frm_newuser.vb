@@ -134,7 +134,6 @@ End Sub
     Private Sub txt_user_name_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_user_name.Validated
         If Trim(txt_user_name.Text) = "" Then Exit Sub
         Dim sql As String = "", ds As DataSet = New DataSet
-        If mcon.con.State = ConnectionState.Closed Then mcon.opencon()
         sql = "Select * from login where user_name='" & Replace(Trim(txt_user_name.Text), "'", "''") & "' "
         ds = New DataSet
         ds = Getdata(sql)

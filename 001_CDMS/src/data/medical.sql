@@ -25,6 +25,10 @@ CREATE TABLE Login (
   mobno TEXT, days REAL, fees REAL, qualification TEXT COLLATE NOCASE,
   shift1_from TEXT, shift1_to TEXT, shift2_from TEXT, shift2_to TEXT, shift3_from TEXT, shift3_to TEXT, shift4_from TEXT, shift4_to TEXT,
   phno TEXT);
+-- The first user, so that the login's Help panel (New User, Set Up) can be reached on a new
+-- installation; change its password with Change Password.
+INSERT INTO Login (user_name, pass_word, work_as, doctor_name, login_mode) VALUES ('ADMIN', 'admin', 'Doctor', 'ADMIN', 'Y');
+
 
 CREATE TABLE Appointment (
   appmt_srno INTEGER PRIMARY KEY AUTOINCREMENT, appmt_id INTEGER,
