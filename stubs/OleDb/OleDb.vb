@@ -378,6 +378,24 @@ Namespace Global.System.Data.OleDb
                 If schema IsNot Nothing Then tables(i) = schema.Rows(i)("BaseTableName") & ""
             Next
             Dim aliases As Dictionary(Of String, String) = TableAliases(sql)
+            ' Two aliases of one table (code_m as g, code_m as p) are told apart by the qualifiers
+            ' the select list writes, when it names each such column as alias.col.
+            Dim selectList As String = Regex.Match(sql, "^\s*select\s+(.*?)\s+from\b", RegexOptions.IgnoreCase Or RegexOptions.Singleline).Groups(1).Value
+            For i As Integer = 0 To count - 1
+                If tables(i) <> "" AndAlso aliases.ContainsKey(tables(i).ToLowerInvariant()) Then tables(i) = aliases(tables(i).ToLowerInvariant())
+            Next
+            For i As Integer = 0 To count - 1
+                Dim same As New List(Of Integer)
+                For j As Integer = 0 To count - 1
+                    If String.Equals(names(i), names(j), StringComparison.OrdinalIgnoreCase) Then same.Add(j)
+                Next
+                Dim quals As MatchCollection = Regex.Matches(selectList, "(\w+)\." & Regex.Escape(names(i)) & "\s*(?=,|$)", RegexOptions.IgnoreCase)
+                If same.Count > 1 AndAlso quals.Count = same.Count AndAlso same(0) = i Then
+                    For k As Integer = 0 To same.Count - 1
+                        tables(same(k)) = quals(k).Groups(1).Value
+                    Next
+                End If
+            Next
             Dim used As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
             Dim final(count - 1) As String
             For i As Integer = 0 To count - 1
@@ -386,11 +404,7 @@ Namespace Global.System.Data.OleDb
                     If j <> i AndAlso String.Equals(names(i), names(j), StringComparison.OrdinalIgnoreCase) AndAlso Not String.Equals(tables(i), tables(j), StringComparison.OrdinalIgnoreCase) Then dup = True
                 Next
                 Dim name As String = names(i)
-                If dup AndAlso tables(i) <> "" Then
-                    Dim qualifier As String = tables(i)
-                    If aliases.ContainsKey(qualifier.ToLowerInvariant()) Then qualifier = aliases(qualifier.ToLowerInvariant())
-                    name = qualifier & "." & names(i)
-                End If
+                If dup AndAlso tables(i) <> "" Then name = tables(i) & "." & names(i)
                 If used.ContainsKey(name) Then
                     used(name) += 1
                     name = "Expr" & (1000 + i)
