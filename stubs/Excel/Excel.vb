@@ -102,6 +102,8 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Worksheet
         Private ReadOnly cells As New Dictionary(Of Tuple(Of Integer, Integer), Object)
+        ' Merged areas (row1, col1, row2, col2): as in Excel, only the top-left cell holds a value.
+        Private ReadOnly merged As New List(Of Integer())
         Public ReadOnly Property PageSetup As New PageSetup
         Public ReadOnly Property HPageBreaks As New HPageBreaks
 
@@ -141,7 +143,19 @@ Namespace Microsoft.Office.Interop.Excel
             Return v
         End Function
 
+        Friend Sub Merge(row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer)
+            merged.Add({row1, col1, row2, col2})
+            For r = row1 To row2
+                For c = col1 To col2
+                    If r <> row1 OrElse c <> col1 Then cells.Remove(Tuple.Create(r, c))
+                Next
+            Next
+        End Sub
+
         Friend Sub SetCell(row As Integer, col As Integer, value As Object)
+            For Each m In merged
+                If row >= m(0) AndAlso row <= m(2) AndAlso col >= m(1) AndAlso col <= m(3) AndAlso (row <> m(0) OrElse col <> m(1)) Then Return
+            Next
             If value Is Nothing OrElse TypeOf value Is String AndAlso CStr(value) = "" Then
                 cells.Remove(Tuple.Create(row, col))
             Else
@@ -213,7 +227,18 @@ Namespace Microsoft.Office.Interop.Excel
         Public ReadOnly Property Font As New Font
         Public ReadOnly Property Borders As New Borders
         Public ReadOnly Property Interior As New Interior
+        Private merge As Object
+
+        ' Setting True merges the block: its other cells lose their values and take none later.
         Public Property MergeCells As Object
+            Get
+                Return merge
+            End Get
+            Set(v As Object)
+                merge = v
+                If CBool(v) Then sheet.Merge(row1, col1, row2, col2)
+            End Set
+        End Property
         Public Property HorizontalAlignment As Object
         Public Property VerticalAlignment As Object
         Public Property ColumnWidth As Object
