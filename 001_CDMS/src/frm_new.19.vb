@@ -46,7 +46,8 @@ Partial Public Class frm_new
             Exit Sub
         End If
         REport_fill_presciption()
-        ' App_Excel must already be set by the fill above.
+        ' With no record the fill sets check_flag and saves nothing: clear it and show no Excel.
+        If check_flag Then check_flag = False : Exit Sub
         App_Excel.Visible = True
     End Sub
 

@@ -45,6 +45,7 @@ Partial Public Class frm_new
         End If
         If txt_ptno.Text = "" Or Val(txt_ptno.Text) < 1 Then
             MessageBox.Show("Enter patient Name")
+            check_flag = True
             Exit Sub
         End If
         If Val(txt_ptno.Text) > 0 Then
@@ -70,7 +71,7 @@ Partial Public Class frm_new
         selString = selString & " left outer join registration on registration_gt.reg_no=registration.reg_no)"
         ' Filtering g.code_id and p.code_id in WHERE drops any row whose group or parameter code
         ' has no code_m match, even though the joins are outer joins.
-        selString = selString & " where g.code_id='G' and p.code_id='G' and registration_gt.pg_examdate >='" & Module1.Insert_Date(txt_rptfrom.Text) & "' and  registration_gt.pg_examdate <='" & Module1.Insert_Date(txt_rpto.Text) & "' and  " & final_String & " order by val(pg_regdc),val(pg_code), pg_checkby"
+        selString = selString & " where g.code_id='G' and p.code_id='G' and registration_gt.pg_examdate >='" & Module1.Insert_Date(txt_rptfrom.Text) & "' and  registration_gt.pg_examdate <='" & Module1.Insert_Date(txt_rpto.Text) & "' and  " & final_String & " order by val(pg_regdc), pg_checkby,val(pg_code)"
         rp_flag = True
         rs = New DataSet
         rs = Getdata(selString)
@@ -247,7 +248,7 @@ Partial Public Class frm_new
         rp_flag = True
         rs = New DataSet
         rs = Getdata(selString)
-        heading = "Follow Up Report"
+        heading = "Recommended By Report"
         If rs.Tables(0).Rows.Count <= 0 Then
             MsgBox("No Record For Printing", MsgBoxStyle.Information, "No Record")
             check_flag = True

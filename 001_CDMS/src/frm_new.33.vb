@@ -101,7 +101,6 @@ Partial Public Class frm_new
                         row_count_count = 0
                         While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp And ds.Tables(0).Rows(row_count)("medicine_srno") & "" = drug_count
                             row_count_count = row_count_count + 1
-                            avg_row_count = avg_row_count + 1
                             ws.Range("A" & CurrentRow_No & ":B" & CurrentRow_No).MergeCells = True
                             ws.Range("A" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("medicine_company") & "")
                             avg_row_count = avg_row_count + Val(ds.Tables(0).Rows(row_count)("pm_days") & "")
@@ -218,7 +217,6 @@ Partial Public Class frm_new
                     row_count_count = 0
                     While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp And ds.Tables(0).Rows(row_count)("medicine_srno") & "" = drug_count
                         row_count_count = row_count_count + 1
-                        avg_row_count = avg_row_count + 1
                         ws.Range("A" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("medicine_company") & "")
                         ws.Range("B" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("medicine_name") & "")
                         avg_row_count = avg_row_count + Val(ds.Tables(0).Rows(row_count)("pm_days") & "")
