@@ -207,4 +207,89 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ' C9: the visit in the Registration tab (reg no and visit srno as browsing a visit sets them).
+    <Fact>
+    Public Sub C9PrescriptionPrint()
+        Try
+            Dim f As frm_new = Open()
+            f.TabControl1.SelectedTab = f.TabPage3
+            f.txt_regno.Text = "1"
+            f.txt_srno.Text = "3"
+            Dim dir As String = Path.Combine(TestApp.StartupDir, "C:", "Reports")
+            For Each old As String In Directory.GetFiles(dir)
+                File.Delete(old)
+            Next
+            f.btn_pris_prnt.PerformClick()
+            Dim got As String() = File.ReadAllLines(Directory.GetFiles(dir, "Patient Prescription *.xls").Single())
+            Dim text As String = String.Join(vbLf, got)
+            Assert.Contains("Pt.Reg.No." & vbTab & "'1" & vbTab & vbTab & "Reg.Date" & vbTab & "01/03/2026", text)
+            Assert.Contains("Pt.Name" & vbTab & "Mr. Ravi Kumar" & vbTab & vbTab & "Age" & vbTab & "40yr.", text)
+            Assert.Contains("BP:130/85", text)
+            Assert.Contains("Symptoms :  Cough", text)
+            Assert.Contains("Tab.Amoxicillin One   1-0-1  7 Day  After food", text)
+            Assert.DoesNotContain("Paracetamol", text)
+            ' A visit with no record: no file and no Excel, and the Report tab is not left failed.
+            Dim excel = GetType(frm_new).GetField("App_Excel", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            excel.SetValue(f, New Microsoft.Office.Interop.Excel.Application)
+            f.txt_srno.Text = "99"
+            f.btn_pris_prnt.PerformClick()
+            Assert.Contains("No Record For Printing", TestApp.Messages)
+            Assert.False(CType(excel.GetValue(f), Microsoft.Office.Interop.Excel.Application).Visible)
+            f.TabControl1.SelectedTab = f.TabPage14
+            Assert.NotNull(Prepare(f, f.rdb_fees))
+            Assert.DoesNotContain("Report Not Prepare", TestApp.Messages)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    ' The date checks, "No Record For Printing" and "Enter patient Name" leave the report
+    ' unprepared and save nothing; CANCEL puts today's date back.
+    <Fact>
+    Public Sub DateChecksAndNoRecordPrepareNothing()
+        Try
+            Dim f As frm_new = Open()
+            f.txt_rpto.Text = ""
+            Assert.Null(Prepare(f, f.rb_dpr))
+            Assert.Null(Prepare(f, f.rdb_fees))
+            f.txt_rptfrom.Text = ""
+            Assert.Null(Prepare(f, f.rb_appmt))
+            Assert.Equal({"Fill Date", "Report Not Prepare", "fill from Date and To Date", "Report Not Prepare", "Invalid From Date", "Report Not Prepare"}, TestApp.Messages.Skip(TestApp.Messages.Count - 6))
+            f.txt_rptfrom.Text = "01/04/2026"
+            f.txt_rpto.Text = "30/04/2026"
+            Assert.Null(Prepare(f, f.rdb_FUP))
+            f.txt_ptno.Text = ""
+            Assert.Null(Prepare(f, f.rdb_dwedfg))
+            Assert.Equal({"No Record For Printing", "Report Not Prepare", "Enter patient Name", "Report Not Prepare"}, TestApp.Messages.Skip(TestApp.Messages.Count - 4))
+            f.btn_cancel.PerformClick()
+            Assert.Equal(Format(Now, "dd/MM/yyyy"), f.txt_rptfrom.Text)
+            Assert.True(f.btn_prepare.Enabled)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    ' A doctor and a shift narrow the fees report and its totals; VIEW and PRINT then act once.
+    <Fact>
+    Public Sub DoctorAndShiftFilterTheTotals()
+        Try
+            Dim f As frm_new = Open()
+            f.cmb_doctor4.Text = "Dr asha"
+            f.cmb_rp_shift.Text = "Morning"
+            Rows(Prepare(f, f.rdb_fees), "Doctor Name: Dr asha", "03/03/2026|1|Ravi Kumar|150|0|150", "Total|||150|0|150", "Grand Total|||150|0|150")
+            f.cmb_rp_shift.Text = ""
+            f.btn_cancel.PerformClick()
+            f.txt_rptfrom.Text = "01/03/2026"
+            f.txt_rpto.Text = "31/03/2026"
+            Rows(Prepare(f, f.rb_dpr), "Dr asha", "'2|Mrs. Meena Shah|4 Lake St|'9800000002|02/03/2026|300", "'1|Mr. Ravi Kumar|12 Hill Rd|'9800000001|03/03/2026|150")
+            Assert.True(f.btn_view.Enabled)
+            f.btn_view.PerformClick()
+            Assert.False(f.btn_view.Enabled)
+            f.btn_print.PerformClick()
+            Assert.False(f.btn_print.Enabled)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
 End Class
