@@ -42,6 +42,9 @@ Public Class frm_helpwindow
                                Optional ByVal fld19 As String = "", Optional ByVal fld20 As String = "", Optional ByVal fld21 As String = "", _
                                Optional ByVal fld22 As String = "", Optional ByVal fld23 As String = "", Optional ByVal fld24 As String = "") As Boolean
         Try
+            ' A new lookup starts with no pick and with the dialog not yet shown.
+            HelpCode = ""
+            tmp_flag = ""
             HelpTblName = tblname
             HelpTblName2 = tblname2
             HelpNoOfField = NoOfField
@@ -229,17 +232,17 @@ Public Class frm_helpwindow
                             ' Appending "" turns a null value into an empty string before Trim.
                             itmx.SubItems.Add(Trim((dataset1.Tables(0).Rows(row).Item(Hfld3)) & ""))
                         Case 4
-                            ' A blank or null date is shown as it is; only a non-blank value goes
+                            ' A blank or null date is shown empty; only a non-blank value goes
                             ' through Select_Date.
                             If Trim((dataset1.Tables(0).Rows(row).Item(Hfld4)) & "") <> "" Then
                                 itmx.SubItems.Add(Select_Date((dataset1.Tables(0).Rows(row).Item(Hfld4))))
                             Else
-                                itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld4))
+                                itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld4) & "")
                             End If
                         Case 5
-                            itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld5))
+                            itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld5) & "")
                         Case 6
-                            itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld6))
+                            itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld6) & "")
                     End Select
                 Next
             Next
@@ -257,7 +260,7 @@ Public Class frm_helpwindow
                 HelpCode = lst_show.Items(0).Text
                 Me.Close()
             End If
-            If lst_show.Items.Count >= 1 Then
+            If lst_show.Items.Count > 1 Then
                 ' tmp_flag is empty only on the first pass from HelpWindow, before the dialog is
                 ' open, so ShowDialog runs once. Find and the filter keys set "F" or "T" because
                 ' the dialog is already showing and only the grid needs refilling.
@@ -352,10 +355,10 @@ Public Class frm_helpwindow
                             If Trim((dataset1.Tables(0).Rows(row).Item(Hfld4)) & "") <> "" Then
                                 itmx.SubItems.Add(Select_Date((dataset1.Tables(0).Rows(row).Item(Hfld4))))
                             Else
-                                itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld4))
+                                itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld4) & "")
                             End If
                         Case 5
-                            itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld5))
+                            itmx.SubItems.Add(dataset1.Tables(0).Rows(row).Item(Hfld5) & "")
                     End Select
                 Next
             Next
@@ -371,7 +374,7 @@ Public Class frm_helpwindow
                 HelpCode = lst_show.Items(0).Text
                 Me.Close()
             End If
-            If lst_show.Items.Count >= 1 Then
+            If lst_show.Items.Count > 1 Then
                 If tmp_flag = "" Then
                     Me.ShowDialog()
                 End If

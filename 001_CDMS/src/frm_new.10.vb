@@ -194,7 +194,7 @@ Partial Public Class frm_new
                     IUD(aa)
                     aa = "delete from Registration_gt where pg_checkby=" & Val(txt_srno.Text) & " "
                     IUD(aa)
-                    aa = "Delete from Attachment where checkby=" & Val(txt_srno.Text) & " "
+                    aa = "Delete from Attachment where checkby=" & Val(txt_srno.Text) & " and (at_flag='' or at_flag is null)"
                     IUD(aa)
                     aa = "Delete from Regd1 where regd_srno=" & Val(txt_srno.Text) & " "
                     IUD(aa)
@@ -453,7 +453,7 @@ Partial Public Class frm_new
                 Next
             End If
             mode = "EDIT"
-            current_srno = Current_Num("Registration_d", "dsrno", current_srno, "L")
+            current_srno = current_shift
             show_data()
         Catch ex As Exception
 

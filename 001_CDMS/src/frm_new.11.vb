@@ -58,16 +58,14 @@ Partial Public Class frm_new
 
             Dim sql_string As String
             ' Picks the patient's latest detail row by highest dsrno. If there are no rows,
-            ' current_srno keeps its previous value.
+            ' nothing is loaded.
             sql_string = "select top 1 * from Registration_d where reg_no=" & srno_new & " order by dsrno desc "
             ds = New DataSet
             ds = Getdata(sql_string)
             If ds.Tables(0).Rows.Count > 0 Then
                 current_srno = CInt(Val(ds.Tables(0).Rows(0)("dsrno") & ""))
+                Call show_data()
             End If
-            If current_srno > 0 Then Call show_data()
-
-            Call show_data()
 
         Catch ex As Exception
         End Try
@@ -90,12 +88,11 @@ Partial Public Class frm_new
             ds.Clear()
             ' Only visits checked by the current doctor (drsrno) count. A patient seen only by
             ' other doctors is still classed as "New".
-            sql_string = "Select * from registration_d where reg_no=" & Val(txt_appmt_regno.Text) & " and check_by=" & drsrno & ""
+            sql_string = "Select * from registration_d where reg_no=" & Val(txt_appmt_regno.Text) & " and check_by=" & drsrno & " order by dsrno desc"
             ds = New DataSet
             ds = Getdata(sql_string)
             If ds.Tables(0).Rows.Count > 0 Then
-                ' The first returned row is used as the visit to measure from. The query sets no
-                ' order.
+                ' The latest visit (highest dsrno) is the one to measure from.
                 ext_date = CStr(Select_Date(CStr(ds.Tables(0).Rows(0)("examination_date"))))
                 ' ext_date must have two-digit day and month with one separator after each.
                 ' Characters 1-2, 4-5 and 7-10 are joined as ddMMyyyy, so any separator character

@@ -246,7 +246,7 @@ Partial Public Class frm_new
         Dim str As String
         str = ""
         '=============================================To get information about last DSRNO=============================================================================
-        str = "select top 1 * from registration_d where reg_no=" & global_reg & ""
+        str = "select top 1 * from registration_d where reg_no=" & global_reg & " order by dsrno desc"
         ds = New DataSet
         ds = Getdata(str)
         If ds.Tables(0).Rows.Count > 0 Then

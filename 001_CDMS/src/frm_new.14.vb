@@ -43,7 +43,7 @@ Partial Public Class frm_new
             ' A date that Insert_Date rejects falls back to global_date, both in the combo and in
             ' the query.
             If sqstr = "" Then
-                cmb_exam_date.Text = Insert_Date(global_date)
+                cmb_exam_date.Text = global_date
             End If
             If sqstr = "" Then
                 sqstr = Insert_Date(global_date)

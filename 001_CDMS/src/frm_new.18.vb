@@ -332,9 +332,8 @@ Partial Public Class frm_new
                 IUD(qry_file_insert)
             End If
 
+            ' The visit is reloaded after the attachment is added.
             current_srno = Val(txt_srno.Text)
-            ' The visit list is reloaded at its last row after the attachment is added.
-            current_srno = Current_Num("Registration_d", "dsrno", current_srno, "L")
             show_data()
         Catch ex As Exception
         End Try
