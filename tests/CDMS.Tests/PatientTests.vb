@@ -33,9 +33,20 @@ Public Class PatientTests
     End Sub
 
     Private Shared Function Visit(ByVal regno As Integer, ByVal daysAgo As Integer, ByVal doctor As Object) As Integer
-        TestApp.RunSql(Module1.tdbpath, "insert into Registration_d(reg_no,examination_date,fees,check_by,shift) values(" & regno & ",'" & Module1.dat1.AddDays(-daysAgo).ToString("yyyyMMdd") & "',0," & doctor & ",'M')")
+        TestApp.RunSql(Module1.tdbpath, "insert into Registration_d(reg_no,examination_date,fees,check_by,shift) values(" & regno & ",'" & Module1.dat1.AddDays(-daysAgo).ToString("yyyyMMdd") & "'," & daysAgo & "," & doctor & ",'M')")
         Return CInt(TestApp.Scalar("select max(dsrno) from Registration_d"))
     End Function
+
+    Private Shared Sub Registered(ByVal regno As Integer, ByVal name As String)
+        TestApp.RunSql(Module1.tdbpath, "insert into Registration(reg_no,reg_name,reg_sex,reg_date,reg_receipt) values(" & regno & ",'" & name & "','Female','20260101',0)")
+    End Sub
+
+    ' Finds a patient by name through the SEARCH button and the help window.
+    Private Shared Sub Search(ByVal f As frm_new, ByVal name As String)
+        f.txt_ptname.Text = name
+        f.btn_search.PerformClick()
+        TestApp.Pump()
+    End Sub
 
     <Fact>
     Public Sub NewPatientVisitIsSavedAndReopened()
@@ -72,6 +83,82 @@ Public Class PatientTests
             Assert.Equal("Ravi Kumar", f.txt_name.Text)
             Assert.Equal("viral fever", f.txt_diagnosis.Text)
             Assert.Equal(3, f.dgv_medicine.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(1).Value) <> ""))
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveNeedsNameAndGenderAndTheDoctorsOwnVisitOfToday()
+        Try
+            Dim f As frm_new = OpenTab()
+            Type(f.txt_symptoms, "cough")
+            f.btn_save_reg.PerformClick()
+            Assert.Contains(TestApp.Messages, Function(m) m.Contains("1.Patient Name") AndAlso m.Contains("2.Patient Gender"))
+            Assert.Equal(0L, TestApp.Scalar("select count(*) from Registration"))
+            ' An earlier date's visit is refused: nothing is written.
+            Registered(1, "Anil")
+            Dim old As Integer = Visit(1, 3, Module1.drsrno)
+            ' After NEW the search brings the patient for a new visit of today; the next one, the latest visit.
+            Search(f, "Anil")
+            Assert.Equal("0", f.txt_srno.Text)
+            Search(f, "Anil")
+            Assert.Equal(old.ToString(), f.txt_srno.Text)
+            Type(f.txt_symptoms, "cough")
+            f.btn_save_reg.PerformClick()
+            Assert.Equal(0L, TestApp.Scalar("select count(*) from regd1"))
+            ' Another doctor's visit of today is refused as well.
+            Dim other As Integer = Visit(1, 0, 99)
+            Search(f, "Anil")
+            Assert.Equal(other.ToString(), f.txt_srno.Text)
+            Type(f.txt_symptoms, "cough")
+            f.btn_save_reg.PerformClick()
+            Assert.Equal(0L, TestApp.Scalar("select count(*) from regd1"))
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SearchPicksOneMatchAndLeavesTheFormOnNone()
+        Try
+            Dim f As frm_new = OpenTab()
+            Registered(1, "Anil") : Registered(2, "Bala")
+            Visit(1, 1, Module1.drsrno)
+            Search(f, "Anil")
+            Assert.Equal("Anil", f.txt_name.Text)
+            ' No match: the help window closes and the earlier pick is not taken again.
+            f.btn_add_reg.PerformClick()
+            Search(f, "Zed")
+            Assert.Equal("", f.txt_name.Text)
+            ' A patient with no visit shows nobody else's visit.
+            Search(f, "Bala")
+            Assert.Equal("", f.txt_name.Text)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AttachmentIsSavedAndOpened()
+        Dim log As String = IO.Path.GetTempFileName()
+        Try
+            Environment.SetEnvironmentVariable("EXPLORER_LOG", log)
+            Environment.SetEnvironmentVariable("PATH", IO.Path.Combine(TestApp.RepoRoot, "stubs/explorer") & ":" & Environment.GetEnvironmentVariable("PATH"))
+            Dim f As frm_new = OpenTab()
+            Patient(f, "Anil", "Male")
+            f.dgv_attachment.Rows.Add("scan.txt", "/tmp/scan.txt", False)
+            f.btn_okattach.PerformClick()
+            Search(f, "Anil")
+            Assert.Equal("/tmp/scan.txt", f.dgv_attachment.Rows(0).Cells(1).Value)
+            f.dgv_attachment.CurrentCell = f.dgv_attachment.Rows(0).Cells(1)
+            Dim dbl = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            dbl.Invoke(f.dgv_attachment, New Object() {New DataGridViewCellEventArgs(1, 0)})
+            For i As Integer = 1 To 50
+                If IO.File.ReadAllText(log) <> "" Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal("/tmp/scan.txt", IO.File.ReadAllText(log).Trim())
         Finally
             TestApp.CloseAll()
         End Try
