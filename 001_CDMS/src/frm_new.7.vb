@@ -408,7 +408,7 @@ Partial Public Class frm_new
         If drworkas = "Doctor" Then
             ' Because of that shared position, selecting drsrno here also selects it in the other
             ' lists bound to ds.Tables(0).
-            cmb_doctor1.SelectedValue = drsrno
+            cmb_doctor1.SelectedValue = CLng(drsrno)
             cmb_doctor5.Enabled = False
         Else
             cmb_doctor5.Enabled = True
