@@ -49,8 +49,8 @@ Partial Public Class frm_new
         For rowi = 0 To dgv_appmt.Rows.Count - 1
             If dgv_appmt.Rows(rowi).Cells(0).Value = "" Then Continue For
             If Trim(dgv_appmt.Rows(rowi).Cells(7).Value & "") = "" Then
-                mSQLCmd = " insert into Appointment(appmt_time,appmt_with,appmt_contact,appmt_email,appmt_date,appmt_id,appmt_type,appmt_shift,appmt_regno) values"
-                mSQLCmd = mSQLCmd & "(" & SqlQuote(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & "," & SqlQuote(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & "," & SqlQuote(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(5).Value & "")) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & "," & SqlQuote(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(9).Value & "")) & ")"
+                mSQLCmd = " insert into Appointment(appmt_time,appmt_with,appmt_contact,appmt_email,appmt_date,appmt_id,appmt_type,appmt_shift,appmt_regno,appmt_drname) values"
+                mSQLCmd = mSQLCmd & "(" & SqlQuote(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & "," & SqlQuote(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & "," & SqlQuote(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(5).Value & "")) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & "," & SqlQuote(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & "," & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(9).Value & "")) & "," & SqlQuote(cmb_doctor1.SelectedValue) & ")"
                 IUD(mSQLCmd)
             ElseIf Trim(dgv_appmt.Rows(rowi).Cells(7).Value & "") <> "" Then
                 mSQLCmd = vbTab & "update Appointment set appmt_time=" & SqlQuote(Insert_time(Trim(dgv_appmt.Rows(rowi).Cells(0).Value))) & ",appmt_with=" & SqlQuote(Trim(UCase(dgv_appmt.Rows(rowi).Cells(1).Value))) & ",appmt_contact=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(2).Value)) & ",appmt_email=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(3).Value)) & ",appmt_date=" & SqlQuote(Trim(Insert_Date(dgv_appmt.Rows(rowi).Cells(4).Value))) & ",appmt_type=" & SqlQuote(Trim(dgv_appmt.Rows(rowi).Cells(6).Value)) & ",appmt_shift=" & SqlQuote(Microsoft.VisualBasic.Left(dgv_appmt.Rows(rowi).Cells(11).Value, 1)) & ","
@@ -196,7 +196,7 @@ Partial Public Class frm_new
     Private Sub btn_cancel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cancel1.Click
         pagingDS = New DataSet
         dgv_appmt.Rows.Clear()
-        pagingAdapter.Fill(pagingDS)
+        fill_date_appmt()
     End Sub
 
     Private Sub btn_exitblk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_exitblk.Click

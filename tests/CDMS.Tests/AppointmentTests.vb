@@ -61,4 +61,31 @@ Public Class AppointmentTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub A3BooksPatientsAndSavesTheGrid()
+        Try
+            Dim frm As frm_new = Doctor()
+            PlanDay(frm, Day, "09:00", "09:30", "", "")
+            frm.dgv_appmt.Rows(1).Cells(1).Value = "o'neil"
+            frm.dgv_appmt.Rows(1).Cells(2).Value = "98765"
+            ' A slot typed into the grid's new row.
+            Dim r As Integer = frm.dgv_appmt.Rows.Add()
+            For Each c In {0, 4, 5, 6, 9, 11}.Zip({"10:00", Day, "99", "New", "0", "M"}, Function(i, v) Tuple.Create(i, v))
+                frm.dgv_appmt.Rows(r).Cells(c.Item1).Value = c.Item2
+            Next
+            frm.dgv_appmt.Rows(r).Cells(1).Value = "Meena"
+            frm.btn_save.PerformClick()
+            Assert.Contains("Successfully Saved", TestApp.Messages)
+            Assert.Equal("O'NEIL", TestApp.Scalar("select appmt_with from Appointment where appmt_time='0930' and appmt_contact='98765'"))
+            Assert.Equal(1L, Count("appmt_time='1000' and appmt_with='MEENA' and appmt_drname=" & Module1.drsrno))
+            Assert.Equal({"09:00", "09:30", "10:00"}, frm.dgv_appmt.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(0).Value)).Where(Function(v) v <> ""))
+            ' CANCEL drops what was typed and shows the saved slots again.
+            frm.dgv_appmt.Rows(0).Cells(1).Value = "typo"
+            frm.btn_cancel1.PerformClick()
+            Assert.Equal("", frm.dgv_appmt.Rows(0).Cells(1).Value)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
 End Class
