@@ -492,7 +492,7 @@ Partial Public Class frm_new
                 ' and the "to" box the latest. Bookings at 09:00, 09:30 and 11:15 show 09:00 to
                 ' 11:15.
                 If Trim(rs.Tables(0).Rows(ii).Item("appmt_shift").ToString + "") = "M" Then
-                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='M' and appmt_date='" & dat & "'"
+                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='M' and appmt_date='" & dat & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     oDS = New DataSet
                     oDS = Getdata(fm)
 
@@ -508,7 +508,7 @@ Partial Public Class frm_new
                 End If
 
                 If Trim(rs.Tables(0).Rows(ii).Item("appmt_shift").ToString + "") = "A" Then
-                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='A' and appmt_date='" & dat & "'"
+                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='A' and appmt_date='" & dat & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     oDS = New DataSet
                     oDS = Getdata(fm)
                     If oDS.Tables(0).Rows.Count > 0 Then
@@ -521,7 +521,7 @@ Partial Public Class frm_new
                 End If
 
                 If Trim(rs.Tables(0).Rows(ii).Item("appmt_shift").ToString + "") = "E" Then
-                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='E' and appmt_date='" & dat & "'"
+                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='E' and appmt_date='" & dat & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     oDS = New DataSet
                     oDS = Getdata(fm)
                     If oDS.Tables(0).Rows.Count > 0 Then
@@ -534,7 +534,7 @@ Partial Public Class frm_new
                 End If
 
                 If Trim(rs.Tables(0).Rows(ii).Item("appmt_shift").ToString + "") = "N" Then
-                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='N' and appmt_date='" & dat & "'"
+                    fm = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='N' and appmt_date='" & dat & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     oDS = New DataSet
                     oDS = Getdata(fm)
                     If oDS.Tables(0).Rows.Count > 0 Then

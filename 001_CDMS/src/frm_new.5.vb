@@ -207,7 +207,7 @@ Partial Public Class frm_new
             For i = 0 To ds1.Tables(0).Rows.Count - 1
                 If Trim(ds1.Tables(0).Rows(i).Item("appmt_shift").ToString & "") = "M" Then
 
-                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='M' and appmt_date='" & checked_from_date & "'"
+                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='M' and appmt_date='" & checked_from_date & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     ds2 = New DataSet
                     ds2 = Getdata(str)
                     If ds2.Tables(0).Rows.Count > 0 Then
@@ -220,7 +220,7 @@ Partial Public Class frm_new
                 End If
                 If Trim(ds1.Tables(0).Rows(i).Item("appmt_shift").ToString & "") = "A" Then
 
-                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='A' and appmt_date='" & checked_from_date & "'"
+                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='A' and appmt_date='" & checked_from_date & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     ds2 = New DataSet
                     ds2 = Getdata(str)
                     If ds2.Tables(0).Rows.Count > 0 Then
@@ -233,7 +233,7 @@ Partial Public Class frm_new
                 End If
                 If Trim(ds1.Tables(0).Rows(i).Item("appmt_shift").ToString & "") = "E" Then
 
-                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='E' and appmt_date='" & checked_from_date & "'"
+                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='E' and appmt_date='" & checked_from_date & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     ds2 = New DataSet
                     ds2 = Getdata(str)
                     If ds2.Tables(0).Rows.Count > 0 Then
@@ -246,7 +246,7 @@ Partial Public Class frm_new
                 End If
                 If Trim(ds1.Tables(0).Rows(i).Item("appmt_shift").ToString & "") = "N" Then
 
-                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='N' and appmt_date='" & checked_from_date & "'"
+                    str = "select max(appmt_time) as ftime,min(appmt_time) as ttime from Appointment where appmt_shift='N' and appmt_date='" & checked_from_date & "' and appmt_drname=" & cmb_doctor.SelectedValue
                     ds2 = New DataSet
                     ds2 = Getdata(str)
                     If ds2.Tables(0).Rows.Count > 0 Then

@@ -34,7 +34,7 @@ Public Class AppointmentTests
         For Each t As MaskedTextBox In {frm.txt_fromnoon, frm.txt_tonoon, frm.txt_fromnight, frm.txt_tonight}
             t.Text = ""
         Next
-        frm.txt_date.Text = d
+        Enter(frm.txt_date, d)
         frm.txt_interval.Text = "30"
         frm.txt_fromtime.Text = from1
         frm.txt_totime.Text = to1
@@ -83,6 +83,67 @@ Public Class AppointmentTests
             frm.dgv_appmt.Rows(0).Cells(1).Value = "typo"
             frm.btn_cancel1.PerformClick()
             Assert.Equal("", frm.dgv_appmt.Rows(0).Cells(1).Value)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A4BlocksAndUnblocksDays()
+        Try
+            Dim frm As frm_new = Doctor()
+            Dim d1 As String = Date.Today.AddDays(5).ToString("dd/MM/yyyy"), d2 As String = Date.Today.AddDays(6).ToString("dd/MM/yyyy")
+            PlanDay(frm, d2, "09:00", "09:30", "", "")
+            frm.btn_block.PerformClick()
+            frm.txt_from_blokday.Text = Date.Today.AddDays(4).ToString("dd/MM/yyyy")
+            frm.txt_to_blockday.Text = d2
+            frm.btn_blkday.PerformClick()
+            Assert.Contains("Saved Successfully", TestApp.Messages)
+            ' A day that has appointments is not blocked.
+            Assert.Equal({Date.Today.AddDays(4).ToString("dd/MM/yyyy"), d1}, frm.dgv_days.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(v) v <> ""))
+            frm.dgv_days.Rows(0).Cells(2).Value = True
+            frm.btn_blkday.PerformClick()
+            Assert.Equal(1L, TestApp.Scalar("select count(*) from BLockday where drname=" & Module1.drsrno))
+            frm.btn_exitblk.PerformClick()
+            PlanDay(frm, d1, "09:00", "09:30", "", "")
+            Assert.Contains("Appointments of this day is blocked", TestApp.Messages)
+            Assert.Equal(0L, Count("appmt_date='" & Module1.Insert_Date(d1) & "'"))
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SlotChecksRefuseBadInput()
+        Try
+            Dim frm As frm_new = Doctor()
+            PlanDay(frm, Day, "", "", "", "")
+            Assert.Contains(TestApp.Messages, Function(m) m.Contains("Please Enter Following Data") AndAlso m.Contains("Atleast One From Time"))
+            Enter(frm.txt_date, Date.Today.AddDays(-1).ToString("dd/MM/yyyy"))
+            Assert.Contains("Appointment of this Date is Closed", TestApp.Messages)
+            ' The morning starts between 07 and 12.
+            For Each t In {"06:30", "13:00"}
+                Enter(frm.txt_fromtime, t)
+                Assert.Equal("  :", frm.txt_fromtime.Text.TrimEnd())
+            Next
+            Enter(frm.txt_fromtime, "09:00")
+            Enter(frm.txt_totime, "08:30")
+            Assert.Contains(" To Time Must be Greater Than From Time ", TestApp.Messages)
+            Enter(frm.txt_totime, "10:00")
+            ' Each shift starts after the earlier shifts end.
+            Enter(frm.txt_fromnoon, "09:30")
+            Enter(frm.txt_fromeve, "10:00")
+            Enter(frm.txt_fromnight, "08:00")
+            Assert.Equal(3, TestApp.Messages.Where(Function(m) m.Contains("from time must be greater than")).Count())
+            Assert.Equal("10:00", frm.txt_totime.Text)
+            frm.btn_exit_appmt.PerformClick()
+            ' A second doctor's slots that day: the shift shows only that doctor's times.
+            PlanDay(frm, Day, "09:00", "10:00", "", "")
+            frm.cmb_doctor1.SelectedIndex = frm.cmb_doctor1.FindStringExact("Dr ravi")
+            PlanDay(frm, Day, "11:00", "11:30", "", "")
+            frm.btn_add.PerformClick()
+            Enter(frm.txt_date, Day)
+            Assert.Equal({"11:00", "11:30", "False"}, {frm.txt_fromtime.Text, frm.txt_totime.Text, frm.txt_fromtime.Enabled.ToString()})
         Finally
             TestApp.CloseAll()
         End Try
