@@ -209,4 +209,63 @@ Public Class AppointmentTests
         End Try
     End Sub
 
+    ' B2: a same-day appointment through the Today's Appointment panel.
+    Private Shared Sub Book(ByVal frm As frm_new, ByVal name As String, ByVal type As String, ByVal regno As String)
+        frm.TabControl1.SelectedIndex = 0
+        frm.btn_todays_new_appmt.PerformClick()
+        frm.txt_ptname.Text = name
+        frm.cmb_sex.Text = "Female"
+        frm.cmb_pttype.Text = type
+        frm.txt_appmt_regno.Text = regno
+        frm.btn_todays_new_appmt_save.PerformClick()
+        frm.btn_exit_todays_new_appmt.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub B1B2B3B5TodaysListBookJoinAndOpen()
+        Try
+            Dim frm As frm_new = Doctor()
+            TestApp.RunSql(Module1.tdbpath, "insert into Registration(reg_no,reg_name,reg_sex) values(7,'Kiran','Female')")
+            Book(frm, "meena", "New", "")
+            Book(frm, "Kiran", "Old-Review", "7")
+            Assert.Equal(2, TestApp.Messages.Where(Function(m) m = "Successfully Saved").Count())
+            Assert.Equal({"Meena ", "Kiran "}, frm.dgv_today.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(v) v <> ""))
+            Assert.Equal(2L, Count("appmt_shift='M' and appmt_drname=" & Module1.drsrno & " and appmt_date='" & Module1.Insert_Date(Module1.global_date) & "'"))
+            ' B1: the afternoon list is empty, ALL lists both.
+            frm.cmb_shift.SelectedIndex = 2
+            Assert.Equal(0, frm.dgv_today.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(1).Value) <> ""))
+            frm.cmb_shift.SelectedIndex = 1
+            ' B3: Kiran arrives.
+            frm.dgv_today.CurrentCell = frm.dgv_today.Rows(1).Cells(8)
+            frm.dgv_today.CurrentCell.Value = True
+            frm.dgv_today.BeginEdit(False)
+            frm.dgv_today.EndEdit()
+            Assert.Equal("T", TestApp.Scalar("select appmt_join from Appointment where appmt_regno=7"))
+            ' B5: a double-click on the reg no opens the patient tab.
+            frm.dgv_today.CurrentCell = frm.dgv_today.Rows(1).Cells(9)
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.dgv_today, {New DataGridViewCellEventArgs(9, 1)})
+            Assert.Equal(2, frm.TabControl1.SelectedIndex)
+            Assert.Equal("7", frm.global_reg)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SameDayBookingChecks()
+        Try
+            Dim frm As frm_new = Doctor()
+            TestApp.RunSql(Module1.tdbpath, "insert into Registration(reg_no,reg_name,reg_sex) values(7,'Kiran','Female')")
+            Book(frm, "", "New", "")
+            Book(frm, "Kiran", "Old-Review", "")
+            Book(frm, "Kiran", "Report", "8")
+            Book(frm, "Kiran", "Old-Review", "7")
+            Book(frm, "Kiran", "Report", "7")
+            Assert.Equal({"Fill Name,Gender and Type", "Reg no. is required", "No Record Found of this Regno & Name", "Successfully Saved", "Record Already Exist"}, TestApp.Messages.Skip(2))
+            Assert.Equal(1L, Count("appmt_regno=7"))
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
 End Class
