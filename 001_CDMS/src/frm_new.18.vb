@@ -312,7 +312,7 @@ Partial Public Class frm_new
 
             ' The recording is saved before the device is closed; closing first would drop the
             ' unsaved audio.
-            saveloc = "save recsound " & save_path & ".wav"
+            saveloc = "save recsound """ & save_path & ".wav"""
             mciSendString(saveloc, "", 0, 0)
             saveloc1 = "close recsound"
             mciSendString(saveloc1, "", 0, 0)

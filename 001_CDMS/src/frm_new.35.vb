@@ -203,7 +203,7 @@ exit_loop:
             IUD(str_query)
             count = 0
             If rb_true.Checked = True Then
-                str_query = "select appmt_email from Appointment where appmt_date='" & str_fromdate & "' and appmt_status='C'"
+                str_query = "select appmt_email from Appointment where appmt_date='" & str_fromdate & "' and appmt_status=''"
                 ds = New DataSet
                 ds = Getdata(str_query)
                 If ds.Tables(0).Rows.Count > 0 Then
@@ -231,7 +231,7 @@ exit_loop:
                     SmtpServer.Port = 587
                 End If
 
-                mail.To.Add(to_email)
+                mail.To.Add(Microsoft.VisualBasic.Left(to_email, srno_count))
                 mail.From = New MailAddress(txt_senderid.Text)
                 mail.Subject = Trim("Appointment Reopen")
                 mail.IsBodyHtml = True

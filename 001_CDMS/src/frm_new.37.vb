@@ -253,13 +253,13 @@ Partial Public Class frm_new
             Next
 
 
-            sql = "insert into Sms(sms_id,sms_date)values('BD','" & Replace(CStr(Insert_Date(dgv_bday.Rows(0).Cells(4).Value)), "'", "''") & "')"
+            sql = "insert into Sms(sms_id,sms_date)values('BD','" & Replace(CStr(Insert_Date(global_date)), "'", "''") & "')"
             IUD(sql)
         Else
             For l = 0 To dgv_bday.Rows.Count - 1
                 If Not Trim(dgv_bday.Rows(l).Cells(1).Value) = "" Then
                     str_to = dgv_bday.Rows(l).Cells(1).Value
-                    todate = Strings.Left(dgv_today.Rows(0).Cells(4).Value, 5)
+                    todate = Strings.Left(dgv_bday.Rows(0).Cells(4).Value, 5)
                     If todate = "" Then
                         todate = global_date
                     Else
@@ -285,7 +285,7 @@ Partial Public Class frm_new
 
             Next
 
-            sql = "insert into Sms(sms_id,sms_date)values('BD','" & Replace(CStr(Insert_Date(dgv_bday.Rows(0).Cells(4).Value)), "'", "''") & "')"
+            sql = "insert into Sms(sms_id,sms_date)values('BD','" & key & "')"
             IUD(sql)
 
         End If
@@ -447,7 +447,7 @@ Partial Public Class frm_new
 
             sql = ""
 
-            sql = "insert into Sms(sms_id,sms_date)values('BD','" & Replace(CStr(Insert_Date(txt_cal_date.Text)), "'", "''") & "')"
+            sql = "insert into Sms(sms_id,sms_date)values('BD','" & Replace(CStr(Insert_Date(global_date)), "'", "''") & "')"
             IUD(sql)
 
             gp_bday.Visible = False

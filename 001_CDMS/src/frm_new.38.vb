@@ -310,7 +310,6 @@ Partial Public Class frm_new
 
             ds = New DataSet
             ds = Getdata(strqry)
-            dgv_appmt.Rows.Clear()
             If ds.Tables(0).Rows.Count > 0 Then
                 For i = 0 To ds.Tables(0).Rows.Count() - 1
 
@@ -320,6 +319,7 @@ Partial Public Class frm_new
                         weaRe = WebRequest.Create(url)
                         Responsestream = weaRe.GetResponse.GetResponseStream()
                         ReceiveStream = New StreamReader(Responsestream)
+                        ReceiveStream.Close()
                     End If
                 Next
             End If
@@ -402,7 +402,6 @@ Partial Public Class frm_new
 
             ds = New DataSet
             ds = Getdata(strqry)
-            dgv_appmt.Rows.Clear()
             If ds.Tables(0).Rows.Count > 0 Then
                 For i = 0 To ds.Tables(0).Rows.Count() - 1
 
@@ -412,6 +411,7 @@ Partial Public Class frm_new
                         weaRe = WebRequest.Create(url)
                         Responsestream = weaRe.GetResponse.GetResponseStream()
                         ReceiveStream = New StreamReader(Responsestream)
+                        ReceiveStream.Close()
                     End If
                 Next
             End If

@@ -416,7 +416,7 @@ Partial Public Class frm_new
                     SmtpServer.Host = "smtp.gmail.com"
                     SmtpServer.Port = "587"
                 End If
-                mail.To.Add(str)
+                mail.To.Add(Microsoft.VisualBasic.Left(str, i))
                 mail.From = New MailAddress(txt_senderid.Text)
                 mail.Subject = Trim("Appointment Cancelation")
                 mail.IsBodyHtml = True
