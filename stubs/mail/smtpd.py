@@ -14,7 +14,7 @@ as sent.
 It prints "ready PORT CERTFILE" on one line when it listens, and runs until it is killed.
 A try trusts the certificate through Mono's store: cert-sync --user STORE/cert.pem
 """
-import asyncio, os, ssl, subprocess, sys, threading, warnings
+import asyncio, logging, os, ssl, subprocess, sys, threading, warnings
 from aiosmtpd.controller import Controller
 from aiosmtpd.smtp import AuthResult
 
@@ -41,7 +41,8 @@ def any_login(server, session, envelope, mechanism, auth_data):
 
 
 def main():
-    warnings.simplefilter("ignore", DeprecationWarning)
+    warnings.simplefilter("ignore")
+    logging.getLogger("mail.log").setLevel(logging.ERROR)
     store = os.path.abspath(sys.argv[1])
     port = int(sys.argv[2]) if len(sys.argv) > 2 else 8587
     os.makedirs(store, exist_ok=True)
