@@ -319,7 +319,7 @@ Public Class frm_codemaster
         Try
 
 
-            s = "Select * from code_m where code_name='" & Replace(mname, "'", "''") & "'"
+            s = "Select * from code_m where code_name='" & Replace(mname, "'", "''") & "' and code_id='" & code_id & "' and (code_dc='' or code_dc is null)"
 
             ds = New DataSet
 
@@ -344,6 +344,10 @@ Public Class frm_codemaster
 
 
             Next i
+            For i = 0 To dgv_codemaster.Rows.Count - 2
+                If Val(dgv_codemaster.Rows(i).Cells(2).Value) = code Then dgv_codemaster.CurrentCell = dgv_codemaster.Rows(i).Cells(0)
+            Next i
+            Call dgv_codemaster_CellDoubleClick(Nothing, Nothing)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
