@@ -272,7 +272,7 @@ Namespace Global.System.Data.OleDb
             sql = ReplaceCall(sql, "lcase", Function(a) "lower(" & a(0) & ")")
             sql = ReplaceCall(sql, "len", Function(a) "length(" & a(0) & ")")
             sql = ReplaceCall(sql, "val", Function(a) "cast(" & a(0) & " as real)")
-            sql = ReplaceCall(sql, "left", Function(a) "substr(" & a(0) & ",1," & a(1) & ")")
+            sql = ReplaceCall(sql, "left", Function(a) "(substr(" & a(0) & ",1," & a(1) & ") collate nocase)") ' Jet compares text without case
             sql = ReplaceCall(sql, "right", Function(a) "substr(" & a(0) & ",-(" & a(1) & "))")
             list.Add(sql)
             Return list

@@ -27,9 +27,10 @@ Friend Module UserInput
     End Sub
 
     ' Logs a new doctor in and opens the frm_new tab that shows the wanted master.
-    Public Sub OpenTab(ByVal index As Integer)
+    Public Sub OpenTab(ByVal index As Integer, Optional ByVal seedSql As String = "")
         Dim frm As frm_login = LoginTests.StartWithUser("asha", "pw1", "Doctor")
         LoginTests.LogIn(frm, "asha", "pw1", "Doctor")
+        If seedSql <> "" Then TestApp.RunSql(Module1.tdbpath, seedSql)
         TestApp.Messages.Clear()
         TestApp.Forms.frm_new.TabControl1.SelectedIndex = index
         TestApp.Pump()
@@ -97,6 +98,47 @@ Public Class MasterTests
             Assert.Equal(2, cm.dgv_codemaster.Rows.Count - 1)
             cm.btn_exit_other.PerformClick()
             Assert.False(cm.gp_other.Visible)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MedicineMasterFiltersSavesAndGuardsUsedMedicines()
+        Try
+            OpenTab(11, "insert into Code_m(code_srno,code_name,code_id) values(11,'TABLET','MT'),(12,'SYRUP','MT')")
+            Dim fm As frm_medicine = TestApp.Forms.frm_medicine
+            Dim g As DataGridView = fm.dgv_codemaster
+            TypeCell(g, 0, 1, "paracetamol")
+            TypeCell(g, 0, 2, "cipla")
+            g.Rows(0).Cells(0).Value = 11
+            TypeCell(g, 1, 1, "cough syrup")
+            g.Rows(1).Cells(0).Value = 12
+            fm.btn_save.PerformClick()
+            Assert.Contains("Saved Successfully", TestApp.Messages)
+            Assert.Equal("CIPLA", TestApp.Scalar("select medicine_company from Medicine_m where medicine_name='PARACETAMOL' and medicine_type=11"))
+            Assert.Equal(2, g.Rows.Count - 1)
+            fm.cmb_type.SelectedIndex = fm.cmb_type.FindStringExact("SYRUP")
+            Assert.Equal("COUGH SYRUP", g.Rows(0).Cells(1).Value)
+            Assert.Equal(1, g.Rows.Count - 1)
+            fm.cmb_type.SelectedIndex = 0
+            fm.txt_name.Text = "para"
+            Raise(fm.txt_name, "OnValidated", EventArgs.Empty)
+            Assert.Equal("PARACETAMOL", g.Rows(0).Cells(1).Value)
+            Assert.Equal(1, g.Rows.Count - 1)
+            ' A medicine on a prescription keeps its name and is not deleted.
+            Dim srno As Object = TestApp.Scalar("select medicine_srno from Medicine_m where medicine_name='PARACETAMOL'")
+            TestApp.RunSql(Module1.tdbpath, "insert into Registration_medicine(pm_regno,pm_medicine) values(1," & srno.ToString() & ")")
+            TypeCell(g, 0, 1, "paracetamol 500")
+            Assert.Contains(TestApp.Messages, Function(m) m.StartsWith("You can't Edit"))
+            Assert.Equal("PARACETAMOL", g.Rows(0).Cells(1).Value)
+            PressDelete(g, 0)
+            Assert.Contains(TestApp.Messages, Function(m) m.StartsWith("You can't Delete"))
+            fm.txt_name.Text = ""
+            Raise(fm.txt_name, "OnValidated", EventArgs.Empty)
+            PressDelete(g, g.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value = "COUGH SYRUP").Index)
+            Assert.Equal(1L, CLng(TestApp.Scalar("select count(*) from Medicine_m")))
+            Assert.Equal("PARACETAMOL", TestApp.Scalar("select medicine_name from Medicine_m"))
         Finally
             TestApp.CloseAll()
         End Try
