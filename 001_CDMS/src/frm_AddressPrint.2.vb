@@ -137,7 +137,7 @@ Partial Public Class frm_AddressPrint
 			If Trim(txt_name.Text) <> "" Then where_str = where_str & " AND cname = '" & Replace(UCase(Trim(txt_name.Text)), "'", "''") & "'"
 			If Trim(txt_city.Text) <> "" Then where_str = where_str & " AND city = '" & Replace(UCase(Trim(txt_city.Text)), "'", "''") & "'"
 			If Trim(txt_state.Text) <> "" Then where_str = where_str & " AND state = '" & Replace(UCase(Trim(txt_state.Text)), "'", "''") & "' "
-			If Trim(txt_country.Text) <> "" Then where_str = where_str & " AND contry = '" & Replace(UCase(Trim(txt_country.Text)), "'", "''") & "' "
+			If Trim(txt_country.Text) <> "" Then where_str = where_str & " AND country = '" & Replace(UCase(Trim(txt_country.Text)), "'", "''") & "' "
 			If UCase(Trim(cmb_cat.Text)) <> "" Then where_str = where_str & " AND Category = '" & Replace(UCase(Trim(cmb_cat.Text)), "'", "''") & "' "
 			If UCase(Trim(txt_blood.Text)) <> "" Then where_str = where_str & " AND bgroup = '" & Replace(UCase(Trim(txt_blood.Text)), "'", "''") & "' "
 		Else

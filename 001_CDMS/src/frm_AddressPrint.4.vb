@@ -180,7 +180,7 @@ Partial Public Class frm_AddressPrint
                         ws.Range("A" & Ri + 1).FormulaR1C1 = Trim(Trim(ds.Tables(0).Rows(rowno).Item("address"))) & "," & Trim(Trim(ds.Tables(0).Rows(rowno).Item("CITY"))) & "-" & Trim(Trim(ds.Tables(0).Rows(rowno).Item("pin"))) & "," & Trim(Trim(ds.Tables(0).Rows(rowno).Item("STATE"))) & "," & Trim(Trim(ds.Tables(0).Rows(rowno).Item("COUNTRY"))) & ""
                         ws.Range("A" & Ri + 5 & ":E" & Ri + 5).MergeCells = True
                         ws.Range("A" & Ri + 5).HorizontalAlignment = Excel.XlHAlign.xlHAlignLeft
-                        ws.Range("A" & Ri + 5).FormulaR1C1 = "Phone:" & Trim(Trim(ds.Tables(0).Rows(rowno).Item("tel"))) & " " & Trim(Trim(ds.Tables(0).Rows(rowno).Item("telr")))
+                        ws.Range("A" & Ri + 5).FormulaR1C1 = "Phone:" & Trim(Trim(ds.Tables(0).Rows(rowno).Item("tel"))) & " " & Trim(Trim(ds.Tables(0).Rows(rowno).Item("mobile")))
                         ws.Range("A" & Ri + 8).RowHeight = 2
                     Else
                         ws.Range("A" & Ri + 2).VerticalAlignment = Excel.XlVAlign.xlVAlignTop
@@ -649,7 +649,7 @@ abort2:
         wb.SaveAs("C:\reports\" & M_DBName & Format(Now, "ddMMyyyy HHmmss") & ".xls", 1, , , , , 1)
         wb.Save()
 
-        Kill("c:\Reports\Details.xls")
+        Kill(tmp_ReportPath)
 
     End Sub
 #End Region

@@ -465,6 +465,7 @@ Public Class frm_diary
         ds = New DataSet
         ds = Getdata(sqry)
         If ds.Tables(0).Rows.Count > 0 Then
+            current = Val(txt_id.Text)
             show_data()
         Else
             ' An unknown id blanks the fields and puts today's date in dd/MM/yyyy form.

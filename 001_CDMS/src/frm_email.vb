@@ -131,7 +131,7 @@ Public Class frm_email
             ' SmtpServer and mail are form fields kept between sends, so recipients and
             ' attachments must be cleared or they pile up.
             mail.To.Clear()
-            mail.To.Add(Str)
+            mail.To.Add(Microsoft.VisualBasic.Left(Str, subs))
 
             mail.From = New MailAddress(txt_from.Text)
 

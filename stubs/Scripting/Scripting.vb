@@ -5,7 +5,7 @@ Namespace Scripting
     Public Class FileSystemObject
 
         Public Function FileExists(ByVal FileSpec As String) As Boolean
-            Return System.IO.File.Exists(FileSpec)
+            Return System.IO.File.Exists(FileSpec.Replace("\"c, "/"c)) ' Windows paths, as scrrun.dll reads them
         End Function
 
         Public Function FolderExists(ByVal FolderSpec As String) As Boolean
