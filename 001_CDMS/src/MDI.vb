@@ -115,8 +115,6 @@ Public Class MDI
             MkDir(app_path & "\Recording")
         End If
         fso = Nothing
-        ' The new-record screen becomes Active_form so that the first menu choice closes it.
-        Active_form = frm_new
         frm_new.MdiParent = Me
         frm_new.Show()
     End Sub

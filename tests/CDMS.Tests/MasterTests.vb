@@ -106,8 +106,13 @@ Public Class MasterTests
     <Fact>
     Public Sub MedicineMasterFiltersSavesAndGuardsUsedMedicines()
         Try
-            OpenTab(11, "insert into Code_m(code_srno,code_name,code_id) values(11,'TABLET','MT'),(12,'SYRUP','MT')")
+            ' From the MDI's Master menu: frm_new stays open behind the master.
+            OpenTab(0, "insert into Code_m(code_srno,code_name,code_id) values(11,'TABLET','MT'),(12,'SYRUP','MT')")
+            TestApp.Forms.MDI.MedicineMasterToolStripMenuItem.PerformClick()
+            TestApp.Pump()
+            Assert.False(TestApp.Forms.frm_new.IsDisposed)
             Dim fm As frm_medicine = TestApp.Forms.frm_medicine
+            Assert.True(fm.Visible)
             Dim g As DataGridView = fm.dgv_codemaster
             TypeCell(g, 0, 1, "paracetamol")
             TypeCell(g, 0, 2, "cipla")
