@@ -10,5 +10,5 @@ cd bin/Debug/net48
 # The runner sits beside the tests so that Application.StartupPath is the tests' own folder.
 cp -u "$runner"/* .
 # Drive C: of a Windows host, as the README's start command makes it.
-mkdir -p C:/Reports C:/Uploads C:/Recording C:/Images && for d in c: C:/reports c:/reports; do [ -e "$d" ] || ln -s "$PWD/C:" "$d"; done
+mkdir -p C:/Reports C:/Uploads C:/Recording C:/Images && { [ -e c: ] || ln -s C: c:; } && { [ -e C:/reports ] || ln -s Reports C:/reports; }
 xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe CDMS.Tests.dll -parallel none -noshadow -noappdomain "$@"
