@@ -474,10 +474,10 @@ Partial Public Class frm_new
             cmb_exam_date_SelectedIndexChanged(Nothing, Nothing)
         Else
 
-            ' Index 0 holds today's placeholder unless it was removed above. When it is still
-            ' there, index 1 is the visit with the highest dsrno.
+            ' The visit with the highest dsrno is selected: index 1 behind today's placeholder, or
+            ' index 0 when the placeholder was removed above.
             If cmb_exam_date.Items.Count > 0 Then
-                If cmb_exam_date.Items.Count = 1 Then
+                If cmb_exam_date.Items.Count = 1 Or cmb_exam_date.Items(0) <> global_date Then
                     cmb_exam_date.SelectedIndex = 0
                 Else
                     cmb_exam_date.SelectedIndex = 1

@@ -17,8 +17,8 @@ Partial Public Class frm_new
             temp_array1 = Split(strFileName, "/")
             If UBound(temp_array1) < 1 Then
                 temp_array1 = Split(strFileName, "\")
-                strFileName = temp_array1(UBound(temp_array1))
             End If
+            strFileName = temp_array1(UBound(temp_array1))
         End If
         attachcount = dgv_attachment.Rows.Count - 1
         dgv_attachment.Rows.Add()

@@ -101,21 +101,23 @@ Partial Public Class frm_new
 
     End Sub
     Private Sub dgv_medicine_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_medicine.CellEndEdit
+        ' Mono shows a new row's cells empty until the edit has ended, so the row is read then.
+        If dgv_medicine.Rows(e.RowIndex).IsNewRow Then BeginInvoke(New DataGridViewCellEventHandler(AddressOf dgv_medicine_CellEndEdit), sender, e) : Exit Sub
         msave = 1
         ' Show_griddata locks cell 0 after a match, so it is unlocked here before any further
         ' lookup.
-        dgv_medicine.CurrentRow.Cells(0).ReadOnly = False
-        Dim i As Integer = dgv_medicine.CurrentRow.Index
+        dgv_medicine.Rows(e.RowIndex).Cells(0).ReadOnly = False
+        Dim i As Integer = e.RowIndex
         ' Every finished edit blanks cell 7, whichever column was edited.
-        dgv_medicine.CurrentRow.Cells(7).Value = ""
+        dgv_medicine.Rows(i).Cells(7).Value = ""
 
 
         If e.ColumnIndex = 1 Then
             ' A new non-blank name clears the stored medicine number in cell 6, so the lookup
             ' starts from the name alone and a row is never left with an old number beside a new
             ' name.
-            If Trim(dgv_medicine.CurrentRow.Cells(1).Value) <> "" Then
-                dgv_medicine.CurrentRow.Cells(6).Value = ""
+            If Trim(dgv_medicine.Rows(i).Cells(1).Value) <> "" Then
+                dgv_medicine.Rows(i).Cells(6).Value = ""
                 Callmedicine(i)
             End If
         End If
@@ -206,6 +208,7 @@ Partial Public Class frm_new
     Private Sub btn_add_reg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_add_reg.Click
         mode = "ADD"
         Call clearcontrol()
+        cmb_exam_date.Items.Add(global_date)
         txt_srno.Text = ""
         txt_regno.Text = ""
         txt_regdate.Text = ""

@@ -5,6 +5,8 @@ Public Class PatientTests
     ' Logs a doctor in, seeds the code lists the tab reads and opens the Registration tab.
     Private Shared Function OpenTab() As frm_new
         Dim login As frm_login = LoginTests.StartWithUser("asha", "pw1", "Doctor")
+        ' The review window (rec_days) is the Set Up's days, read when the main window opens.
+        TestApp.RunSql(Module1.tdbpath, "update setup set days=10")
         LoginTests.LogIn(login, "asha", "pw1", "Doctor")
         TestApp.RunSql(Module1.tdbpath, "insert into Code_m(code_name,code_id) values('TAB','MT'),('1-0-1','D'),('ONE','DQ'),('AFTER FOOD','P');" &
                        "insert into Code_m(code_name,code_id,code_dc,code_arrangeno) values('CBC','T','CITY LAB',1),('VITALS','G','',1);" &
@@ -39,6 +41,10 @@ Public Class PatientTests
 
     Private Shared Sub Registered(ByVal regno As Integer, ByVal name As String)
         TestApp.RunSql(Module1.tdbpath, "insert into Registration(reg_no,reg_name,reg_sex,reg_date,reg_receipt) values(" & regno & ",'" & name & "','Female','20260101',0)")
+    End Sub
+
+    Private Sub Prescribed(ByVal dsrno As Integer, ByVal medicine As Integer)
+        TestApp.RunSql(Module1.tdbpath, "insert into Registration_medicine(pm_regno,pm_medicine,pm_type,pm_does,pm_doseqty,pm_precaution,pm_examdate,pm_days,pm_remark,pm_checkby) select reg_no," & medicine & ",1,2,3,4,examination_date,5,'after meals',dsrno from Registration_d where dsrno=" & dsrno)
     End Sub
 
     ' Finds a patient by name through the SEARCH button and the help window.
@@ -159,6 +165,132 @@ Public Class PatientTests
                 Threading.Thread.Sleep(100)
             Next
             Assert.Equal("/tmp/scan.txt", IO.File.ReadAllText(log).Trim())
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VisitNavigationAtBothEnds()
+        Try
+            Dim f As frm_new = OpenTab()
+            Registered(1, "Anil") : Registered(2, "Bala")
+            Dim a1 As Integer = Visit(1, 10, Module1.drsrno), b1 As Integer = Visit(2, 8, Module1.drsrno)
+            Dim a2 As Integer = Visit(1, 5, Module1.drsrno), b2 As Integer = Visit(2, 3, Module1.drsrno)
+            Search(f, "Anil") : Search(f, "Anil")
+            ' The buttons step from patient to patient, each shown at its latest visit; at either end they stay.
+            f.btn_first.PerformClick() : f.btn_previous.PerformClick()
+            Assert.Equal({"Anil", a2.ToString(), "5"}, {f.txt_name.Text, f.txt_srno.Text, f.txt_fees.Text})
+            f.btn_Last.PerformClick() : f.btn_next1.PerformClick()
+            Assert.Equal({"Bala", b2.ToString(), "3"}, {f.txt_name.Text, f.txt_srno.Text, f.txt_fees.Text})
+            ' The exam-date list browses one patient's visits: today's entry first, then the newest.
+            f.btn_first.PerformClick()
+            Assert.Equal({Module1.global_date, Module1.dat1.AddDays(-5).ToString("dd/MM/yyyy") & "             " & a2, Module1.dat1.AddDays(-10).ToString("dd/MM/yyyy") & "             " & a1}, f.cmb_exam_date.Items.Cast(Of String).ToArray())
+            f.cmb_exam_date.SelectedIndex = 2
+            Assert.Equal({a1.ToString(), "10"}, {f.txt_srno.Text, f.txt_fees.Text})
+            ' A visit saved today takes the place of today's entry and stays shown.
+            f.cmb_exam_date.SelectedIndex = 0
+            Type(f.txt_symptoms, "cough")
+            f.btn_save_reg.PerformClick()
+            Dim today As Object = TestApp.Scalar("select max(dsrno) from Registration_d")
+            Assert.Equal({today.ToString(), "cough"}, {f.txt_srno.Text, f.txt_symptoms.Text})
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AppointmentTypeFollowsTheReviewDays()
+        Try
+            Dim f As frm_new = OpenTab()
+            Registered(1, "Anil") : Registered(2, "Bala") : Registered(3, "Chitra") : Registered(4, "Dev")
+            Visit(1, 11, Module1.drsrno) : Visit(2, 3, Module1.drsrno) : Visit(3, 3, 99) : Visit(4, 10, Module1.drsrno)
+            f.TabControl1.SelectedIndex = 0
+            f.btn_todays_new_appmt.PerformClick()
+            Dim seen As New List(Of String)
+            For Each name In {"Anil", "Bala", "Chitra", "Dev"}
+                f.txt_ptname.Text = name
+                f.btn_search_regno.PerformClick()
+                seen.Add(f.cmb_pttype.Text & ":" & f.txt_appmt_regno.Text)
+            Next
+            ' More than rec_days (10) since this doctor's last visit: Old-New; up to it: Old-Review;
+            ' seen only by another doctor: New, which takes no registration number.
+            Assert.Equal({"Old-New:1", "Old-Review:2", "New:", "Old-Review:4"}, seen.ToArray())
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrescriptionLineLooksUpTheMedicine()
+        Try
+            Dim f As frm_new = OpenTab()
+            Patient(f, "Anil", "Male")
+            ' Typed into the grid's new row as a user does: the edit ends, then the lookup fills the line.
+            For Each typed In {"PARA", "NEW SYRUP"}
+                f.dgv_medicine.CurrentCell = f.dgv_medicine.Rows(f.dgv_medicine.NewRowIndex).Cells(1)
+                f.dgv_medicine.BeginEdit(True)
+                f.dgv_medicine.EditingControl.Text = typed
+                f.dgv_medicine.EndEdit()
+                TestApp.Pump()
+            Next
+            Dim r = f.dgv_medicine.Rows(0)
+            ' Type 1 TAB, qty 3 ONE, dose 2 1-0-1, precaution 4 AFTER FOOD, medicine 1, days 5.
+            Assert.Equal("1|PARACETAMOL|3|2|4|1|5", String.Join("|", {0, 1, 2, 4, 5, 6, 8}.Select(Function(c) CStr(r.Cells(c).Value))))
+            Assert.True(r.Cells(0).ReadOnly)
+            ' No match keeps what was typed; the save adds it to the medicine master.
+            Assert.Equal("NEW SYRUP", f.dgv_medicine.Rows(1).Cells(1).Value)
+            f.btn_save_reg.PerformClick()
+            Assert.Equal("NEW SYRUP|PARACETAMOL", TestApp.Scalar("select group_concat(medicine_name,'|') from (select medicine_name from Registration_medicine join Medicine_m on pm_medicine=medicine_srno order by medicine_name)"))
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LastPrescriptionIsCopiedIntoTodaysVisit()
+        Try
+            Dim f As frm_new = OpenTab()
+            Registered(1, "Anil")
+            TestApp.RunSql(Module1.tdbpath, "insert into Medicine_m(medicine_name,medicine_type,medicine_days) values('CETIRIZINE',1,3)")
+            Dim old As Integer = Visit(1, 4, Module1.drsrno)
+            Prescribed(old, 1) : Prescribed(old, 2)
+            ' After NEW the search brings the patient for today's visit; LAST PRESCRIPTION shows the latest one.
+            Search(f, "Anil")
+            f.Button2.PerformClick()
+            Assert.True(f.gp_repeat.Visible)
+            Assert.Equal(Module1.dat1.AddDays(-4).ToString("dd/MM/yyyy"), f.txt_rep_date.Text)
+            Assert.Equal(2, f.dgv_repeat.Rows.Cast(Of DataGridViewRow).Count(Function(x) CStr(x.Cells(1).Value) <> ""))
+            f.btn_ok_rpt.PerformClick()
+            Type(f.txt_symptoms, "cough")
+            f.btn_save_reg.PerformClick()
+            Assert.Equal("CETIRIZINE:3|PARACETAMOL:5", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||cast(pm_days as int) n from Registration_medicine join Medicine_m on pm_medicine=medicine_srno where pm_checkby<>" & old & " order by 1)"))
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BrowseCopiesTheFileIntoUploads()
+        Dim src As String = IO.Path.Combine(IO.Path.GetTempPath(), "scan-" & Guid.NewGuid().ToString("N").Substring(0, 6) & ".txt")
+        Try
+            IO.File.WriteAllText(src, "x-ray")
+            Dim f As frm_new = OpenTab()
+            ' The file dialog: the path typed into its File name box (after Files of type), then Open.
+            TestApp.OnModal = Function(d As Form)
+                                  Dim all = d.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(c.Controls.Cast(Of Control)))
+                                  all.Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = src
+                                  all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                  Return True
+                              End Function
+            Patient(f, "Anil", "Male")
+            f.rb_attach.Checked = True
+            f.btn_browse.PerformClick()
+            Assert.Equal(IO.Path.GetFileName(src), f.dgv_attachment.Rows(0).Cells(0).Value)
+            f.btn_okattach.PerformClick()
+            Dim saved As String = CStr(TestApp.Scalar("select path from Attachment where title='" & IO.Path.GetFileName(src) & "'"))
+            Assert.StartsWith(TestApp.StartupDir & "\Uploads\scan-", saved)
+            Assert.Equal("x-ray", IO.File.ReadAllText(saved))
         Finally
             TestApp.CloseAll()
         End Try
