@@ -221,6 +221,7 @@ Module Module1
             pact = Trim(ds.Tables(0).Rows(0).Item("prj_activate") & "")
             soft_instdate = Trim(ds.Tables(0).Rows(0).Item("prj_instdate") & "")
             tdbpath = Trim(ds.Tables(0).Rows(0).Item("db_host") & "")
+            If Trim(ds.Tables(0).Rows(0).Item("db_flag") & "") <> "" Then Flag_Data = Trim(ds.Tables(0).Rows(0).Item("db_flag") & "")
             ' An empty db_host falls back to the database in the data folder under the startup
             ' path.
             If RTrim(LTrim(tdbpath)) = "" Then

@@ -47,6 +47,24 @@ Public Class frm_SetUp
             txtpin.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("add3") & "")
             txt_fname.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("font_name") & "")
             txt_fsize.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("font_size") & "")
+            txtdname.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("doctor_name") & "")
+            txtregno.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("dr_regno") & "")
+            txtphno.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("phno") & "")
+            txtmobno.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("mobno") & "")
+            txtfees.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("fees") & "")
+            txtdays.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("days") & "")
+            txtqualification.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("qualification") & "")
+            txt_shift1_from.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift1_from") & ""))
+            txt_shift1_to.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift1_to") & ""))
+            txt_shift2_from.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift2_from") & ""))
+            txt_shift2_to.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift2_to") & ""))
+            txt_shift3_from.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift3_from") & ""))
+            txt_shift3_to.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift3_to") & ""))
+            txt_shift4_from.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift4_from") & ""))
+            txt_shift4_to.Text = select_time(Trim(Ser_rs.Tables(0).Rows(0).Item("shift4_to") & ""))
+            txt_sms_uid.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("sms_uname") & "")
+            txt_sms_upwd.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("sms_upwd") & "")
+            txt_sms_sendid.Text = Trim(Ser_rs.Tables(0).Rows(0).Item("sms_id") & "")
 
             font_name = Trim(Ser_rs.Tables(0).Rows(0).Item("font_name") & "")
             ' Val turns a blank or non-numeric size into 0, which the default at the end of this
@@ -59,7 +77,7 @@ Public Class frm_SetUp
             If Ser_rs.Tables(0).Rows(0).Item("bday_sms").ToString = "T" Then
                 chk_Birthday.Checked = True
                 ' Only "M" selects Manual; any other stored value selects Auto.
-                If Ser_rs.Tables(0).Rows(0).Item("bd_auto") = "M" Then
+                If Ser_rs.Tables(0).Rows(0).Item("bd_auto").ToString = "M" Then
                     rb_bday_man.Checked = True
                 Else : rb_bd_auto.Checked = True
                 End If
@@ -77,7 +95,7 @@ Public Class frm_SetUp
             ' Same rules as the birthday flags: "T" turns the reminder on and "M" selects Manual.
             If Ser_rs.Tables(0).Rows(0).Item("appmt_sms").ToString = "T" Then
                 chk_appmt.Checked = True
-                If Ser_rs.Tables(0).Rows(0).Item("appmt_auto") = "M" Then
+                If Ser_rs.Tables(0).Rows(0).Item("appmt_auto").ToString = "M" Then
                     rb_appmt_man.Checked = True
                 Else : rb_appmt_auto.Checked = True
                 End If
@@ -92,7 +110,7 @@ Public Class frm_SetUp
             ' Same rules as the birthday flags: "T" turns the reminder on and "M" selects Manual.
             If Ser_rs.Tables(0).Rows(0).Item("follow_sms").ToString = "T" Then
                 chk_followup.Checked = True
-                If Ser_rs.Tables(0).Rows(0).Item("follow_auto") = "M" Then
+                If Ser_rs.Tables(0).Rows(0).Item("follow_auto").ToString = "M" Then
                     rb_follow_man.Checked = True
                 Else : rb_follow_auto.Checked = True
                 End If
@@ -166,7 +184,7 @@ Public Class frm_SetUp
         Else
             ' The update has no WHERE clause, so it rewrites every row in setup. The form relies
             ' on setup holding a single settings row.
-            sqry = "update setup set company_name='" & Sql_Text(Trim(txtcname.Text)) & "',doctor_name='" & Sql_Text(Trim(txtdname.Text)) & "',add1='" & Sql_Text(Trim(txtcadd1.Text)) & "',add2='" & Sql_Text(Trim(txtcadd2.Text)) & "',add3='" & Sql_Text(UCase(Trim(txtpin.Text))) & "',dr_regno='" & Sql_Text(Trim(txtregno.Text)) & "',phno='" & Sql_Text(UCase(Trim(txtphno.Text))) & "',mobno='" & Sql_Text(Trim(txtmobno.Text)) & "',fees='" & Val(Trim(txtfees.Text)) & "',days='" & Val(Trim(txtdays.Text)) & "',qualification='" & Sql_Text(UCase(Trim(txtqualification.Text))) & "',font_name='" & Sql_Text(Trim(txt_fname.Text)) & "',font_size='" & Val(txt_fsize.Text) & "',shift1_from='" & Insert_time(txt_shift1_from.Text) & "',shift2_from='" & Insert_time(txt_shift2_from.Text) & "',shift3_from='" & Insert_time(txt_shift3_from.Text) & "',shift4_from='" & Insert_time(txt_shift4_from.Text) & "',shift1_to='" & Insert_time(txt_shift1_to.Text) & "',shift2_to='" & Insert_time(txt_shift2_to.Text) & "',shift3_to='" & Insert_time(txt_shift3_to.Text) & "',shift4_to='" & Insert_time(txt_shift4_to.Text) & "',sms_uname='" & Sql_Text(Trim(txt_sms_uid.Text)) & "',sms_upwd='" & Sql_Text(Trim(txt_sms_upwd.Text)) & "',sms_uid='" & Sql_Text(Trim(txt_sms_sendid.Text)) & "'"
+            sqry = "update setup set company_name='" & Sql_Text(Trim(txtcname.Text)) & "',doctor_name='" & Sql_Text(Trim(txtdname.Text)) & "',add1='" & Sql_Text(Trim(txtcadd1.Text)) & "',add2='" & Sql_Text(Trim(txtcadd2.Text)) & "',add3='" & Sql_Text(UCase(Trim(txtpin.Text))) & "',dr_regno='" & Sql_Text(Trim(txtregno.Text)) & "',phno='" & Sql_Text(UCase(Trim(txtphno.Text))) & "',mobno='" & Sql_Text(Trim(txtmobno.Text)) & "',fees='" & Val(Trim(txtfees.Text)) & "',days='" & Val(Trim(txtdays.Text)) & "',qualification='" & Sql_Text(UCase(Trim(txtqualification.Text))) & "',font_name='" & Sql_Text(Trim(txt_fname.Text)) & "',font_size='" & Val(txt_fsize.Text) & "',shift1_from='" & Insert_time(txt_shift1_from.Text) & "',shift2_from='" & Insert_time(txt_shift2_from.Text) & "',shift3_from='" & Insert_time(txt_shift3_from.Text) & "',shift4_from='" & Insert_time(txt_shift4_from.Text) & "',shift1_to='" & Insert_time(txt_shift1_to.Text) & "',shift2_to='" & Insert_time(txt_shift2_to.Text) & "',shift3_to='" & Insert_time(txt_shift3_to.Text) & "',shift4_to='" & Insert_time(txt_shift4_to.Text) & "',sms_uname='" & Sql_Text(Trim(txt_sms_uid.Text)) & "',sms_upwd='" & Sql_Text(Trim(txt_sms_upwd.Text)) & "',sms_id='" & Sql_Text(Trim(txt_sms_sendid.Text)) & "'"
 
         End If
         IUD(sqry)
@@ -438,13 +456,13 @@ Public Class frm_SetUp
                 e.Cancel = True : Exit Sub
             End If
         End If
-        ' The check runs only once the second shift to-time holds five characters. It compares the
+        ' The check runs only once the first shift to-time holds five characters. It compares the
         ' strings Insert_time returns, not numbers.
-        If Len(txt_shift2_to.Text) = 5 Then
+        If Len(txt_shift1_to.Text) = 5 Then
             Dim from12 As String
             from12 = ""
             from12 = Insert_time(txt_shift2_from.Text)
-            If from12 <= Insert_time(txt_shift2_to.Text) Then
+            If from12 <= Insert_time(txt_shift1_to.Text) Then
                 MessageBox.Show("after noon from time must be greater than morning to time")
                 txt_shift2_from.Text = ""
                 txt_shift2_from.Focus() : Exit Sub
