@@ -22,13 +22,20 @@ Public Class UserTests
     ' login screen shown as the program starts it; onSetup answers the dialog.
     Private Shared Function Start(ByVal row As String, ByVal onSetup As Action(Of Form)) As frm_login
         Dim store As String = Path.Combine(TestApp.StartupDir, "interpara.dll")
-        File.Delete(store)
-        TestApp.RunSql(store, File.ReadAllText(Path.Combine(TestApp.RepoRoot, "001_CDMS/src/data/setup.sql")) & ";" & row)
+        If row IsNot Nothing Then
+            File.Delete(store)
+            TestApp.RunSql(store, File.ReadAllText(Path.Combine(TestApp.RepoRoot, "001_CDMS/src/data/setup.sql")) & ";" & row)
+        End If
         Module1.frm_SetupInstall = New interops.frm_SetupInstall
         Module1.Flag_Data = "ACC"
         TestApp.OnModal = Function(f As Form)
                               If TypeOf f IsNot interops.frm_SetupInstall Then Return False
-                              onSetup(f)
+                              Try
+                                  onSetup(f)
+                              Catch ex As Exception
+                                  TestApp.Messages.Add(ex.ToString())
+                                  f.Close()
+                              End Try
                               Return True
                           End Function
         Forms.frm_login.Show()
@@ -275,7 +282,8 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L9: the DSN choice opens the DSN, is saved, and after a restart the login reads through ODBC.
+    ' L9: the DSN choice opens the DSN, is saved, and after a restart the login screen reads its
+    ' user through ODBC (the wrong password, then the right one filling Work As).
     <Fact>
     Public Sub DsnChoiceIsUsedAfterRestart()
         Try
@@ -300,10 +308,16 @@ Public Class UserTests
             Assert.Equal("ACCODBC|cdms_dsn", StoreValue("db_flag||'|'||db_host"))
             Finish()
             TestApp.Watch()
-            Dim frm As frm_login = Start("select 1", Sub(f) C(f, "btn_ny").PerformClick())
+            Dim frm As frm_login = Start(Nothing, Sub(f) C(f, "btn_ny").PerformClick())
             Assert.Equal("ACCODBC", Module1.Flag_Data)
-            LoginTests.LogIn(frm, "asha", "pw1", "Doctor")
-            Assert.Equal("Dr asha", Module1.drname)
+            LoginTests.LogIn(frm, "asha", "wrong", "Doctor")
+            Assert.Contains("Invalid Login", TestApp.Messages)
+            frm.cmb_work_as.Text = ""
+            frm.txt_uname.Focus() : frm.txt_uname.Text = "asha"
+            frm.txt_pwd.Focus() : frm.txt_pwd.Text = "pw1"
+            frm.cmb_work_as.Focus()
+            Assert.Equal("Doctor", frm.cmb_work_as.Text)
+            Assert.True(frm.btn_help.Enabled)
             Assert.Equal(ConnectionState.Open, Module1.odbccon.State)
         Finally
             Finish()
