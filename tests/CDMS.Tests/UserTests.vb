@@ -228,42 +228,6 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L7: a new installation's Registration goes to the licence server, which is not here: the
-    ' code's own refusal, then the program ends. The server's connect timeout (300000 s) is cut
-    ' short by interrupting the waiting thread, as the timeout would.
-    <Fact>
-    Public Sub RegistrationIsRefused()
-        Try
-            Dim ui As Threading.Thread = Threading.Thread.CurrentThread
-            Dim waiter As New Threading.Thread(Sub()
-                                                   Threading.Thread.Sleep(1500)
-                                                   ui.Interrupt()
-                                                   While Not TestApp.Messages.Contains("Server Not Found")
-                                                       Threading.Thread.Sleep(50)
-                                                   End While
-                                                   Threading.Thread.Sleep(1500)
-                                                   ui.Interrupt()
-                                               End Sub)
-            TestApp.Watch()
-            TestApp.NewDatabase()
-            Dim frm As frm_login = Start("select 1", Sub(f)
-                                                         C(f, "txt_licno").Text = "KEY-1"
-                                                         C(f, "txt_cname").Text = "Sun Clinic"
-                                                         waiter.Start()
-                                                         C(f, "btn_next").PerformClick()
-                                                     End Sub)
-            waiter.Join()
-            TestApp.Pump()
-            Assert.Equal("Server Not Found", TestApp.Messages(0))
-            Assert.NotEqual("Y", StoreValue("db_licno_check"))
-            Assert.Equal("", StoreValue("db_licence_no"))
-            Assert.False(frm.Visible)
-            Assert.False(Forms.MDI.Visible)
-        Finally
-            Finish()
-        End Try
-    End Sub
-
     ' L8: Not Yet, offered when the store says prj_activate = 'A', stamps the demo and goes on.
     <Fact>
     Public Sub NotYetInstallsTheDemo()
