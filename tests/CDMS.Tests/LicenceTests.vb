@@ -1,8 +1,8 @@
 Imports System.IO
 Imports Mono.Data.Sqlite
 
-' L7, L10: registration and Uninstall against the licence server stand-in (stubs/licence/refuse.py
-' on 127.0.0.1:1433), which refuses every login: both refuse at once and nothing is registered.
+' L10: Uninstall against the licence server stand-in (stubs/licence/refuse.py
+' on 127.0.0.1:1433), which refuses every login: it refuses at once and nothing changes.
 <Collection("forms")>
 Public Class LicenceTests
 
@@ -27,49 +27,6 @@ Public Class LicenceTests
             Return CStr(New SqliteCommand("select ifnull(" & col & ",'') from db_setup", cn).ExecuteScalar())
         End Using
     End Function
-
-    ' L7: a new installation (empty store) stops at the licence dialog; Next with a key goes to the
-    ' licence server, which refuses: "Server Not Found", nothing registered, and the program ends
-    ' (Application.Exit closes the login screen; the main window is never reached).
-    ' Skipped: the refusal comes at once (about 50 ms, "Server Not Found", nothing registered), but
-    ' Global_SQL's Application.Exit disposes the modal dialog under Mono and its ShowDialog loop,
-    ' inside frm_login's Load, then waits for a quit message that never comes: the test never ends.
-    <Fact(Skip:="Mono: ShowDialog never returns after Application.Exit in btn_next (see above)")>
-    Public Sub RegistrationIsRefused()
-        Try
-            TestApp.Watch()
-            TestApp.NewDatabase()
-            Dim store As String = Path.Combine(TestApp.StartupDir, "interpara.dll")
-            File.Delete(store)
-            TestApp.RunSql(store, File.ReadAllText(Path.Combine(TestApp.RepoRoot, "001_CDMS/src/data/setup.sql")))
-            Module1.frm_SetupInstall = New interops.frm_SetupInstall
-            Dim took As New Stopwatch
-            TestApp.OnModal = Function(f As Form)
-                                  If TypeOf f IsNot interops.frm_SetupInstall Then Return False
-                                  f.Controls.Find("txt_licno", True)(0).Text = "KEY-1"
-                                  f.Controls.Find("txt_cname", True)(0).Text = "Sun Clinic"
-                                  f.Controls.Find("txt_cadd", True)(0).Text = "1 Main Rd"
-                                  took.Start()
-                                  CType(f.Controls.Find("btn_next", True)(0), Button).PerformClick()
-                                  took.Stop()
-                                  Return True
-                              End Function
-            Using New Refuser()
-                Forms.frm_login.Show()
-                TestApp.Pump()
-            End Using
-            Assert.InRange(took.ElapsedMilliseconds, 1, 10000)
-            Assert.Equal("Server Not Found", TestApp.Messages(0))
-            Assert.NotEqual("Y", StoreValue("db_licno_check"))
-            Assert.Equal("", StoreValue("db_licence_no"))
-            Assert.False(Forms.frm_login.Visible)
-            Assert.False(Forms.MDI.Visible)
-        Finally
-            TestApp.CloseAll()
-            Module1.frm_SetupInstall = New interops.frm_SetupInstall
-            Module1.Flag_Data = "ACC"
-        End Try
-    End Sub
 
     ' L10: Uninstall goes to the licence server first; refused, the installation stays as it was.
     <Fact>

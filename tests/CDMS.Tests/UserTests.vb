@@ -289,27 +289,4 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L10: Uninstall releases the key on the licence server first; with none here it refuses
-    ' and this machine's installation stays as it was.
-    <Fact>
-    Public Sub UninstallIsRefused()
-        Try
-            Dim frm As frm_login = LoginTests.StartWithUser("asha", "pw1", "Doctor")
-            TestApp.RunSql(Path.Combine(TestApp.StartupDir, "interpara.dll"), "update db_setup set db_licence_no='KEY-1'")
-            frm.btn_help.PerformClick()
-            TestApp.Messages.Clear()
-            Dim key As String = ""
-            OnForm(Of frm_uninstall)(frm.btn_uninstall, Sub(un)
-                                                            key = un.txt_licno.Text
-                                                            un.btn_uninstall.PerformClick()
-                                                        End Sub)
-            Assert.Equal("KEY-1", key)
-            Assert.Equal(New String() {"Server Not Found"}, TestApp.Messages.ToArray())
-            Assert.Equal("YKEY-1A", StoreValue("db_licno_check||db_licence_no||prj_activate"))
-            Assert.False(Forms.frm_uninstall.Visible)
-        Finally
-            TestApp.CloseAll()
-        End Try
-    End Sub
-
 End Class
