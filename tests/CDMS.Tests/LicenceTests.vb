@@ -28,6 +28,35 @@ Public Class LicenceTests
         End Using
     End Function
 
+    ' L7: on an empty store the licence dialog asks for a key; the licence server refuses it:
+    ' "Server Not Found", nothing registered, and the program is told to end.
+    <Fact>
+    Public Sub RegistrationIsRefused()
+        Try
+            TestApp.Watch()
+            TestApp.NewDatabase()
+            Dim store As String = Path.Combine(TestApp.StartupDir, "interpara.dll")
+            File.Delete(store)
+            TestApp.RunSql(store, File.ReadAllText(Path.Combine(TestApp.RepoRoot, "001_CDMS/src/data/setup.sql")))
+            Dim dlg As New interops.frm_SetupInstall
+            dlg.Show()
+            TestApp.Pump()
+            dlg.Controls.Find("txt_licno", True)(0).Text = "KEY-1"
+            dlg.Controls.Find("txt_cname", True)(0).Text = "Sun Clinic"
+            dlg.Controls.Find("txt_cadd", True)(0).Text = "1 Main Rd"
+            Using New Refuser()
+                CType(dlg.Controls.Find("btn_next", True)(0), Button).PerformClick()
+            End Using
+            TestApp.Pump()
+            Assert.Equal("Server Not Found", TestApp.Messages(0))
+            Assert.NotEqual("Y", StoreValue("db_licno_check"))
+            Assert.Equal("", StoreValue("db_licence_no"))
+            Assert.False(dlg.Visible)
+        Finally
+            TestApp.CloseAll()
+        End Try
+    End Sub
+
     ' L10: Uninstall goes to the licence server first; refused, the installation stays as it was.
     <Fact>
     Public Sub UninstallIsRefused()
