@@ -78,10 +78,6 @@ Namespace ADODB
             End Get
         End Property
 
-        Public Sub MoveNext()
-            mPos += 1
-        End Sub
-
         Public ReadOnly Property Fields() As Fields
             Get
                 Return New Fields(mTable.Rows(mPos))

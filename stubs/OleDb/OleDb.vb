@@ -269,7 +269,6 @@ Namespace Global.System.Data.OleDb
                 sql = top.Groups(1).Value & sql.Substring(top.Length) & " limit " & top.Groups(3).Value
             End If
             sql = ReplaceCall(sql, "ucase", Function(a) "upper(" & a(0) & ")")
-            sql = ReplaceCall(sql, "lcase", Function(a) "lower(" & a(0) & ")")
             sql = ReplaceCall(sql, "len", Function(a) "length(" & a(0) & ")")
             sql = ReplaceCall(sql, "val", Function(a) "cast(" & a(0) & " as real)")
             sql = ReplaceCall(sql, "left", Function(a) "(substr(" & a(0) & ",1," & a(1) & ") collate nocase)") ' Jet compares text without case

@@ -58,18 +58,3 @@ EXPORT intptr_t capCreateCaptureWindowA(const char *lpszWindowName, unsigned int
     next_handle += 0x10;
     return (intptr_t)next_handle;
 }
-
-/* The same entry under the name without the ANSI suffix, for a declaration without Alias. */
-EXPORT intptr_t capCreateCaptureWindow(const char *lpszWindowName, unsigned int dwStyle,
-                                       int x, int y, int nWidth, int nHeight,
-                                       intptr_t hWndParent, int nID)
-{
-    return capCreateCaptureWindowA(lpszWindowName, dwStyle, x, y, nWidth, nHeight,
-                                   hWndParent, nID);
-}
-
-EXPORT int capGetDriverDescription(unsigned short wDriverIndex, char *lpszName, int cbName,
-                                   char *lpszVer, int cbVer)
-{
-    return capGetDriverDescriptionA(wDriverIndex, lpszName, cbName, lpszVer, cbVer);
-}

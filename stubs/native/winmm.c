@@ -4,13 +4,12 @@
  * Built by gcc into libwinmm.so and mapped by a <dllmap> entry in CDMS's App.config
  * (winmm.dll -> libwinmm.so).
  *
- * The "waveaudio" device records silence:
+ * The "waveaudio" device records silence. The commands CDMS sends (frm_new's voice note):
  *   open new type waveaudio alias NAME   opens a recording device under an alias
- *   record NAME / stop NAME / pause NAME / resume NAME / play NAME / set NAME ... / seek NAME ...
+ *   record NAME                          starts recording
  *   save NAME PATH                       writes a short silent WAV at PATH (backslashes read
  *                                        as '/'; the path may be quoted)
- *   status NAME mode                     "not ready", "recording", "stopped" or "playing"
- *   close NAME | close all
+ *   close NAME
  * They return 0. An alias that is not open gives MCIERR_INVALID_DEVICE_NAME, opening an alias
  * twice MCIERR_DUPLICATE_ALIAS, a file that can't be written MCIERR_FILE_NOT_SAVED, and any
  * other command MCIERR_UNRECOGNIZED_COMMAND, as winmm does.
@@ -38,13 +37,10 @@
 #define WAV_RATE    11025
 #define WAV_SECONDS 1
 
-enum mode { MODE_STOPPED, MODE_RECORDING, MODE_PLAYING, MODE_PAUSED };
-
 #define MAX_DEVICES 16
 static struct device {
     int open;
     char alias[64];
-    enum mode mode;
 } devices[MAX_DEVICES];
 
 static void put16(unsigned char *p, unsigned v) { p[0] = v & 0xFF; p[1] = (v >> 8) & 0xFF; }
@@ -86,31 +82,19 @@ static struct device *find(const char *alias)
     return NULL;
 }
 
-/* The rest of a "save" command: a quoted path, or everything up to a trailing wait/notify flag
- * (an unquoted path keeps its spaces). Backslashes read as '/'. */
+/* The rest of a "save" command: a quoted path, or the rest of the line (an unquoted path keeps
+ * its spaces). Backslashes read as '/'. */
 static void save_path(const char *rest, char *out, size_t size)
 {
-    size_t n = 0, len;
-    char word[16];
+    size_t n;
     while (*rest && isspace((unsigned char)*rest))
         rest++;
-    if (*rest == '"') {
+    if (*rest == '"')
         next_word(rest, out, size);
-    } else {
+    else
         snprintf(out, size, "%s", rest);
-        for (;;) {
-            len = strlen(out);
-            while (len > 0 && isspace((unsigned char)out[len - 1]))
-                out[--len] = '\0';
-            {
-                char *sp = strrchr(out, ' ');
-                if (sp == NULL) break;
-                snprintf(word, sizeof word, "%s", sp + 1);
-                if (strcasecmp(word, "wait") != 0 && strcasecmp(word, "notify") != 0) break;
-                *sp = '\0';
-            }
-        }
-    }
+    for (n = strlen(out); n > 0 && isspace((unsigned char)out[n - 1]); n--)
+        out[n - 1] = '\0';
     for (n = 0; out[n]; n++)
         if (out[n] == '\\')
             out[n] = '/';
@@ -145,34 +129,26 @@ static int write_silent_wav(const char *path)
     return fclose(f) == 0;
 }
 
-static void reply(char *ret, unsigned int size, const char *text)
-{
-    if (ret != NULL && size > 0)
-        snprintf(ret, size, "%s", text);
-}
-
 /* MCIERROR mciSendStringA(LPCSTR lpstrCommand, LPSTR lpstrReturnString, UINT uReturnLength,
  *                         HWND hwndCallback)
  * CDMS declares the two strings as String, the length and the window as Integer. */
 EXPORT unsigned int mciSendStringA(const char *lpstrCommand, char *lpstrReturnString,
                                    unsigned int uReturnLength, intptr_t hwndCallback)
 {
-    char cmd[32], name[256], word[256];
+    char cmd[32], name[256], word[256], path[4096];
     const char *rest;
     struct device *d;
     int i;
-    (void)hwndCallback;
+    (void)lpstrReturnString; (void)uReturnLength; (void)hwndCallback;
 
-    reply(lpstrReturnString, uReturnLength, "");
     if (lpstrCommand == NULL)
         return MCIERR_UNRECOGNIZED_COMMAND;
     rest = next_word(lpstrCommand, cmd, sizeof cmd);
     rest = next_word(rest, name, sizeof name);
 
     if (strcasecmp(cmd, "open") == 0) {
-        /* open new type waveaudio alias NAME, or open FILE [type waveaudio] [alias NAME] */
-        char alias[sizeof devices[0].alias];
-        snprintf(alias, sizeof alias, "%.*s", (int)sizeof alias - 1, name);
+        /* open new type waveaudio alias NAME */
+        char alias[sizeof devices[0].alias] = "";
         for (rest = next_word(rest, word, sizeof word); word[0];
              rest = next_word(rest, word, sizeof word)) {
             if (strcasecmp(word, "alias") == 0) {
@@ -188,72 +164,26 @@ EXPORT unsigned int mciSendStringA(const char *lpstrCommand, char *lpstrReturnSt
             if (!devices[i].open) {
                 devices[i].open = 1;
                 snprintf(devices[i].alias, sizeof devices[i].alias, "%s", alias);
-                devices[i].mode = MODE_STOPPED;
-                reply(lpstrReturnString, uReturnLength, "1");
                 return 0;
             }
         }
         return MCIERR_BASE + 8;      /* MCIERR_OUT_OF_MEMORY */
     }
 
-    if (strcasecmp(cmd, "close") == 0) {
-        if (strcasecmp(name, "all") == 0) {
-            memset(devices, 0, sizeof devices);
-            return 0;
-        }
-        d = find(name);
-        if (d == NULL)
-            return MCIERR_INVALID_DEVICE_NAME;
+    if (strcasecmp(cmd, "record") != 0 && strcasecmp(cmd, "save") != 0 &&
+        strcasecmp(cmd, "close") != 0)
+        return MCIERR_UNRECOGNIZED_COMMAND;
+    d = find(name);
+    if (d == NULL)
+        return MCIERR_INVALID_DEVICE_NAME;
+    if (strcasecmp(cmd, "save") == 0) {
+        save_path(rest, path, sizeof path);
+        if (path[0] == '\0')
+            return MCIERR_MISSING_PARAMETER;
+        if (!write_silent_wav(path))
+            return MCIERR_FILE_NOT_SAVED;
+    } else if (strcasecmp(cmd, "close") == 0) {
         memset(d, 0, sizeof *d);
-        return 0;
     }
-
-    if (strcasecmp(cmd, "play") == 0) {
-        d = find(name);
-        if (d != NULL)
-            d->mode = MODE_PLAYING;  /* a file name instead of an alias plays nothing */
-        return 0;
-    }
-
-    if (strcasecmp(cmd, "record") == 0 || strcasecmp(cmd, "stop") == 0 ||
-        strcasecmp(cmd, "pause") == 0 || strcasecmp(cmd, "resume") == 0 ||
-        strcasecmp(cmd, "set") == 0 || strcasecmp(cmd, "seek") == 0 ||
-        strcasecmp(cmd, "status") == 0 || strcasecmp(cmd, "save") == 0) {
-        d = find(name);
-        if (d == NULL)
-            return MCIERR_INVALID_DEVICE_NAME;
-        if (strcasecmp(cmd, "record") == 0)
-            d->mode = MODE_RECORDING;
-        else if (strcasecmp(cmd, "stop") == 0 || strcasecmp(cmd, "seek") == 0)
-            d->mode = MODE_STOPPED;
-        else if (strcasecmp(cmd, "pause") == 0)
-            d->mode = MODE_PAUSED;
-        else if (strcasecmp(cmd, "resume") == 0)
-            d->mode = MODE_RECORDING;
-        else if (strcasecmp(cmd, "status") == 0) {
-            static const char *names[] = { "stopped", "recording", "playing", "paused" };
-            next_word(rest, word, sizeof word);
-            if (strcasecmp(word, "mode") == 0)
-                reply(lpstrReturnString, uReturnLength, names[d->mode]);
-            else
-                reply(lpstrReturnString, uReturnLength, "0");
-        } else if (strcasecmp(cmd, "save") == 0) {
-            char path[4096];
-            save_path(rest, path, sizeof path);
-            if (path[0] == '\0')
-                return MCIERR_MISSING_PARAMETER;
-            if (!write_silent_wav(path))
-                return MCIERR_FILE_NOT_SAVED;
-        }
-        return 0;
-    }
-
-    return MCIERR_UNRECOGNIZED_COMMAND;
-}
-
-/* The same entry under the name without the ANSI suffix, for a declaration without Alias. */
-EXPORT unsigned int mciSendString(const char *lpstrCommand, char *lpstrReturnString,
-                                  unsigned int uReturnLength, intptr_t hwndCallback)
-{
-    return mciSendStringA(lpstrCommand, lpstrReturnString, uReturnLength, hwndCallback);
+    return 0;
 }
