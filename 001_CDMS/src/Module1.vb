@@ -219,6 +219,7 @@ Module Module1
         da.Fill(ds)
         If (ds.Tables(0).Rows.Count > 0) Then
             pact = Trim(ds.Tables(0).Rows(0).Item("prj_activate") & "")
+            demo_ver = Trim(ds.Tables(0).Rows(0).Item("prj_type") & "")
             soft_instdate = Trim(ds.Tables(0).Rows(0).Item("prj_instdate") & "")
             tdbpath = Trim(ds.Tables(0).Rows(0).Item("db_host") & "")
             If Trim(ds.Tables(0).Rows(0).Item("db_flag") & "") <> "" Then Flag_Data = Trim(ds.Tables(0).Rows(0).Item("db_flag") & "")
@@ -233,7 +234,7 @@ Module Module1
         ds = Nothing
         conn.Close()
 
-        ' The expiry date is worked out only when demo_ver is already "D" before this runs.
+        ' A demo installation (prj_type D) gets its expiry date.
         If demo_ver = "D" Then
             exp_date_calculate()
         End If

@@ -222,6 +222,7 @@ Public Class frm_login
                 Dispose_Connection()
 
                 Application.Exit()
+                Exit Sub
             End If
 
             var_day = DateDiff("d", dat1, exp_date)
@@ -253,6 +254,7 @@ Public Class frm_login
                 MessageBox.Show("Your demo version is expired,Please contact to Bluefield Softworks for Purchasing the product")
                 Dispose_Connection()
                 Application.Exit()
+                Exit Sub
             Else
 
             End If

@@ -104,6 +104,7 @@ Public Class frm_SetupInstall
             End If
             ' A licence already confirmed on this machine closes the form without asking anything.
             If ds.Tables(0).Rows(0)("db_licno_check") & "" = "Y" Then
+                status = "Y"
                 Me.Close()
             Else
                 btn_next.Enabled = True
@@ -390,10 +391,16 @@ Public Class frm_SetupInstall
         cmd_lic.Parameters.AddWithValue("?", dbtype)
         cmd_lic.ExecuteNonQuery()
         MessageBox.Show("Installation Complete Please Restart Application")
+        status = "Y"
         Me.Close()
     End Sub
     Private Sub btn_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cancel.Click
         Application.Exit()
+    End Sub
+    ' Closed by the user (the close box) without a registration, its database choice or Not Yet:
+    ' ends the program as Cancel does.
+    Private Sub frm_SetupInstall_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason = CloseReason.UserClosing And status = "" Then Application.Exit()
     End Sub
 
     ''' <summary>
@@ -592,6 +599,7 @@ Public Class frm_SetupInstall
             cmd_lic.ExecuteNonQuery()
             MessageBox.Show("Installation of Demoverson Complete")
         End If
+        status = "D"
         Me.Close()
     End Sub
 

@@ -229,6 +229,8 @@ Public Class UserTests
     End Sub
 
     ' L8: Not Yet, offered when the store says prj_activate = 'A', stamps the demo and goes on.
+    ' Installed 40 days ago (store and database), the demo has expired: LOGIN is refused and the
+    ' program ends.
     <Fact>
     Public Sub NotYetInstallsTheDemo()
         Try
@@ -241,6 +243,33 @@ Public Class UserTests
             TestApp.AddUser("asha", "pw1", "Doctor")
             LoginTests.LogIn(frm, "asha", "pw1", "Doctor")
             Assert.True(Forms.MDI.Visible)
+            Finish()
+            TestApp.Watch()
+            Dim back As String = Now.AddDays(-40).ToString("yyyyMMdd")
+            TestApp.RunSql(Path.Combine(TestApp.StartupDir, "interpara.dll"), "update db_setup set prj_instdate='" & back & "'")
+            TestApp.RunSql(db, "update setup set install_date='" & back & "'")
+            frm = Start(Nothing, Sub(f) C(f, "btn_ny").PerformClick())
+            LoginTests.LogIn(frm, "asha", "pw1", "Doctor")
+            Assert.Contains("Your demo version is expired,Please contact to Bluefield Softworks for Licenced Version", TestApp.Messages)
+            Assert.True(frm.IsDisposed)
+            Assert.False(Forms.MDI.Visible)
+        Finally
+            Finish()
+        End Try
+    End Sub
+
+    ' L1: the installation dialog closed by its close box, nothing registered, ends the program as
+    ' Cancel does, within the login screen's Load (showing it then fails, as at the start): no
+    ' login screen is left for LOGIN, nor any other window.
+    <Fact>
+    Public Sub ClosingTheInstallationDialogEnds()
+        Try
+            TestApp.Watch()
+            Dim db As String = TestApp.NewDatabase()
+            Dim frm As frm_login = Forms.frm_login
+            Record.Exception(Function() Start("insert into db_setup(db_host) values('" & db & "')", Sub(f) f.Close()))
+            Assert.True(frm.IsDisposed)
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(f) f.Visible)
         Finally
             Finish()
         End Try
