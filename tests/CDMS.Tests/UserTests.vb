@@ -229,8 +229,8 @@ Public Class UserTests
     End Sub
 
     ' L8: Not Yet, offered when the store says prj_activate = 'A', stamps the demo and goes on.
-    ' Installed 40 days ago (store and database), the demo has expired: LOGIN is refused and the
-    ' program ends.
+    ' Installed 40 days ago (the store's stamp and the database's install_date, which LOGIN counts
+    ' from), the demo has expired: LOGIN is refused and the program ends.
     <Fact>
     Public Sub NotYetInstallsTheDemo()
         Try
