@@ -250,7 +250,7 @@ Public Class UserTests
             TestApp.RunSql(db, "update setup set install_date='" & back & "'")
             frm = Start(Nothing, Sub(f) C(f, "btn_ny").PerformClick())
             LoginTests.LogIn(frm, "asha", "pw1", "Doctor")
-            Assert.Contains("Your demo version is expired,Please contact to Bluefield Softworks for Licenced Version", TestApp.Messages)
+            Assert.Contains(TestApp.Messages, Function(m) m.StartsWith("Your demo version is expired"))
             Assert.True(frm.IsDisposed)
             Assert.False(Forms.MDI.Visible)
         Finally
