@@ -94,6 +94,9 @@ Partial Public Class frm_new
                 txt_bal.Text = tpend
                 Lbl_shift.Text = ""
                 txt_drname.Text = ""
+                txt_followup.Text = ""
+                txt_reason.Text = ""
+                txt_recommended.Text = ""
                 txt_symptoms.Text = tmps
                 txt_remark.Text = tmpr
                 txt_diagnosis.Text = tmpd

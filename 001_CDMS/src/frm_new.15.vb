@@ -81,6 +81,9 @@ Partial Public Class frm_new
         Dim i As Integer
         Dim j As Integer
         txt_fees.Text = ""
+        txt_followup.Text = ""
+        txt_reason.Text = ""
+        txt_recommended.Text = ""
         txt_from_blokday.Text = ""
         txt_to_blockday.Text = ""
         txt_regno.Text = ""

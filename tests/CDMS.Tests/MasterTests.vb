@@ -3,12 +3,14 @@ Imports System.Reflection
 ' What a user's hands do on a grid or a key: typing into a cell, a key or a double-click.
 Friend Module UserInput
 
-    ' Types text into a grid cell as a user does: the editor opens, takes the text, and the edit ends.
+    ' Types text into a grid cell as a user does: the editor opens, takes the text (a drop-down, its
+    ' item of that name), and the edit ends.
     Public Sub TypeCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal col As Integer, ByVal text As String)
         grid.Focus()
         grid.CurrentCell = grid.Rows(row).Cells(col)
         grid.BeginEdit(True)
-        grid.EditingControl.Text = text
+        Dim list As ComboBox = TryCast(grid.EditingControl, ComboBox)
+        If list Is Nothing Then grid.EditingControl.Text = text Else list.SelectedIndex = list.FindStringExact(text)
         grid.NotifyCurrentCellDirty(True)
         grid.EndEdit()
         TestApp.Pump(2)
@@ -107,7 +109,7 @@ Public Class MasterTests
     Public Sub MedicineMasterFiltersSavesAndGuardsUsedMedicines()
         Try
             ' From the MDI's Master menu: frm_new stays open behind the master.
-            OpenTab(0, "insert into Code_m(code_srno,code_name,code_id) values(11,'TABLET','MT'),(12,'SYRUP','MT')")
+            OpenTab(0, "insert into Code_m(code_srno,code_name,code_id) values(11,'TABLET','MT'),(12,'SYRUP','MT'),(21,'1-0-1','D'),(22,'1-1-1','D')")
             TestApp.Forms.MDI.MedicineMasterToolStripMenuItem.PerformClick()
             TestApp.Pump()
             Assert.False(TestApp.Forms.frm_new.IsDisposed)
@@ -116,15 +118,17 @@ Public Class MasterTests
             Dim g As DataGridView = fm.dgv_codemaster
             TypeCell(g, 0, 1, "paracetamol")
             TypeCell(g, 0, 2, "cipla")
-            g.Rows(0).Cells(0).Value = 11
+            TypeCell(g, 0, 0, "TABLET")
+            TypeCell(g, 0, 4, "1-1-1")
             TypeCell(g, 1, 1, "cough syrup")
-            g.Rows(1).Cells(0).Value = 12
+            TypeCell(g, 1, 0, "SYRUP")
             fm.btn_save.PerformClick()
             Assert.Contains("Saved Successfully", TestApp.Messages)
-            Assert.Equal("CIPLA", TestApp.Scalar("select medicine_company from Medicine_m where medicine_name='PARACETAMOL' and medicine_type=11"))
+            Assert.Equal("CIPLA", TestApp.Scalar("select medicine_company from Medicine_m where medicine_name='PARACETAMOL' and medicine_type=11 and medicine_dosetype=22"))
             Assert.Equal(2, g.Rows.Count - 1)
             fm.cmb_type.SelectedIndex = fm.cmb_type.FindStringExact("SYRUP")
             Assert.Equal("COUGH SYRUP", g.Rows(0).Cells(1).Value)
+            Assert.Equal("SYRUP", g.Rows(0).Cells(0).FormattedValue)
             Assert.Equal(1, g.Rows.Count - 1)
             fm.cmb_type.SelectedIndex = 0
             fm.txt_name.Text = "para"

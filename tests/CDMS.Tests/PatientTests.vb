@@ -11,7 +11,8 @@ Public Class PatientTests
         TestApp.RunSql(Module1.tdbpath, "insert into Code_m(code_name,code_id) values('TAB','MT'),('1-0-1','D'),('ONE','DQ'),('AFTER FOOD','P');" &
                        "insert into Code_m(code_name,code_id,code_dc,code_arrangeno) values('CBC','T','CITY LAB',1),('VITALS','G','',1);" &
                        "insert into Code_m(code_name,code_id,code_dc) select 'BP','G',code_srno from Code_m where code_name='VITALS';" &
-                       "insert into Medicine_m(medicine_name,medicine_type,medicine_dosetype,medicine_doseqty,medicine_precaution,medicine_arrangeno,medicine_days) values('PARACETAMOL',1,2,3,4,1,5)")
+                       "insert into Medicine_m(medicine_name,medicine_type,medicine_dosetype,medicine_doseqty,medicine_precaution,medicine_arrangeno,medicine_days) values('PARACETAMOL',1,2,3,4,1,5);" &
+                       "insert into Code_m(code_name,code_id) values('1-1-1','D')")
         Dim f As frm_new = Forms.frm_new
         f.TabControl1.SelectedIndex = 2
         f.btn_add_reg.PerformClick()
@@ -70,11 +71,13 @@ Public Class PatientTests
             f.dgv_new_test.Rows(0).Cells(0).Value = True
             Dim bp = f.dgv_other.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "BP")
             bp.Cells(1).Value = "120/80"
+            ' Each line typed into the new row, its lists picked; the current cell stays in the line.
             For Each m In {"AMOXYCILLIN", "CETIRIZINE", "PARACETAMOL"}
-                f.dgv_medicine.Rows.Add()
-                Dim r = f.dgv_medicine.Rows(f.dgv_medicine.Rows.Count - 2)
-                r.Cells(0).Value = 1 : r.Cells(1).Value = m : r.Cells(2).Value = 3 : r.Cells(4).Value = 2 : r.Cells(5).Value = 4
-                r.Cells(8).Value = "5" : r.Cells(3).Value = "after meals" : r.Cells(9).Value = False
+                Dim i As Integer = f.dgv_medicine.NewRowIndex
+                TypeCell(f.dgv_medicine, i, 1, m)
+                For Each c In {({2, "ONE"}), ({4, "1-0-1"}), ({5, "AFTER FOOD"}), ({8, "5"}), ({3, "after meals"})}
+                    TypeCell(f.dgv_medicine, i, c(0), c(1))
+                Next
             Next
             f.btn_save_reg.PerformClick()
             Assert.Equal("Ravi Kumar|12 Main Road|Pune|Male|Mr.|asthma", TestApp.Scalar("select reg_name||'|'||reg_address||'|'||reg_city||'|'||reg_sex||'|'||reg_initial||'|'||reg_past_history from Registration"))
@@ -82,13 +85,15 @@ Public Class PatientTests
             Assert.Equal("200|Dr Rao|" & Module1.dat1.AddDays(7).ToString("yyyyMMdd"), TestApp.Scalar("select cast(fees as int)||'|'||recommended||'|'||follow_up from Registration_d where dsrno=" & dsrno))
             Assert.Equal("fever|viral fever|rest, it's fine", TestApp.Scalar("select symptoms||'|'||diagnose||'|'||remark from regd1 where regd_srno=" & dsrno))
             Assert.Equal("G:120/80|T:CITY LAB", TestApp.Scalar("select group_concat(pg_id||':'||case pg_id when 'G' then pg_value else pg_regdc end,'|') from (select * from Registration_gt where pg_checkby=" & dsrno & " order by pg_id)"))
-            Assert.Equal(3L, TestApp.Scalar("select count(*) from Registration_medicine where pm_checkby=" & dsrno & " and pm_days=5 and pm_remark='after meals'"))
-            ' Reopened by the search (one match picks it): the visit shows again.
+            Assert.Equal(3L, TestApp.Scalar("select count(*) from Registration_medicine where pm_checkby=" & dsrno & " and pm_days=5 and pm_remark='after meals' and pm_doseqty=3 and pm_does=2 and pm_precaution=4"))
+            ' NEW clears the visit; reopened by the search (one match picks it), the visit shows again.
             f.btn_add_reg.PerformClick()
+            Assert.Equal({"", "", 1}, {f.txt_recommended.Text, f.txt_followup.Text.Trim("/"c, " "c), f.dgv_medicine.Rows.Count})
             f.btn_search.PerformClick()
             Assert.Equal("Ravi Kumar", f.txt_name.Text)
             Assert.Equal("viral fever", f.txt_diagnosis.Text)
             Assert.Equal(3, f.dgv_medicine.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(1).Value) <> ""))
+            Assert.Equal("TAB|ONE|1-0-1", String.Join("|", {0, 2, 4}.Select(Function(c) f.dgv_medicine.Rows(2).Cells(c).FormattedValue)))
         Finally
             TestApp.CloseAll()
         End Try
@@ -228,20 +233,24 @@ Public Class PatientTests
             Patient(f, "Anil", "Male")
             ' Typed into the grid's new row as a user does: the edit ends, then the lookup fills the line.
             For Each typed In {"PARA", "NEW SYRUP"}
-                f.dgv_medicine.CurrentCell = f.dgv_medicine.Rows(f.dgv_medicine.NewRowIndex).Cells(1)
-                f.dgv_medicine.BeginEdit(True)
-                f.dgv_medicine.EditingControl.Text = typed
-                f.dgv_medicine.EndEdit()
+                TypeCell(f.dgv_medicine, f.dgv_medicine.NewRowIndex, 1, typed)
                 TestApp.Pump()
             Next
             Dim r = f.dgv_medicine.Rows(0)
-            ' Type 1 TAB, qty 3 ONE, dose 2 1-0-1, precaution 4 AFTER FOOD, medicine 1, days 5.
+            ' Type 1 TAB, qty 3 ONE, dose 2 1-0-1, precaution 4 AFTER FOOD, medicine 1, days 5; the
+            ' lists show the names.
             Assert.Equal("1|PARACETAMOL|3|2|4|1|5", String.Join("|", {0, 1, 2, 4, 5, 6, 8}.Select(Function(c) CStr(r.Cells(c).Value))))
+            Assert.Equal("TAB|ONE|1-0-1|AFTER FOOD", String.Join("|", {0, 2, 4, 5}.Select(Function(c) r.Cells(c).FormattedValue)))
             Assert.True(r.Cells(0).ReadOnly)
-            ' No match keeps what was typed; the save adds it to the medicine master.
+            ' No match keeps what was typed; the save adds it to the medicine master. Its lists
+            ' are picked from the masters.
             Assert.Equal("NEW SYRUP", f.dgv_medicine.Rows(1).Cells(1).Value)
+            For Each c In {({0, "TAB"}), ({2, "ONE"}), ({4, "1-0-1"}), ({5, "AFTER FOOD"})}
+                TypeCell(f.dgv_medicine, 1, c(0), c(1))
+            Next
+            TypeCell(f.dgv_medicine, 0, 4, "")
             f.btn_save_reg.PerformClick()
-            Assert.Equal("NEW SYRUP|PARACETAMOL", TestApp.Scalar("select group_concat(medicine_name,'|') from (select medicine_name from Registration_medicine join Medicine_m on pm_medicine=medicine_srno order by medicine_name)"))
+            Assert.Equal("NEW SYRUP:1,3,2,4|PARACETAMOL:1,3,0,4", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||pm_type||','||pm_doseqty||','||pm_does||','||pm_precaution n from Registration_medicine join Medicine_m on pm_medicine=medicine_srno order by medicine_name)"))
         Finally
             TestApp.CloseAll()
         End Try
@@ -261,10 +270,13 @@ Public Class PatientTests
             Assert.True(f.gp_repeat.Visible)
             Assert.Equal(Module1.dat1.AddDays(-4).ToString("dd/MM/yyyy"), f.txt_rep_date.Text)
             Assert.Equal(2, f.dgv_repeat.Rows.Cast(Of DataGridViewRow).Count(Function(x) CStr(x.Cells(1).Value) <> ""))
+            Assert.Equal("TAB|1-0-1", f.dgv_repeat.Rows(0).Cells(0).FormattedValue & "|" & f.dgv_repeat.Rows(0).Cells(4).FormattedValue)
             f.btn_ok_rpt.PerformClick()
+            ' Today's copy of the first line gets another dose.
+            TypeCell(f.dgv_medicine, 0, 4, "1-1-1")
             Type(f.txt_symptoms, "cough")
             f.btn_save_reg.PerformClick()
-            Assert.Equal("CETIRIZINE:3|PARACETAMOL:5", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||cast(pm_days as int) n from Registration_medicine join Medicine_m on pm_medicine=medicine_srno where pm_checkby<>" & old & " order by 1)"))
+            Assert.Equal("CETIRIZINE:3:2|PARACETAMOL:5:8", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||cast(pm_days as int)||':'||pm_does n from Registration_medicine join Medicine_m on pm_medicine=medicine_srno where pm_checkby<>" & old & " order by 1)"))
         Finally
             TestApp.CloseAll()
         End Try
