@@ -106,6 +106,8 @@ End Sub
 
             sql = "insert into Login(user_name,pass_word,doctor_name,work_as,dr_regno,mobno,days,fees,qualification,shift1_from,shift1_to,shift2_from,shift2_to,shift3_from,shift3_to,shift4_from,shift4_to,phno)values('" & Replace(Trim(txt_user_name.Text), "'", "''") & "','" & Replace(Trim(txt_user_pwd.Text), "'", "''") & "','" & Replace(Trim(txt_drname.Text), "'", "''") & "','" & Replace(Trim(cmb_work_as.Text), "'", "''") & "','" & Replace(txtregno.Text, "'", "''") & "','" & Replace(txtmobno.Text, "'", "''") & "'," & Val(txtdays.Text) & "," & Val(txtfees.Text) & ",'" & Replace(txtqualification.Text, "'", "''") & "','" & Insert_time(txt_shift1_from.Text) & "','" & Insert_time(txt_shift1_to.Text) & "','" & Insert_time(txt_shift2_from.Text) & "','" & Insert_time(txt_shift2_to.Text) & "','" & Insert_time(txt_shift3_from.Text) & "','" & Insert_time(txt_shift3_to.Text) & "','" & Insert_time(txt_shift4_from.Text) & "','" & Insert_time(txt_shift4_to.Text) & "','" & Replace(txtphno.Text, "'", "''") & "') "
             IUD(sql)
+            ' Add mode ends with the save: the name box, validated again as the form closes, is not taken.
+            user_mode = ""
         Else
 
             sql = "update Login set doctor_name='" & Replace(Trim(txt_drname.Text), "'", "''") & "',dr_regno='" & Replace(txtregno.Text, "'", "''") & "',mobno='" & Replace(txtmobno.Text, "'", "''") & "',days=" & Val(txtdays.Text) & ",fees=" & Val(txtfees.Text) & ",qualification='" & Replace(txtqualification.Text, "'", "''") & "',shift1_from='" & Insert_time(txt_shift1_from.Text) & "',shift1_to='" & Insert_time(txt_shift1_to.Text) & "',shift2_from='" & Insert_time(txt_shift2_from.Text) & "',shift2_to='" & Insert_time(txt_shift2_to.Text) & "',shift3_from ='" & Insert_time(txt_shift3_from.Text) & "',shift3_to='" & Insert_time(txt_shift3_to.Text) & "',shift4_from ='" & Insert_time(txt_shift4_from.Text) & "',shift4_to='" & Insert_time(txt_shift4_to.Text) & "',phno='" & Replace(txtphno.Text, "'", "''") & "' where user_name ='" & Replace(Trim(txt_user_name.Text), "'", "''") & "' and pass_word = '" & Replace(Trim(txt_user_pwd.Text), "'", "''") & "'and work_as='" & Replace(Trim(cmb_work_as.Text), "'", "''") & "' "
@@ -132,7 +134,7 @@ End Sub
 
 
     Private Sub txt_user_name_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_user_name.Validated
-        If Trim(txt_user_name.Text) = "" Then Exit Sub
+        If Trim(txt_user_name.Text) = "" Or user_mode <> "Add" Then Exit Sub
         Dim sql As String = "", ds As DataSet = New DataSet
         sql = "Select * from login where user_name='" & Replace(Trim(txt_user_name.Text), "'", "''") & "' "
         ds = New DataSet

@@ -105,6 +105,11 @@ Friend Module TestApp
         Next
     End Sub
 
+    ' Lets the watcher answer a form again when the program shows the same instance once more.
+    Public Sub Forget(ByVal f As Form)
+        Handled.Remove(f)
+    End Sub
+
     ' Lets the forms handle their pending events.
     Public Sub Pump(Optional ByVal times As Integer = 5)
         For i As Integer = 1 To times

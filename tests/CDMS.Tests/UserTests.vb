@@ -63,7 +63,9 @@ Public Class UserTests
         TestApp.OnModal = Nothing
     End Sub
 
-    ' L3: Edit User loads the user typed on the login screen and saves the change.
+    ' L3: Edit User, opened after a New User in the same session of the login screen (the same form),
+    ' loads the user typed on the login screen and saves the change; only a name typed in Add mode
+    ' is checked as taken.
     <Fact>
     Public Sub EditUserLoadsTheLoggedUser()
         Try
@@ -71,12 +73,18 @@ Public Class UserTests
             frm.txt_uname.Text = "asha" : frm.txt_pwd.Text = "pw1"
             frm.btn_help.PerformClick()
             Dim loaded As String = ""
-            OnForm(Of frm_newuser)(frm.btn_change_user, Sub(nu)
-                                                              loaded = nu.txt_drname.Text & "/" & nu.txtdays.Text & "/" & nu.txt_user_name.Enabled
-                                                              nu.txtqualification.Text = "MBBS"
-                                                              nu.btn_login.PerformClick()
-                                                          End Sub)
+            TestApp.Forget(Forms.frm_newuser)
+            TestApp.OnModal = Function(f As Form)
+                                  Dim nu = CType(f, frm_newuser)
+                                  loaded = nu.txt_drname.Text & "/" & nu.txtdays.Text & "/" & nu.txt_user_name.Enabled
+                                  nu.txtqualification.Focus() : nu.txtqualification.Text = "MBBS"
+                                  nu.btn_login.PerformClick()
+                                  If nu.Visible Then nu.btn_cancel_user.PerformClick()
+                                  Return True
+                              End Function
+            frm.btn_change_user.PerformClick()
             Assert.Equal("Dr asha/10/False", loaded)
+            Assert.DoesNotContain("This user already exits", TestApp.Messages)
             Assert.Equal("MBBS", TestApp.Scalar("select qualification from Login where user_name='asha'"))
         Finally
             TestApp.CloseAll()
