@@ -707,6 +707,25 @@ Public Class frm_Contact
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Deletes the shown contact once the user answers Yes, refills the list and moves to the
+    ''' lowest id. Delete is enabled only while browsing.
+    ''' </summary>
+    Private Sub btn_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_delete.Click
+        If txt_id.Text = "" Then
+            Exit Sub
+        End If
+        If MsgBox("Are You Sure", vbInformation + vbYesNo, "Delete") = vbYes Then
+            Call IUD("delete from contact where id1=" & Val(Trim(txt_id.Text)).ToString(CultureInfo.InvariantCulture))
+            MessageBox.Show("record deleted")
+        Else
+            Exit Sub
+        End If
+        Call fillContactGrid()
+        current_srno = Current_No("contact", "id1", current_srno, "F")
+        If current_srno <> 0 Then Call show_data()
+    End Sub
+
     Private Sub dgv_contact_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_contact.CellDoubleClick
         Try
             ' Column 0 holds the id. A double-click with no current row throws, and the Catch

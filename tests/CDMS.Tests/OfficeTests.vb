@@ -46,6 +46,13 @@ Public Class OfficeTests
             c.btn_cancel.PerformClick()
             Assert.Equal(3L, CLng(TestApp.Scalar("select count(*) from contact")))
             Assert.Equal("John Smith", c.txt_name.Text)
+            ' DELETE asks first, removes the shown contact and refills the list.
+            c.btn_delete.PerformClick()
+            Assert.Contains("Are You Sure", TestApp.Messages)
+            Assert.Contains("record deleted", TestApp.Messages)
+            Assert.Equal({"1", "2"}, TestApp.Scalar("select group_concat(id1) from contact").ToString().Split(","c))
+            Assert.Equal(2, c.dgv_contact.Rows.Count)
+            Assert.Equal("Ravi Kumar", c.txt_name.Text)
         Finally
             TestApp.CloseAll()
         End Try
