@@ -196,11 +196,13 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         ' Reading gives the top-left cell's value (Nothing when empty); setting sets every cell.
+        ' As in Excel, a leading apostrophe only marks the entry as text and is not part of the value.
         Public Property Value As Object
             Get
                 Return sheet.GetCell(row1, col1)
             End Get
             Set(v As Object)
+                If TypeOf v Is String AndAlso CStr(v).StartsWith("'") Then v = CStr(v).Substring(1)
                 For r = row1 To row2
                     For c = col1 To col2
                         sheet.SetCell(r, c, v)

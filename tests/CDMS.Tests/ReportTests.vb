@@ -69,7 +69,7 @@ Public Class ReportTests
             f.txt_ptno.Text = "1"
             Dim got = Prepare(f, f.rdb_dwedfg)
             Assert.StartsWith("Date Wise Examine Data For a Group ", Saved)
-            Rows(got, "Pt. Name RAVI KUMAR", "VITALS", "Date|BP|PULSE", "'02/03/2026|120/80|72", "'03/03/2026|130/85")
+            Rows(got, "Pt. Name RAVI KUMAR", "VITALS", "Date|BP|PULSE", "02/03/2026|120/80|72", "03/03/2026|130/85")
         Finally
             TestApp.CloseAll()
         End Try
@@ -127,10 +127,10 @@ Public Class ReportTests
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rb_pres), "ADMIN",
-                 "'1|Mr. Ravi Kumar|01/03/2026|03/03/2026|40yr.|Fever|Flu|BP:120/80,Pulse:72|CBC|Tab.Paracetamol One   1-0-1  5 Day,Tab.Cetirizine One   1-0-1  3 Day|Rest|M",
+                 "1|Mr. Ravi Kumar|01/03/2026|03/03/2026|40yr.|Fever|Flu|BP:120/80,Pulse:72|CBC|Tab.Paracetamol One   1-0-1  5 Day,Tab.Cetirizine One   1-0-1  3 Day|Rest|M",
                  "Dr asha",
-                 "'2|Mrs. Meena Shah|02/03/2026|02/03/2026|35yr.|Rash|Allergy||CBC|Tab.Paracetamol One   1-0-1  3 Day||E",
-                 "'1|Mr. Ravi Kumar|01/03/2026|03/03/2026|40yr.|Cough|Bronchitis|BP:130/85|X-Ray|Tab.Amoxicillin One   1-0-1  7 Day||M")
+                 "2|Mrs. Meena Shah|02/03/2026|02/03/2026|35yr.|Rash|Allergy||CBC|Tab.Paracetamol One   1-0-1  3 Day||E",
+                 "1|Mr. Ravi Kumar|01/03/2026|03/03/2026|40yr.|Cough|Bronchitis|BP:130/85|X-Ray|Tab.Amoxicillin One   1-0-1  7 Day||M")
             Assert.StartsWith("Patient Prescription ", Saved)
         Finally
             TestApp.CloseAll()
@@ -152,8 +152,8 @@ Public Class ReportTests
     Public Sub R8DailyPatientSummary()
         Try
             Dim f As frm_new = Open()
-            Rows(Prepare(f, f.rb_dpr), "ADMIN", "'1|Mr. Ravi Kumar|12 Hill Rd|'9800000001|02/03/2026|200",
-                 "Dr asha", "'2|Mrs. Meena Shah|4 Lake St|'9800000002|02/03/2026|300", "'1|Mr. Ravi Kumar|12 Hill Rd|'9800000001|03/03/2026|150")
+            Rows(Prepare(f, f.rb_dpr), "ADMIN", "1|Mr. Ravi Kumar|12 Hill Rd|9800000001|02/03/2026|200",
+                 "Dr asha", "2|Mrs. Meena Shah|4 Lake St|9800000002|02/03/2026|300", "1|Mr. Ravi Kumar|12 Hill Rd|9800000001|03/03/2026|150")
         Finally
             TestApp.CloseAll()
         End Try
@@ -167,8 +167,8 @@ Public Class ReportTests
             f.rb_diag.Checked = True
             f.chk_detail.Checked = True
             f.rdb_test.Checked = True
-            Rows(Prepare(f, f.rb_diag), "ADMIN", "Diagnosis :CBC", "02/03/2026|'1|Ravi Kumar|12 Hill Rd|'9800000001",
-                 "Dr asha", "Diagnosis :CBC", "02/03/2026|'2|Meena Shah|4 Lake St|'9800000002", "Diagnosis :X-Ray", "03/03/2026|'1|Ravi Kumar|12 Hill Rd|'9800000001")
+            Rows(Prepare(f, f.rb_diag), "ADMIN", "Diagnosis :CBC", "02/03/2026|1|Ravi Kumar|12 Hill Rd|9800000001",
+                 "Dr asha", "Diagnosis :CBC", "02/03/2026|2|Meena Shah|4 Lake St|9800000002", "Diagnosis :X-Ray", "03/03/2026|1|Ravi Kumar|12 Hill Rd|9800000001")
             Assert.StartsWith("Periodical Investigation ", Saved)
             f.btn_cancel.PerformClick()
             f.txt_rptfrom.Text = "01/03/2026"
@@ -186,8 +186,8 @@ Public Class ReportTests
             Dim f As frm_new = Open()
             f.rb_dcenter.Checked = True
             f.chk_detail.Checked = True
-            Rows(Prepare(f, f.rb_dcenter), "ADMIN", "Investigation Center :City Lab", "'1|Ravi Kumar|'40|02/03/2026|CBC",
-                 "Dr asha", "Investigation Center :City Lab", "'1|Ravi Kumar|'40|03/03/2026|X-Ray", "Investigation Center :Metro Lab", "'2|Meena Shah|'35|02/03/2026|CBC")
+            Rows(Prepare(f, f.rb_dcenter), "ADMIN", "Investigation Center :City Lab", "1|Ravi Kumar|40|02/03/2026|CBC",
+                 "Dr asha", "Investigation Center :City Lab", "1|Ravi Kumar|40|03/03/2026|X-Ray", "Investigation Center :Metro Lab", "2|Meena Shah|35|02/03/2026|CBC")
             Assert.StartsWith("Investigation Center Wise Detail ", Saved)
         Finally
             TestApp.CloseAll()
@@ -222,7 +222,7 @@ Public Class ReportTests
             f.btn_pris_prnt.PerformClick()
             Dim got As String() = File.ReadAllLines(Directory.GetFiles(dir, "Patient Prescription *.xls").Single())
             Dim text As String = String.Join(vbLf, got)
-            Assert.Contains("Pt.Reg.No." & vbTab & "'1" & vbTab & vbTab & "Reg.Date" & vbTab & "01/03/2026", text)
+            Assert.Contains("Pt.Reg.No." & vbTab & "1" & vbTab & vbTab & "Reg.Date" & vbTab & "01/03/2026", text)
             Assert.Contains("Pt.Name" & vbTab & "Mr. Ravi Kumar" & vbTab & vbTab & "Age" & vbTab & "40yr.", text)
             Assert.Contains("BP:130/85", text)
             Assert.Contains("Symptoms :  Cough", text)
@@ -281,7 +281,7 @@ Public Class ReportTests
             f.btn_cancel.PerformClick()
             f.txt_rptfrom.Text = "01/03/2026"
             f.txt_rpto.Text = "31/03/2026"
-            Rows(Prepare(f, f.rb_dpr), "Dr asha", "'2|Mrs. Meena Shah|4 Lake St|'9800000002|02/03/2026|300", "'1|Mr. Ravi Kumar|12 Hill Rd|'9800000001|03/03/2026|150")
+            Rows(Prepare(f, f.rb_dpr), "Dr asha", "2|Mrs. Meena Shah|4 Lake St|9800000002|02/03/2026|300", "1|Mr. Ravi Kumar|12 Hill Rd|9800000001|03/03/2026|150")
             Assert.True(f.btn_view.Enabled)
             f.btn_view.PerformClick()
             Assert.False(f.btn_view.Enabled)
