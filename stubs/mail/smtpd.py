@@ -3,7 +3,7 @@
 to (frm_new.5.vb, frm_new.35.vb, frm_email.vb): no such server can be had on this machine.
 
 An SMTP server on 127.0.0.1 built on Debian's python3-aiosmtpd. It offers STARTTLS (the forms
-send with EnableSsl, which is STARTTLS) with a self-signed certificate for 127.0.0.1 made by
+send with EnableSsl, which is STARTTLS) with a self-signed certificate for localhost made by
 openssl in the store folder on first use (cert.pem, key.pem), and takes any user and password
 (AUTH LOGIN/PLAIN, after STARTTLS only). Each message it receives is kept as a file NNNN.eml in
 the store folder: the envelope as X-Envelope-From / X-Envelope-To header lines, then the message
@@ -12,9 +12,10 @@ as sent.
     /usr/bin/python3 stubs/mail/smtpd.py STORE [PORT]      (PORT defaults to 8587)
 
 It prints "ready PORT CERTFILE" on one line when it listens, and runs until it is killed.
-A try trusts the certificate through Mono's store: cert-sync --user STORE/cert.pem
+A try trusts the certificate through Mono's store, cert-sync --user STORE/cert.pem, and sends to
+host localhost (Mono's check refuses the certificate for host 127.0.0.1).
 """
-import asyncio, logging, os, ssl, subprocess, sys, threading, warnings
+import asyncio, logging, os, ssl, subprocess, sys, threading, time, warnings
 from aiosmtpd.controller import Controller
 from aiosmtpd.smtp import AuthResult
 
@@ -48,8 +49,11 @@ def main():
     os.makedirs(store, exist_ok=True)
     cert, key = os.path.join(store, "cert.pem"), os.path.join(store, "key.pem")
     if not os.path.exists(cert):
+        # A subject of its own: cert-sync names Mono's trusted files by the subject's hash, and a new
+        # certificate with the old one's subject is written and then removed as the old one.
         subprocess.run(["openssl", "req", "-x509", "-newkey", "rsa:2048", "-nodes", "-days", "3650",
-                        "-subj", "/CN=127.0.0.1", "-addext", "subjectAltName=IP:127.0.0.1,DNS:localhost",
+                        "-subj", "/CN=localhost/serialNumber=%d" % time.time_ns(),
+                        "-addext", "subjectAltName=IP:127.0.0.1,DNS:localhost",
                         "-keyout", key, "-out", cert], check=True, capture_output=True)
     context = ssl.create_default_context(ssl.Purpose.CLIENT_AUTH)
     context.load_cert_chain(cert, key)

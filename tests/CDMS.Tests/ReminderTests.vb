@@ -20,10 +20,8 @@ Public Class ReminderTests
             proc = Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & Path.Combine(TestApp.RepoRoot, script) & """ """ & Store & """ " & Port) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Assert.StartsWith("ready", proc.StandardOutput.ReadLine())
             If script.Contains("sms") Then WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & Port)
-            If script.Contains("mail") Then
-                Dim hash As String = New Global.System.Security.Cryptography.X509Certificates.X509Certificate2(Path.Combine(Store, "cert.pem")).GetCertHashString()
-                ServicePointManager.ServerCertificateValidationCallback = Function(s, c, ch, er) c.GetCertHashString() = hash
-            End If
+            ' The README's trust step for the mail stand-in's certificate.
+            If script.Contains("mail") Then Process.Start(New ProcessStartInfo("cert-sync", "--quiet --user " & Path.Combine(Store, "cert.pem")) With {.UseShellExecute = False}).WaitForExit()
         End Sub
 
         ' sms.txt: to, tab, message, tab, query; one line per request.
@@ -40,7 +38,6 @@ Public Class ReminderTests
 
         Public Sub Dispose() Implements IDisposable.Dispose
             WebRequest.DefaultWebProxy = Nothing
-            ServicePointManager.ServerCertificateValidationCallback = Nothing
             If Not proc.HasExited Then proc.Kill()
             proc.WaitForExit()
         End Sub
@@ -131,7 +128,7 @@ Public Class ReminderTests
         f.cmb_doctor2.Text = "Dr asha"
         f.chl_all.Checked = True
         f.rb_true.Checked = True
-        f.txt_hostname.Text = "127.0.0.1"
+        f.txt_hostname.Text = "localhost"
         f.txt_portno.Text = CStr(smtp.Port)
         f.txt_senderid.Text = "clinic@gmail.com"
         f.txt_senderpwd.Text = "pw"
@@ -160,9 +157,7 @@ Public Class ReminderTests
                 f.BTN_REOPEN.PerformClick()
                 Assert.Contains("Reopen Cancelled Appointment", TestApp.Messages)
                 Assert.Equal(0L, TestApp.Scalar("select count(*) from Appointment where appmt_status='C'"))
-                Assert.Equal(2, smtp.MailTo().Length)
-                Assert.Contains("meena@example.com", smtp.MailTo()(1))
-                Assert.Contains("uma@example.com", smtp.MailTo()(1))
+                Assert.Equal({"meena@example.com, uma@example.com", "meena@example.com, uma@example.com"}, smtp.MailTo())
             Finally
                 TestApp.CloseAll()
             End Try
@@ -180,7 +175,7 @@ Public Class ReminderTests
                 m.Show()
                 m.lst_name.SetItemChecked(1, True)
                 m.lst_name.SetItemChecked(3, True)
-                m.txt_hostname.Text = "127.0.0.1"
+                m.txt_hostname.Text = "localhost"
                 m.txt_portno.Text = CStr(smtp.Port)
                 m.txt_from.Text = "clinic@gmail.com"
                 m.txt_pwd.Text = "pw"
