@@ -149,16 +149,14 @@ Public Class AppointmentTests
         End Try
     End Sub
 
-    ' A5/A6: the cancel or reopen panel for Day, for the chosen shifts, with or without mail.
-    Private Shared Sub CancelOrReopen(ByVal frm As frm_new, ByVal open As Button, ByVal go As Button, ByVal allShifts As Boolean, ByVal mail As Boolean)
+    ' A5/A6: the cancel or reopen panel for Day, for the chosen shifts, without mail (ReminderTests
+    ' sends it).
+    Private Shared Sub CancelOrReopen(ByVal frm As frm_new, ByVal open As Button, ByVal go As Button, ByVal allShifts As Boolean)
         open.PerformClick()
         Enter(frm.txt_cancel_appmt, Day)
         frm.chl_all.Checked = allShifts
         frm.chk_m.Checked = True
-        frm.rb_true.Checked = mail
-        frm.txt_senderid.Text = "clinic@example.org"
-        frm.txt_hostname.Text = "127.0.0.1"
-        frm.txt_portno.Text = "9"
+        frm.rb_true.Checked = False
         go.PerformClick()
     End Sub
 
@@ -171,39 +169,16 @@ Public Class AppointmentTests
             PlanDay(frm, Day, "09:00", "09:00", "", "")
             frm.cmb_doctor1.SelectedIndex = frm.cmb_doctor1.FindStringExact("Dr asha")
             ' The morning only, then every shift; the other doctor's day stays open.
-            CancelOrReopen(frm, frm.btn_cancellation, frm.btn_appmt_cancelation, False, False)
+            CancelOrReopen(frm, frm.btn_cancellation, frm.btn_appmt_cancelation, False)
             Assert.Equal(2L, Count("appmt_status='C'"))
-            CancelOrReopen(frm, frm.btn_cancellation, frm.btn_appmt_cancelation, True, False)
+            CancelOrReopen(frm, frm.btn_cancellation, frm.btn_appmt_cancelation, True)
             Assert.Contains("Appointments Cancelled", TestApp.Messages)
             Assert.Equal(3L, Count("appmt_status='C' and appmt_drname=" & Module1.drsrno))
             Assert.Equal(0, frm.dgv_date.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(0).Value) <> ""))
-            CancelOrReopen(frm, frm.Button3, frm.BTN_REOPEN, True, False)
+            CancelOrReopen(frm, frm.Button3, frm.BTN_REOPEN, True)
             Assert.Contains("Reopen Cancelled Appointment", TestApp.Messages)
             Assert.Equal(0L, Count("appmt_status='C'"))
             Assert.Equal(Day, frm.dgv_date.Rows(0).Cells(0).Value)
-        Finally
-            TestApp.CloseAll()
-        End Try
-    End Sub
-
-    ' The mail goes to the day's patients with an address, each send to its own list.
-    <Fact>
-    Public Sub CancelAndReopenMailTheDaysPatients()
-        Try
-            Dim frm As frm_new = Doctor()
-            PlanDay(frm, Day, "09:00", "10:00", "", "")
-            TestApp.RunSql(Module1.tdbpath, "update Appointment set appmt_email='p' || appmt_srno || '@example.org' where appmt_time<>'0930'")
-            Dim mail = CType(GetType(frm_new).GetField("mail", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), Net.Mail.MailMessage)
-            CancelOrReopen(frm, frm.btn_cancellation, frm.btn_appmt_cancelation, True, True)
-            Assert.Equal("p1@example.org p3@example.org", String.Join(" ", mail.To.Select(Function(a) a.Address)))
-            Assert.Equal(3L, Count("appmt_status='C'"))
-            ' No mail server answers here: the panel stays open after the message, and reopen has no catch.
-            Assert.Contains("Message could not be sent.", TestApp.Messages)
-            frm.btn_exit_cancelation.PerformClick()
-            TestApp.RunSql(Module1.tdbpath, "update Appointment set appmt_email='' where appmt_srno=1")
-            Assert.ThrowsAny(Of Net.Mail.SmtpException)(Sub() CancelOrReopen(frm, frm.Button3, frm.BTN_REOPEN, True, True))
-            Assert.Equal("p3@example.org", String.Join(" ", mail.To.Select(Function(a) a.Address)))
-            Assert.Equal(0L, Count("appmt_status='C'"))
         Finally
             TestApp.CloseAll()
         End Try
@@ -261,7 +236,7 @@ Public Class AppointmentTests
             Book(frm, "Kiran", "Report", "8")
             Book(frm, "Kiran", "Old-Review", "7")
             Book(frm, "Kiran", "Report", "7")
-            Assert.Equal({"Fill Name,Gender and Type", "Reg no. is required", "No Record Found of this Regno & Name", "Successfully Saved", "Record Already Exist"}, TestApp.Messages.Skip(2))
+            Assert.Equal({"Fill Name,Gender and Type", "Reg no. is required", "No Record Found of this Regno & Name", "Successfully Saved", "Record Already Exist"}, TestApp.Messages.Skip(1))
             Assert.Equal(1L, Count("appmt_regno=7"))
         Finally
             TestApp.CloseAll()

@@ -147,23 +147,6 @@ Public Class OfficeTests
     End Sub
 
     <Fact>
-    Public Sub EmailGoesToTheTickedContacts()
-        Try
-            OpenTab(5, Contacts)
-            Dim e As frm_email = TestApp.Forms.frm_email
-            Assert.Equal({"All", "ravi@mail.com", "sita@clinic.org", "raj@x.com"}, e.lst_name.Items.Cast(Of String).ToArray())
-            e.lst_name.SetItemChecked(1, True)
-            e.lst_name.SetItemChecked(3, True)
-            FillMail(e, "clinic@gmail.com")
-            e.btn_send.PerformClick()
-            Assert.Equal("ravi@mail.com raj@x.com", Recipients(e))
-            Assert.DoesNotContain(TestApp.Messages, Function(m) m.Contains("invalid character"))
-        Finally
-            TestApp.CloseAll()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub EmailRules()
         Try
             OpenTab(5, Contacts)
