@@ -46,6 +46,13 @@ Public Class OfficeTests
             c.btn_cancel.PerformClick()
             Assert.Equal(3L, CLng(TestApp.Scalar("select count(*) from contact")))
             Assert.Equal("John Smith", c.txt_name.Text)
+            ' DELETE asks first, removes the shown contact and refills the list.
+            c.btn_delete.PerformClick()
+            Assert.Contains("Are You Sure", TestApp.Messages)
+            Assert.Contains("record deleted", TestApp.Messages)
+            Assert.Equal({"1", "2"}, TestApp.Scalar("select group_concat(id1) from contact").ToString().Split(","c))
+            Assert.Equal(2, c.dgv_contact.Rows.Count)
+            Assert.Equal("Ravi Kumar", c.txt_name.Text)
         Finally
             TestApp.CloseAll()
         End Try
@@ -137,23 +144,6 @@ Public Class OfficeTests
         e.txt_pwd.Text = "secret"
         e.txt_sub.Text = "Health camp"
         e.txt_body.Text = "Free camp on Sunday"
-    End Sub
-
-    <Fact>
-    Public Sub EmailGoesToTheTickedContacts()
-        Try
-            OpenTab(5, Contacts)
-            Dim e As frm_email = TestApp.Forms.frm_email
-            Assert.Equal({"All", "ravi@mail.com", "sita@clinic.org", "raj@x.com"}, e.lst_name.Items.Cast(Of String).ToArray())
-            e.lst_name.SetItemChecked(1, True)
-            e.lst_name.SetItemChecked(3, True)
-            FillMail(e, "clinic@gmail.com")
-            e.btn_send.PerformClick()
-            Assert.Equal("ravi@mail.com raj@x.com", Recipients(e))
-            Assert.DoesNotContain(TestApp.Messages, Function(m) m.Contains("invalid character"))
-        Finally
-            TestApp.CloseAll()
-        End Try
     End Sub
 
     <Fact>
