@@ -246,8 +246,9 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L9: the DSN choice opens the DSN, is saved, and after a restart the login screen reads its
-    ' user through ODBC (the wrong password, then the right one filling Work As).
+    ' L9: the DSN choice opens the DSN (an unknown one is refused), is saved, and after a restart
+    ' the login screen reads its user through ODBC (the wrong password, then the right one filling
+    ' Work As), and so do the screens of the main window.
     <Fact>
     Public Sub DsnChoiceIsUsedAfterRestart()
         Try
@@ -255,7 +256,7 @@ Public Class UserTests
             Dim db As String = TestApp.NewDatabase()
             TestApp.AddUser("asha", "pw1", "Doctor")
             Dim ini As String = Path.Combine(Path.GetDirectoryName(db), "odbc.ini")
-            File.WriteAllText(ini, "[cdms_dsn]" & vbLf & "Driver=SQLite3" & vbLf & "Database=" & db & vbLf)
+            File.WriteAllText(ini, "[cdms_dsn]" & vbLf & "Driver=Microsoft Access Driver (*.mdb)" & vbLf & "Database=" & db & vbLf)
             Environment.SetEnvironmentVariable("ODBCINI", ini)
             ' A store that is not registered yet: the dialog stays; its database part is shown as
             ' Registration would show it.
@@ -264,11 +265,14 @@ Public Class UserTests
                            C(f, "GroupBox_dbinstalation").Visible = True
                            C(f, "opt_dsnacc").Checked = True
                            C(f, "txt_server").Focus()
+                           C(f, "txt_server").Text = "no_dsn"
+                           C(f, "btn_savedb").Focus()
+                           C(f, "txt_server").Focus()
                            C(f, "txt_server").Text = "cdms_dsn"
                            C(f, "btn_savedb").Focus()
                            C(f, "btn_savedb").PerformClick()
                        End Sub)
-            Assert.Equal("Installation Complete Please Restart Application", TestApp.Messages(0))
+            Assert.Equal({"Invalid Server", "Installation Complete Please Restart Application"}, TestApp.Messages)
             Assert.Equal("ACCODBC|cdms_dsn", StoreValue("db_flag||'|'||db_host"))
             Finish()
             TestApp.Watch()
@@ -282,6 +286,13 @@ Public Class UserTests
             frm.cmb_work_as.Focus()
             Assert.Equal("Doctor", frm.cmb_work_as.Text)
             Assert.True(frm.btn_help.Enabled)
+            ' Past the login, frm_new's doctor list (Ucase) and the patient search (Left, TOP).
+            TestApp.RunSql(db, "insert into Registration(reg_no,reg_name) values(1,'Anil');insert into Registration_d(reg_no,examination_date,check_by) values(1,'20240101',2)")
+            frm.btn_login.PerformClick() : TestApp.Pump()
+            Assert.Equal("2 - asha", Forms.frm_new.TextBox2.Text)
+            Forms.frm_new.TabControl1.SelectedIndex = 2 : Forms.frm_new.btn_add_reg.PerformClick()
+            Forms.frm_new.txt_ptname.Text = "Anil" : Forms.frm_new.btn_search.PerformClick() : TestApp.Pump()
+            Assert.Equal("Anil", Forms.frm_new.txt_name.Text)
             Assert.Equal(ConnectionState.Open, Module1.odbccon.State)
         Finally
             Finish()
