@@ -145,7 +145,7 @@ Module Module1
         End Try
         Return ds
     End Function
-    Public Function IUD(ByVal strqry As String) As Boolean
+    Public Function IUD(ByVal strqry As String, ByVal ParamArray values() As Object) As Boolean
         Dim num As Integer
         Try
 
@@ -156,12 +156,18 @@ Module Module1
                         con.Open()
                     End If
                     cmd = New OleDbCommand(strqry, con)
+                    For Each v As Object In values
+                        cmd.Parameters.AddWithValue("?", v)
+                    Next
                     num = cmd.ExecuteNonQuery()
                 Case "ACCODBC"
                     If odbccon.State = ConnectionState.Closed Then
                         odbccon.Open()
                     End If
                     odbccmd = New OdbcCommand(strqry, odbccon)
+                    For Each v As Object In values
+                        odbccmd.Parameters.AddWithValue("?", v)
+                    Next
                     num = odbccmd.ExecuteNonQuery()
 
             End Select

@@ -716,7 +716,7 @@ Public Class frm_Contact
             Exit Sub
         End If
         If MsgBox("Are You Sure", vbInformation + vbYesNo, "Delete") = vbYes Then
-            Call IUD("delete from contact where id1=" & Val(Trim(txt_id.Text)).ToString(CultureInfo.InvariantCulture))
+            Call IUD("delete from contact where id1=?", Val(Trim(txt_id.Text)))
             MessageBox.Show("record deleted")
         Else
             Exit Sub
