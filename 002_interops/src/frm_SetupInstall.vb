@@ -391,13 +391,12 @@ Public Class frm_SetupInstall
         cmd_lic.Parameters.AddWithValue("?", dbtype)
         cmd_lic.ExecuteNonQuery()
         MessageBox.Show("Installation Complete Please Restart Application")
-        status = "Y"
         Me.Close()
     End Sub
     Private Sub btn_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cancel.Click
         Application.Exit()
     End Sub
-    ' Closed by the user (the close box) without a registration, its database choice or Not Yet:
+    ' Closed by the user (the close box) without a registration or Not Yet:
     ' ends the program as Cancel does.
     Private Sub frm_SetupInstall_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If e.CloseReason = CloseReason.UserClosing And status = "" Then Application.Exit()

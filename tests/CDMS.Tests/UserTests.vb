@@ -296,10 +296,11 @@ Public Class UserTests
             File.WriteAllText(ini, "[cdms_dsn]" & vbLf & "Driver=Microsoft Access Driver (*.mdb)" & vbLf & "Database=" & db & vbLf)
             Environment.SetEnvironmentVariable("ODBCINI", ini)
             ' A store that is not registered yet: the dialog stays; its database part is shown as
-            ' Registration would show it.
+            ' Registration would show it (and mark the form registered).
             Dim row As String = "insert into db_setup(prj_activate,prj_instdate,db_host) values('A','20240101','" & db & "')"
             Start(row, Sub(f)
                            C(f, "GroupBox_dbinstalation").Visible = True
+                           f.GetType().GetField("status", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, "Y")
                            C(f, "opt_dsnacc").Checked = True
                            C(f, "txt_server").Focus()
                            C(f, "txt_server").Text = "no_dsn"
