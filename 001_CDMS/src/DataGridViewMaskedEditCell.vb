@@ -23,7 +23,11 @@ Public Class DataGridViewMaskedEditCell
     'define the type of value that the cell will contain
     Public Overrides ReadOnly Property ValueType() As Type
         Get
-            Return pColumn.ValidatingType
+            Dim col As DataGridViewMaskedEditColumn = TryCast(OwningColumn, DataGridViewMaskedEditColumn)
+            If col Is Nothing Then
+                Return MyBase.ValueType
+            End If
+            Return col.ValidatingType
         End Get
     End Property
 
