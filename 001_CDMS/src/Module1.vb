@@ -139,6 +139,7 @@ Module Module1
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return Nothing
 
         Finally
 
@@ -176,6 +177,7 @@ Module Module1
                 Return False
             Else
                 MsgBox(ex.Message)
+                Return False
             End If
 
         Finally
