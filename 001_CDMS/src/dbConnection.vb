@@ -3,10 +3,9 @@ Imports System.Data.SqlClient
 Public Class dbConnection
     Public cmd As New SqlCommand
     ''' <summary>
-    ''' With pooling off, Close ends the server session rather than returning it to a pool. Connect
-    ''' timeout is in seconds.
+    ''' With pooling off, Close ends the server session rather than returning it to a pool.
     ''' </summary>
-    Public con As New SqlConnection("Data Source=.;Initial Catalog=Medical;Integrated Security=true;pooling=false;connect timeout=40000")
+    Public con As New SqlConnection("Data Source=.;Initial Catalog=Medical;Integrated Security=true;pooling=false")
 
     Public Function opencon() As Boolean
         Try
@@ -14,8 +13,8 @@ Public Class dbConnection
             If con.State = ConnectionState.Closed Then
                 con.Open()
                 cmd.Connection = con
-                opencon = True
             End If
+            opencon = True
         Catch ex As Exception
             opencon = False
 
