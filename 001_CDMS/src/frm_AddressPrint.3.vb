@@ -148,7 +148,7 @@ Partial Public Class frm_AddressPrint
         With ws.PageSetup
             .BlackAndWhite = True
             .PrintArea = "A1:Q" & x
-            .PrintTitleRows = "1:2"
+            .PrintTitleRows = "1:1"
             .TopMargin = App_Excel.InchesToPoints(0.5)
             .BottomMargin = App_Excel.InchesToPoints(0.5)
             .RightFooter = "PAGE &P/&N"
