@@ -38,7 +38,7 @@ Partial Public Class frm_AddressPrint
             btn_view.Enabled = False
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -54,7 +54,7 @@ Partial Public Class frm_AddressPrint
             btn_view.Enabled = False
             Me.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
