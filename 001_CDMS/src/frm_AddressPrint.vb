@@ -5,7 +5,7 @@ Partial Public Class frm_AddressPrint
     Dim Print_option, tran_code As String
     Dim rp_flag As Boolean = False
     Dim CurrentRow_No As Double
-    Dim ws As Excel.Worksheet = New Excel.Worksheet
+    Dim ws As Excel.Worksheet
     Dim wb As Excel.Workbook
     ''' <summary>
     ''' Creating the application object starts an Excel instance as soon as the form is constructed,
