@@ -327,9 +327,12 @@ Public Class frm_Contact
             ' The photo is looked up by id as C:\Images\<id>.jpg. With no such file, the box is
             ' emptied.
             Dim fso As New Scripting.FileSystemObject
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             If fso.FileExists("C:\Images\" & Trim(txt_id.Text) & ".jpg") Then
-                ' Image.FromFile keeps the file open while the image is in use.
-                PictureBox1.Image = Image.FromFile("C:\Images\" & Trim(txt_id.Text) & ".jpg")
+                ' Image.FromFile keeps the file open, so a copy is shown and the file is closed.
+                Using img As Image = Image.FromFile("C:\Images\" & Trim(txt_id.Text) & ".jpg")
+                    PictureBox1.Image = New Bitmap(img)
+                End Using
             Else
                 PictureBox1.Image = Nothing
             End If
@@ -562,7 +565,7 @@ Public Class frm_Contact
     ''' cleared along with the other fields.
     ''' </summary>
     Private Sub txt_id_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_id.Validated
-        If Trim(txt_id.Text) <> "" Then
+        If Trim(txt_id.Text) <> "" And Not txt_id.ReadOnly Then
             current_srno = Val(txt_id.Text)
             Call show_data()
         End If
