@@ -156,6 +156,11 @@ Public Class frm_email
             MessageBox.Show("Message Send Successfully..")
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            For Each a As Attachment In mail.Attachments
+                a.Dispose()
+            Next
+            mail.Attachments.Clear()
         End Try
     End Sub
     Private Function Check_Empty() As Boolean
@@ -206,7 +211,7 @@ Public Class frm_email
     Public Sub OpenFile()
         Dim MyDlg As New OpenFileDialog()
         Dim fs As New FileSystemObject
-        MyDlg.Filter = "Rich Text Format (*.rtf)|*.rtf|Text Files (*.txt)|*.txt|Word Documents (*.doc;*.docx)|*.doc;*.docx|Image Files (*.bmp;*.jpg;*.gif)|*.bmp;*.jpg;*.gif|All Files(*.*)|"
+        MyDlg.Filter = "Rich Text Format (*.rtf)|*.rtf|Text Files (*.txt)|*.txt|Word Documents (*.doc;*.docx)|*.doc;*.docx|Image Files (*.bmp;*.jpg;*.gif)|*.bmp;*.jpg;*.gif|All Files(*.*)|*.*"
         ' FilterIndex is 1-based, so Word Documents is preselected.
         MyDlg.FilterIndex = 3
         MyDlg.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
