@@ -62,8 +62,8 @@ Public Class frm_helpwindow
             For i = 1 To NoOfField
                 Select Case i
                     Case 1
-                        ' CInt throws on a blank or non-numeric width, and the empty Catch then
-                        ' ends setup before any query runs.
+                        ' CInt throws on a blank or non-numeric width, and the Catch then returns
+                        ' False before any query runs.
                         lst_show.Columns.Add(fld2, CInt(fld3), HorizontalAlignment.Left)
                         txt_fld1.Visible = True
                         lblfld1.Visible = True
@@ -115,8 +115,9 @@ Public Class frm_helpwindow
             Else
                 showdata1()
             End If
+            Return True
         Catch ex As Exception
-
+            Return False
         End Try
     End Function
 
@@ -269,7 +270,7 @@ Public Class frm_helpwindow
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical, "Error")
         End Try
     End Function
 
@@ -380,7 +381,7 @@ Public Class frm_helpwindow
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical, "Error")
         End Try
     End Function
 
@@ -601,7 +602,7 @@ Public Class frm_helpwindow
         If Len(txt_fld6.Text) = 10 Then
             ' Characters 1–2, 4–5 and 7–10 are joined without the slashes, so the eight digits are
             ' read in day, month, year order.
-            Dim lvalue As Boolean = IsDate(DateTime.ParseExact(Mid(txt_fld6.Text, 1, 2) & Mid(txt_fld6.Text, 4, 2) & Mid(txt_fld6.Text, 7, 4), "ddMMyyyy", CultureInfo.CurrentCulture.DateTimeFormat))
+            Dim lvalue As Boolean = DateTime.TryParseExact(Mid(txt_fld6.Text, 1, 2) & Mid(txt_fld6.Text, 4, 2) & Mid(txt_fld6.Text, 7, 4), "ddMMyyyy", CultureInfo.CurrentCulture.DateTimeFormat, DateTimeStyles.None, Nothing)
             If lvalue = False Then
                 MessageBox.Show("Invalid Date")
             End If
@@ -625,7 +626,7 @@ Public Class frm_helpwindow
         End If
        
         If Len(txt_fld7.Text) = 10 Then
-            Dim lvalue As Boolean = IsDate(DateTime.ParseExact(Mid(txt_fld7.Text, 1, 2) & Mid(txt_fld7.Text, 4, 2) & Mid(txt_fld7.Text, 7, 4), "ddMMyyyy", CultureInfo.CurrentCulture.DateTimeFormat))
+            Dim lvalue As Boolean = DateTime.TryParseExact(Mid(txt_fld7.Text, 1, 2) & Mid(txt_fld7.Text, 4, 2) & Mid(txt_fld7.Text, 7, 4), "ddMMyyyy", CultureInfo.CurrentCulture.DateTimeFormat, DateTimeStyles.None, Nothing)
             If lvalue = False Then
                 MessageBox.Show("Invalid Date")
             End If
