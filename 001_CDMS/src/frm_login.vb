@@ -170,6 +170,7 @@ Public Class frm_login
             End If
             ds.Dispose()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()
         End Try
     End Sub
