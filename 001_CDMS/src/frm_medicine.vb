@@ -191,7 +191,7 @@ Public Class frm_medicine
             strwhere = strwhere & " and medicine_type=" & cmb_type.SelectedValue & ""
         End If
         If Trim(txt_name.Text) <> "" Then
-            cnt = Len(txt_name.Text)
+            cnt = Len(Trim(txt_name.Text))
             ' Name filter is a prefix match: typing PAR keeps names that begin with PAR.
             strwhere = strwhere & " and left(medicine_name," & cnt & ")= '" & Replace(Trim(txt_name.Text), "'", "''") & "'"
         End If
@@ -340,10 +340,11 @@ Public Class frm_medicine
                 End If
             Next
             MessageBox.Show("Saved Successfully")
-            ' The reload runs only when every row saved; any exception ends the loop without a
+            ' The reload runs only when every row saved; any exception ends the loop and shows its
             ' message, leaving rows before the failing one written and the grid as it was.
             fillgridview()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -401,6 +402,7 @@ Public Class frm_medicine
         ' show a ComboBox as their editor, not a TextBox.
         If ((dgv_codemaster.CurrentCell.ColumnIndex = 1) Or (dgv_codemaster.CurrentCell.ColumnIndex = 2) Or (dgv_codemaster.CurrentCell.ColumnIndex = 6) Or (dgv_codemaster.CurrentCell.ColumnIndex = 8)) And Not e.Control Is Nothing Then
             Dim tb As TextBox = CType(e.Control, TextBox)
+            RemoveHandler tb.KeyPress, AddressOf TextBox_KeyPress
             AddHandler tb.KeyPress, AddressOf TextBox_KeyPress
         Else
             Return
