@@ -87,6 +87,8 @@ Partial Public Class frm_new
             Else
                 tmp_drsrno = 0
                 txt_srno.Text = 0
+                txt_examine_date.Text = ""
+                txt_fees.Text = ""
                 txt_recpt.Text = 0
                 TREC = 0
                 txt_cost.Text = TPKG
@@ -271,6 +273,7 @@ Partial Public Class frm_new
             fill_parameter()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Invalid Data")
         End Try
 
     End Sub
