@@ -222,6 +222,7 @@ Partial Public Class frm_new
         ' must be a TextBox, or CType throws.
         If (dgv_medicine.CurrentCell.ColumnIndex = 1 Or dgv_medicine.CurrentCell.ColumnIndex = 8 Or dgv_medicine.CurrentCell.ColumnIndex = 3) And (Not e.Control Is Nothing) Then
             Dim tb As TextBox = CType(e.Control, TextBox)
+            RemoveHandler tb.KeyPress, AddressOf TextBox_KeyPress
             AddHandler tb.KeyPress, AddressOf TextBox_KeyPress
             gridname = "medicine"
         Else
@@ -462,6 +463,7 @@ Partial Public Class frm_new
         ' CType throws.
         If (dgv_new_test.CurrentCell.ColumnIndex = 1 Or dgv_new_test.CurrentCell.ColumnIndex = 4) And (Not e.Control Is Nothing) Then
             Dim tb As TextBox = CType(e.Control, TextBox)
+            RemoveHandler tb.KeyPress, AddressOf TextBox_KeyPress
             AddHandler tb.KeyPress, AddressOf TextBox_KeyPress
             gridname = "test"
         Else
@@ -519,7 +521,7 @@ Partial Public Class frm_new
         ' The check runs only once the from-time is complete. An equal or earlier to-time is
         ' cleared after the message.
         If Len(txt_fromnoon.Text) = 5 Then
-            If Val(txt_tonoon.Text) < Val(txt_fromnoon.Text) Or Val(txt_tonoon.Text) = Val(txt_fromnoon.Text) Then
+            If Val(Replace(txt_tonoon.Text, ":", "")) < Val(Replace(txt_fromnoon.Text, ":", "")) Or Val(Replace(txt_tonoon.Text, ":", "")) = Val(Replace(txt_fromnoon.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_tonoon.Text = ""
             Else
@@ -534,7 +536,7 @@ Partial Public Class frm_new
 
     Private Sub txt_toeve_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_toeve.Validated
         If Len(txt_fromeve.Text) = 5 Then
-            If Val(txt_toeve.Text) < Val(txt_fromeve.Text) Or Val(txt_toeve.Text) = Val(txt_fromeve.Text) Then
+            If Val(Replace(txt_toeve.Text, ":", "")) < Val(Replace(txt_fromeve.Text, ":", "")) Or Val(Replace(txt_toeve.Text, ":", "")) = Val(Replace(txt_fromeve.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_toeve.Text = ""
                 txt_toeve.Focus()
@@ -547,7 +549,7 @@ Partial Public Class frm_new
 
     Private Sub txt_tonight_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_tonight.Validated
         If Len(txt_fromnight.Text) = 5 Then
-            If Val(txt_tonight.Text) < Val(txt_fromnight.Text) Or Val(txt_tonight.Text) = Val(txt_fromnight.Text) Then
+            If Val(Replace(txt_tonight.Text, ":", "")) < Val(Replace(txt_fromnight.Text, ":", "")) Or Val(Replace(txt_tonight.Text, ":", "")) = Val(Replace(txt_fromnight.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_tonight.Text = ""
                 txt_tonight.Focus()
@@ -559,7 +561,7 @@ Partial Public Class frm_new
 
     Private Sub txt_totime_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_totime.Validated
         If Len(txt_fromtime.Text) = 5 Then
-            If Val(txt_totime.Text) < Val(txt_fromtime.Text) Or Val(txt_totime.Text) = Val(txt_fromtime.Text) Then
+            If Val(Replace(txt_totime.Text, ":", "")) < Val(Replace(txt_fromtime.Text, ":", "")) Or Val(Replace(txt_totime.Text, ":", "")) = Val(Replace(txt_fromtime.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_totime.Text = ""
                 txt_totime.Focus()
@@ -593,9 +595,9 @@ Partial Public Class frm_new
 
 
                 ' Hours run 00-24 and minutes 00-59, and 24 is allowed only with 00. For example,
-                ' 24:00 passes while 24:01 and 12:60 fail. Positions 1-2 and 4-5 must be digits,
-                ' or CInt throws.
-                If Trim(txt_toeve.Text) = "" Or CInt(Mid(txt_toeve.Text, 1, 2)) > 24 Or CInt(Mid(txt_toeve.Text, 4, 2)) > 59 Or (CInt(Mid(txt_toeve.Text, 1, 2)) = 24 And CInt(Mid(txt_toeve.Text, 4, 2)) > 0) Then
+                ' 24:00 passes while 24:01 and 12:60 fail. Positions 1-2 and 4-5 must be numeric,
+                ' or the time is rejected.
+                If Trim(txt_toeve.Text) = "" OrElse Not IsNumeric(Mid(txt_toeve.Text, 1, 2)) OrElse Not IsNumeric(Mid(txt_toeve.Text, 4, 2)) OrElse CInt(Mid(txt_toeve.Text, 1, 2)) > 24 OrElse CInt(Mid(txt_toeve.Text, 4, 2)) > 59 OrElse (CInt(Mid(txt_toeve.Text, 1, 2)) = 24 And CInt(Mid(txt_toeve.Text, 4, 2)) > 0) Then
                     MsgBox("Invalid Time", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Invalid Data")
                     txt_toeve.Text = ""
                     e.Cancel = True
@@ -682,6 +684,7 @@ Partial Public Class frm_new
         e.Graphics.ResetTransform()
         backgroundBrush.Dispose()
         foregroundBrush.Dispose()
+        stringFormat.Dispose()
 
 
     End Sub
