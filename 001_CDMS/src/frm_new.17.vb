@@ -242,7 +242,7 @@ Partial Public Class frm_new
                     End If
             End Select
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 
@@ -266,9 +266,9 @@ Partial Public Class frm_new
             ' Text values have single quotes doubled. Numeric cells go through Val, so non-numeric
             ' text is written as 0. Only the first character of cell 11 is stored as the shift.
             appcheck = "update Appointment set appmt_time='" & Replace(Insert_time(dgv_appmt.CurrentRow.Cells(0).Value) & "", "'", "''") & "',appmt_with='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(1).Value), "'", "''") & _
-            "',appmt_contact='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(2).Value), "'", "''") & "',appmt_email='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(3).Value), "'", "''") & _
-            "',appmt_date='" & Replace(Insert_Date(dgv_appmt.CurrentRow.Cells(4).Value) & "", "'", "''") & "',appmt_type='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(6).Value), "'", "''") & "',appmt_shift='" & Replace(Strings.Left(dgv_appmt.CurrentRow.Cells(11).Value, 1), "'", "''") & "'," & _
-            "appmt_regno=" & Val(Trim(dgv_appmt.CurrentRow.Cells(9).Value)) & " ,appmt_gender='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(13).Value), "'", "''") & "' where appmt_id=" & Val(Trim(dgv_appmt.CurrentRow.Cells(5).Value)) & " and appmt_srno=" & Val(Trim(dgv_appmt.CurrentRow.Cells(7).Value)) & ""
+            "',appmt_contact='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(2).Value & ""), "'", "''") & "',appmt_email='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(3).Value & ""), "'", "''") & _
+            "',appmt_date='" & Replace(Insert_Date(dgv_appmt.CurrentRow.Cells(4).Value) & "", "'", "''") & "',appmt_type='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(6).Value & ""), "'", "''") & "',appmt_shift='" & Replace(Strings.Left(dgv_appmt.CurrentRow.Cells(11).Value, 1), "'", "''") & "'," & _
+            "appmt_regno=" & Val(Trim(dgv_appmt.CurrentRow.Cells(9).Value)) & " ,appmt_gender='" & Replace(Trim(dgv_appmt.CurrentRow.Cells(13).Value & ""), "'", "''") & "' where appmt_id=" & Val(Trim(dgv_appmt.CurrentRow.Cells(5).Value)) & " and appmt_srno=" & Val(Trim(dgv_appmt.CurrentRow.Cells(7).Value)) & ""
             IUD(appcheck)
         End If
 
