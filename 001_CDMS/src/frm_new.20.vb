@@ -237,7 +237,7 @@ Partial Public Class frm_new
                 With ws.Range("C" & SrNo + j)
                     ' The type is cut to three characters. The line reads like "Tab.Name qty
                     ' remark  dose  5 Day  precaution".
-                    .FormulaR1C1 = Strings.Left(Trim(dsMedicine.Tables(0).Rows(k).Item("type") & ""), 3) & "." & Trim(dsMedicine.Tables(0).Rows(k).Item("name")) & " " & Trim(dsMedicine.Tables(0).Rows(k).Item("qty") & "") & " " & Trim(dsMedicine.Tables(0).Rows(k).Item("remark") & "") & "  " & Trim(dsMedicine.Tables(0).Rows(k).Item("dose") & "") & "  " & Trim(dsMedicine.Tables(0).Rows(k).Item("days") & "") & " Day  " & Trim(dsMedicine.Tables(0).Rows(k).Item("prec") & "")
+                    .FormulaR1C1 = Strings.Left(Trim(dsMedicine.Tables(0).Rows(k).Item("type") & ""), 3) & "." & Trim(dsMedicine.Tables(0).Rows(k).Item("name") & "") & " " & Trim(dsMedicine.Tables(0).Rows(k).Item("qty") & "") & " " & Trim(dsMedicine.Tables(0).Rows(k).Item("remark") & "") & "  " & Trim(dsMedicine.Tables(0).Rows(k).Item("dose") & "") & "  " & Trim(dsMedicine.Tables(0).Rows(k).Item("days") & "") & " Day  " & Trim(dsMedicine.Tables(0).Rows(k).Item("prec") & "")
                 End With
 
                 j = j + 1
