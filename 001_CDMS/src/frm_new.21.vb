@@ -131,9 +131,9 @@ Partial Public Class frm_new
 
                 ws.Range("B" & h + CurrentRow_No & ":c" & h + CurrentRow_No).MergeCells = True
                 ws.Range("B" & h + CurrentRow_No).ColumnWidth = 20
-                ' Val drops leading zeros ("0042" becomes 42). The apostrophe makes Excel keep the
+                ' The trimmed number is written as it is stored. The apostrophe makes Excel keep the
                 ' value as text.
-                ws.Range("B" & h + CurrentRow_No).FormulaR1C1 = "'" & Val(ds.Tables(0).Rows(l).Item("registration.reg_no"))
+                ws.Range("B" & h + CurrentRow_No).FormulaR1C1 = "'" & medi
 
                 ws.Range("D" & h + CurrentRow_No).ColumnWidth = 10
                 ws.Range("D" & h + CurrentRow_No).Font.Bold = True
@@ -257,7 +257,7 @@ Partial Public Class frm_new
                 p_row = i
                 k = 0
                 While k < ds_gt.Tables(0).Rows.Count
-                    If Trim(ds_gt.Tables(0).Rows(k).Item("codeid")) = "G" Then
+                    If Trim(ds_gt.Tables(0).Rows(k).Item("codeid")) = "G" And p_row < i + 19 Then
                         ws.Range("A" & h + p_row & ":B" & h + p_row).MergeCells = True
                         ws.Range("A" & h + p_row).FormulaR1C1 = ds_gt.Tables(0).Rows(k).Item("name") & ":" & ds_gt.Tables(0).Rows(k).Item("checkup")
                         p_row = p_row + 1
@@ -286,7 +286,7 @@ Partial Public Class frm_new
                     ' "Tablet" with name "X" gives "Tab.X …". The & "" turns a null field into an
                     ' empty string.
                     ws.Range("C" & h + p_row).FormulaR1C1 = _
-                    VB.Left(VB.Trim(ds_pre.Tables(0).Rows(k).Item("type") & ""), 3) & "." & VB.Trim(ds_pre.Tables(0).Rows(k).Item("name")) & " " & _
+                    VB.Left(VB.Trim(ds_pre.Tables(0).Rows(k).Item("type") & ""), 3) & "." & VB.Trim(ds_pre.Tables(0).Rows(k).Item("name") & "") & " " & _
                     VB.Trim(ds_pre.Tables(0).Rows(k).Item("qty") & "") & " " & _
                     VB.Trim(ds_pre.Tables(0).Rows(k).Item("remark") & "") & "  " & _
                     VB.Trim(ds_pre.Tables(0).Rows(k).Item("dose") & "") & "  " & _
