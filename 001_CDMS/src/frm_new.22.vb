@@ -101,7 +101,7 @@ Partial Public Class frm_new
             btn_view.Enabled = False
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -119,7 +119,7 @@ Partial Public Class frm_new
             ' The print area uses the same last column and row as the formatting above.
             .PrintArea = "A1:" & last_col & CurrentRow_No
             .PrintTitleRows = "1:4"
-            .LeftFooter = Format(Now, "dd-MMM-yyyy HH:mm AMPM")
+            .LeftFooter = Format(Now, "dd-MMM-yyyy hh:mm tt")
             .HeaderMargin = App_Excel.InchesToPoints(0.25)
             .FooterMargin = App_Excel.InchesToPoints(0.25)
             .TopMargin = App_Excel.InchesToPoints(0.75)
@@ -204,7 +204,7 @@ Partial Public Class frm_new
                 .PrintTitleRows = "1:3"
             End If
 
-            .LeftFooter = Format(Now, "dd-MMM-yyyy HH:mm AMPM")
+            .LeftFooter = Format(Now, "dd-MMM-yyyy hh:mm tt")
             .HeaderMargin = App_Excel.InchesToPoints(0.25)
             .FooterMargin = App_Excel.InchesToPoints(0.25)
             .TopMargin = App_Excel.InchesToPoints(0.75)
@@ -328,6 +328,7 @@ Partial Public Class frm_new
             Show_reg_patient()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
