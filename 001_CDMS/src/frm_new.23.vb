@@ -169,7 +169,7 @@ Partial Public Class frm_new
                 ws.Range("A" & CurrentRow_No).FormulaR1C1 = Select_Date(Trim(ds.Tables(0).Rows(i).Item("follow_up") & ""))
                 ws.Range("B" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(i).Item("reg_no") & "")
                 ws.Range("C" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(i).Item("reg_name") & "")
-                ws.Range("D" & CurrentRow_No).FormulaR1C1 = Val(ds.Tables(0).Rows(i).Item("reg_contactno") & "")
+                ws.Range("D" & CurrentRow_No).FormulaR1C1 = "'" + Trim(ds.Tables(0).Rows(i).Item("reg_contactno") & "")
                 ws.Range("E" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(i).Item("reg_emailid") & "")
                 i = i + 1
                 If i = ds.Tables(0).Rows.Count Then Exit Do
