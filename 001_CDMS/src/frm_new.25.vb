@@ -35,7 +35,7 @@ Partial Public Class frm_new
             " registration_d.reg_no=registration.reg_no and (registration_d.fees <> 0 or registration_d.rec_amt <> 0 ) " & _
             "and registration_d.examination_date >='" & Replace(Insert_Date(txt_rptfrom.Text) & "", "'", "''") & "' and " & _
             " registration_d.examination_date <='" & Replace(Insert_Date(txt_rpto.Text) & "", "'", "''") & "' and " & str & _
-            " order by login.doctor_name ,examination_date"
+            " order by login.doctor_name ,registration_d.check_by ,examination_date"
 
         rp_flag = True
 
@@ -101,7 +101,7 @@ rtry:
             dr_total_f = 0
             dr_total_rec = 0
             ' Rows for one doctor must be adjacent for this grouping to work, which the query's
-            ' order by doctor name provides; each doctor gets one heading and one total row.
+            ' order by doctor name and then doctor id provides; each doctor gets one heading and one total row.
             While docid = ds.Tables(0).Rows(i)("check_by").ToString
 
                 CurrentRow_No = CurrentRow_No + 1
