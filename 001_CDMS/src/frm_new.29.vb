@@ -17,7 +17,7 @@ Partial Public Class frm_new
         ws.PageSetup.Zoom = 100
         App_Excel.ActiveWindow.DisplayZeros = False
         With ws.PageSetup
-            .LeftFooter = Format(Now, "dd-MMM-yyyy HH:mm AMPM")
+            .LeftFooter = Format(Now, "dd-MMM-yyyy hh:mm tt")
             ' InchesToPoints(0.75) gives 54 points, since one inch is 72 points.
             .HeaderMargin = App_Excel.InchesToPoints(0.75)
             .FooterMargin = App_Excel.InchesToPoints(0.75)
@@ -69,7 +69,7 @@ Partial Public Class frm_new
         ws.PageSetup.Zoom = 100
         App_Excel.ActiveWindow.DisplayZeros = False
         With ws.PageSetup
-            .LeftFooter = Format(Now, "dd-MMM-yyyy HH:mm AMPM")
+            .LeftFooter = Format(Now, "dd-MMM-yyyy hh:mm tt")
             .RightFooter = "www.clinicreports.example"
             .HeaderMargin = App_Excel.InchesToPoints(0.75)
             .FooterMargin = App_Excel.InchesToPoints(0.75)
@@ -121,7 +121,7 @@ Partial Public Class frm_new
             .PrintArea = "A1:" & last_col & CurrentRow_No
             ' Rows 1 to 3 print at the top of every page.
             .PrintTitleRows = "1:3"
-            .LeftFooter = Format(Now, "dd-MMM-yyyy HH:mm AMPM")
+            .LeftFooter = Format(Now, "dd-MMM-yyyy hh:mm tt")
             .HeaderMargin = App_Excel.InchesToPoints(0.25)
             .FooterMargin = App_Excel.InchesToPoints(0.25)
             .TopMargin = App_Excel.InchesToPoints(0.75)
