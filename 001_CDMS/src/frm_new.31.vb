@@ -212,7 +212,7 @@ Partial Public Class frm_new
                     If l > 0 Then
                         ws.Range("I" & CurrentRow_No).FormulaR1C1 = Microsoft.VisualBasic.Left(type_pres, l - 1)
                     Else
-                        ws.Range("I" & CurrentRow_No).FormulaR1C1 = l
+                        ws.Range("I" & CurrentRow_No).FormulaR1C1 = type_pres
                     End If
                 End If
 
@@ -221,7 +221,7 @@ Partial Public Class frm_new
                 While j < dt_med.Tables(0).Rows.Count
                     ' Type is cut to 3 characters, so type "Tablet" with name "X" starts the entry
                     ' as "Tab.X". Each medicine ends with " Day,".
-                    pres = pres + Microsoft.VisualBasic.Left(Trim(dt_med.Tables(0).Rows(j).Item("type") & ""), 3) + "." + Trim(dt_med.Tables(0).Rows(j).Item("name")) + " " + Trim(dt_med.Tables(0).Rows(j).Item("qty") & "") + " " + Trim(dt_med.Tables(0).Rows(j).Item("remark") & "") + "  " + Trim(dt_med.Tables(0).Rows(j).Item("dose") & "") + "  " + Trim(dt_med.Tables(0).Rows(j).Item("days") & "") + " Day,"
+                    pres = pres + Microsoft.VisualBasic.Left(Trim(dt_med.Tables(0).Rows(j).Item("type") & ""), 3) + "." + Trim(dt_med.Tables(0).Rows(j).Item("name") & "") + " " + Trim(dt_med.Tables(0).Rows(j).Item("qty") & "") + " " + Trim(dt_med.Tables(0).Rows(j).Item("remark") & "") + "  " + Trim(dt_med.Tables(0).Rows(j).Item("dose") & "") + "  " + Trim(dt_med.Tables(0).Rows(j).Item("days") & "") + " Day,"
                     j = j + 1
                 End While
 
