@@ -136,7 +136,7 @@ Partial Public Class frm_new
             ws.Range("B" & (impr_cnt + CurrentRow_No) & ":c" & (impr_cnt + CurrentRow_No)).MergeCells = True
             ws.Range("B" & (impr_cnt + CurrentRow_No)).ColumnWidth = 20
             ' The leading apostrophe makes Excel keep the number as text.
-            ws.Range("B" & (impr_cnt + CurrentRow_No)).FormulaR1C1 = "'" & Val(ds.Tables(0).Rows(l).Item("registration.reg_no"))
+            ws.Range("B" & (impr_cnt + CurrentRow_No)).FormulaR1C1 = "'" & Val(ds.Tables(0).Rows(l).Item("reg_no"))
 
             ws.Range("D" & (impr_cnt + CurrentRow_No)).ColumnWidth = 10
             ws.Range("D" & (impr_cnt + CurrentRow_No)).Font.Bold = True
@@ -285,7 +285,7 @@ Partial Public Class frm_new
                 ws.Range("C" & (impr_cnt + j) & ":H" & (impr_cnt + j)).MergeCells = True
                 ' Prints the first three characters of the type, then name, quantity, remark,
                 ' dose, days and precaution. For example, 5 days prints as "5 Day".
-                ws.Range("C" & (impr_cnt + j)).FormulaR1C1 = Strings.Left(Trim(ds_p.Tables(0).Rows(k).Item("type") & ""), 3) & "." & Trim(ds_p.Tables(0).Rows(k).Item("name")) & " " & Trim(ds_p.Tables(0).Rows(k).Item("qty") & "") & " " & Trim(ds_p.Tables(0).Rows(k).Item("remark") & "") & "  " & _
+                ws.Range("C" & (impr_cnt + j)).FormulaR1C1 = Strings.Left(Trim(ds_p.Tables(0).Rows(k).Item("type") & ""), 3) & "." & Trim(ds_p.Tables(0).Rows(k).Item("name") & "") & " " & Trim(ds_p.Tables(0).Rows(k).Item("qty") & "") & " " & Trim(ds_p.Tables(0).Rows(k).Item("remark") & "") & "  " & _
                 Trim(ds_p.Tables(0).Rows(k).Item("dose") & "") & "  " & Trim(ds_p.Tables(0).Rows(k).Item("days") & "") & " Day  " & Trim(ds_p.Tables(0).Rows(k).Item("prec") & "")
                 j = j + 1
             Next
