@@ -91,7 +91,7 @@ Partial Public Class frm_new
                 ' leaves only the innermost loop, so every level checks again.
                 While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date
                     CurrentRow_No = CurrentRow_No + 1
-                    comp = Trim(ds.Tables(0).Rows(row_count)("medicine_company") & "")
+                    comp = ds.Tables(0).Rows(row_count)("medicine_company") & ""
                     rw_cnt = 0
                     dy_sum = 0
                     While (Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp)
@@ -205,7 +205,7 @@ Partial Public Class frm_new
             ws.Range("A" & CurrentRow_No & ":D" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("doctor_name") & "")
 
             While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date
-                comp = Trim(ds.Tables(0).Rows(row_count)("medicine_company") & "")
+                comp = ds.Tables(0).Rows(row_count)("medicine_company") & ""
                 rw_cnt = 0
                 dy_sum = 0
                 While (Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp)
