@@ -66,9 +66,15 @@ Partial Public Class frm_new
             uname = Microsoft.VisualBasic.Left(phone, Len(phone) - 1)
         End If
         url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&api_password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + uname + "&message=Many Many Happy Returns of the day &priority=4"
-        weaRe = WebRequest.Create(url)
-        responseStream = weaRe.GetResponse.GetResponseStream()
-        receiveStream = New StreamReader(responseStream)
+        Try
+            weaRe = WebRequest.Create(url)
+            responseStream = weaRe.GetResponse.GetResponseStream()
+            receiveStream = New StreamReader(responseStream)
+            receiveStream.Close()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Exit Sub
+        End Try
         strupdate = ""
         strupdate = "insert into Sms(sms_id,sms_date)values('BD','" & Insert_Date(global_date) & "')"
         IUD(strupdate)
@@ -329,7 +335,7 @@ Partial Public Class frm_new
             ds.Dispose()
             gp_app_alert.Visible = False
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -421,7 +427,7 @@ Partial Public Class frm_new
             ds.Dispose()
             gp_folo_alert.Visible = False
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
