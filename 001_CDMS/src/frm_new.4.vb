@@ -3,14 +3,15 @@ Partial Public Class frm_new
     Inherits System.Windows.Forms.Form
 
     Sub OpenFile()
-        Dim strFileName1() As String
         Dim objOpenFile As New System.Windows.Forms.OpenFileDialog
         Dim objFSO As New Scripting.FileSystemObject
-        objOpenFile.Filter = "Rich Text Format (*.rtf)|*.rtf|Text Files (*.txt)|*.txt|Word Documents (*.doc;*.docx)|*.doc;*.docx|Image Files (*.bmp;*.jpg;*.gif)|*.bmp;*.jpg;*.gif|All Files(*.*)|"
+        objOpenFile.Filter = "Rich Text Format (*.rtf)|*.rtf|Text Files (*.txt)|*.txt|Word Documents (*.doc;*.docx)|*.doc;*.docx|Image Files (*.bmp;*.jpg;*.gif)|*.bmp;*.jpg;*.gif|All Files(*.*)|*.*"
         objOpenFile.FilterIndex = 3
         objOpenFile.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         If objOpenFile.ShowDialog = Windows.Forms.DialogResult.OK Then
             strattach = objOpenFile.FileName
+        Else
+            Exit Sub
         End If
         strFileName = strattach
         If strFileName <> "" Then
@@ -24,8 +25,7 @@ Partial Public Class frm_new
         dgv_attachment.Rows.Add()
         dgv_attachment.Rows(attachcount).Cells(0).Value = strFileName
         If strFileName <> "" Then
-            strFileName1 = Split(strFileName, ".")
-            strFileName = strFileName1(0) & Format(Now, "ddMMyy HHmmss") & "." & strFileName1(1)
+            strFileName = System.IO.Path.GetFileNameWithoutExtension(strFileName) & Format(Now, "ddMMyy HHmmss") & System.IO.Path.GetExtension(strFileName)
             System.IO.File.Copy(strattach, app_path & "\Uploads\" & strFileName)
             pathname = app_path & "\Uploads\" & strFileName
         End If
@@ -126,7 +126,7 @@ Partial Public Class frm_new
             dsAdapter.Clear()
             dsAdapter.Dispose()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -205,6 +205,8 @@ Partial Public Class frm_new
         gp_newappmt.Enabled = True
         dgv_appmt.Enabled = True
         dgv_date.Enabled = True
+        btn_next.Enabled = True
+        btn_prev.Enabled = True
     End Sub
 
     Private Sub btn_block_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_block.Click
