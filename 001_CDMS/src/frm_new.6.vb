@@ -61,7 +61,7 @@ Partial Public Class frm_new
             errmsg = errmsg & co_var & "." & "Date." & vbCrLf
             err = True
         End If
-        If Trim(txt_interval.Text) = "" Then
+        If Val(txt_interval.Text) <= 0 Then
             co_var = co_var + 1
             errmsg = errmsg & co_var & "." & "Interval Time." & vbCrLf
             err = True
@@ -140,10 +140,10 @@ Partial Public Class frm_new
         ds.Dispose()
         Dim rec As Integer = 0
         intervalTime = txt_interval.Text
+        dgv_appmt.Rows.Clear()
         If Trim(txt_m.Text) <> "Y" Then
             startTime = Insert_time(txt_fromtime.Text) 'xxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxFOR MORNINGxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxxx
             endTime = Insert_time(txt_totime.Text)
-            dgv_appmt.Rows.Clear()
             dgv_appmt.Rows.Add()
             dgv_appmt.Rows(rec).Cells(0).Value = txt_fromtime.Text
             dgv_appmt.Rows(rec).DefaultCellStyle.BackColor = Color.Lavender
@@ -152,6 +152,7 @@ Partial Public Class frm_new
             dgv_appmt.Rows(rec).Cells(11).Value = "M"
             dgv_appmt.Rows(rec).Cells(9).Value = 0
             dgv_appmt.Rows(rec).Cells(6).Value = "New"
+            Var_ti = 1
             While Val(startTime) < Val(endTime)
                 rec = rec + 1
                 dgv_appmt.Rows.Add()
