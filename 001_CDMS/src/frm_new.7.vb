@@ -89,7 +89,7 @@ Partial Public Class frm_new
             ' The name is stored in proper case with doubled apostrophes, and the shift as its
             ' first character only. appmt_drname takes cmb_doctor6's login_srno unquoted, as a
             ' number.
-            new_query = "insert into Appointment(appmt_id,appmt_with,appmt_contact,appmt_email,appmt_type,appmt_date,appmt_shift,appmt_join,appmt_regno,appmt_drname,appmt_gender)values(" & sel_date & ",'" & Replace(StrConv(Trim(txt_ptname.Text), VbStrConv.ProperCase), "'", "''") & " ','" & Replace(txt_ptcontactno.Text, "'", "''") & "','" & Replace(txt_ptemailid.Text, "'", "''") & "','" & Replace(cmb_pttype.Text, "'", "''") & "','" & sel_app_date & "','" & Replace(Microsoft.VisualBasic.Left(cmb_appmt_shift.Text, 1), "'", "''") & "','F'," & Val(txt_appmt_regno.Text) & "," & cmb_doctor6.SelectedValue & ",'" & Replace(cmb_sex.Text, "'", "''") & "')"
+            new_query = "insert into Appointment(appmt_id,appmt_with,appmt_contact,appmt_email,appmt_type,appmt_date,appmt_shift,appmt_join,appmt_regno,appmt_drname,appmt_gender)values(" & sel_date & ",'" & Replace(StrConv(Trim(txt_ptname.Text), VbStrConv.ProperCase), "'", "''") & "','" & Replace(txt_ptcontactno.Text, "'", "''") & "','" & Replace(txt_ptemailid.Text, "'", "''") & "','" & Replace(cmb_pttype.Text, "'", "''") & "','" & sel_app_date & "','" & Replace(Microsoft.VisualBasic.Left(cmb_appmt_shift.Text, 1), "'", "''") & "','F'," & Val(txt_appmt_regno.Text) & "," & cmb_doctor6.SelectedValue & ",'" & Replace(cmb_sex.Text, "'", "''") & "')"
             IUD(new_query)
             MessageBox.Show("Successfully Saved")
             cnt = dgv_today.Rows.Count
@@ -309,10 +309,10 @@ Partial Public Class frm_new
         ' would be cut.
         qry = "select * from code_m where code_id='G' and code_dc='" & Replace(Trim(Microsoft.VisualBasic.Right(cmb_gc.Text, 3)), "'", "''") & "'"
         ds = Getdata(qry)
+        ' The list is cleared even when the group has no parameters, so no previous group's
+        ' items remain.
+        cmb_para.Items.Clear()
         If ds.Tables(0).Rows.Count > 0 Then
-            ' The list is cleared only when the group has parameters; otherwise it keeps the
-            ' previous group's items.
-            cmb_para.Items.Clear()
             For i = 0 To ds.Tables(0).Rows.Count - 1
                 str = ds.Tables(0).Rows(i)("code_name") & "                                                        " & ds.Tables(0).Rows(i)("code_srno") & ""
                 cmb_para.Items.Add(str)

@@ -204,7 +204,7 @@ Public Class AppointmentTests
             Book(frm, "meena", "New", "")
             Book(frm, "Kiran", "Old-Review", "7")
             Assert.Equal(2, TestApp.Messages.Where(Function(m) m = "Successfully Saved").Count())
-            Assert.Equal({"Meena ", "Kiran "}, frm.dgv_today.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(v) v <> ""))
+            Assert.Equal({"Meena", "Kiran"}, frm.dgv_today.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(v) v <> ""))
             Assert.Equal(2L, Count("appmt_shift='M' and appmt_drname=" & Module1.drsrno & " and appmt_date='" & Module1.Insert_Date(Module1.global_date) & "'"))
             ' B1: the afternoon list is empty, ALL lists both.
             frm.cmb_shift.SelectedIndex = 2
