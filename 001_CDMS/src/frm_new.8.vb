@@ -105,7 +105,7 @@ Partial Public Class frm_new
         End Try
     End Sub
     Sub fill_parameter()
-        sqry = "select code_m.*, Registration_gt.* from code_m left outer join Registration_gt on (Registration_gt.pg_code = code_m.code_srno and Registration_gt.pg_examdate ='" & Replace(Insert_Date(cmb_exam_date.Text) & "", "'", "''") & "' and Registration_gt.reg_no=" & Val(txt_regno.Text) & " and pg_checkby = " & Val(txt_srno.Text) & " AND pg_id='G' and code_id='G' and code_dc <> '')"
+        sqry = "select code_m.*, Registration_gt.* from code_m left outer join Registration_gt on (Registration_gt.pg_code = code_m.code_srno and Registration_gt.pg_examdate ='" & Replace(Insert_Date(cmb_exam_date.Text) & "", "'", "''") & "' and Registration_gt.reg_no=" & Val(txt_regno.Text) & " and pg_checkby = " & Val(txt_srno.Text) & " AND pg_id='G') where code_id='G' and code_dc <> ''"
         ds = New DataSet
         ds = Getdata(sqry)
         dgv_other.Rows.Clear()
