@@ -161,7 +161,8 @@ Partial Public Class frm_new
             Show_griddata(i)
 
         Catch ex As Exception
-
+            HelpCode = ""
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     Private Sub Show_griddata(ByVal i As Integer)
@@ -174,22 +175,22 @@ Partial Public Class frm_new
         ds = Getdata(Sql)
         If ds.Tables(0).Rows.Count > 0 Then
             dgv_medicine.Rows(i).Cells(1).Value = Trim(ds.Tables(0).Rows(0).Item("medicine_name") & "")
-            ' A null column becomes "" through the & "" and CInt("") throws, so the fill stops
-            ' there and Callmedicine's Catch ends it with the row part filled.
-            If CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_type") & "")) > 0 Then
+            ' A null column becomes "" through the & "", which Val reads as 0, so that column is
+            ' skipped and the rest of the row is still filled.
+            If Val(Trim(ds.Tables(0).Rows(0).Item("medicine_type") & "")) > 0 Then
                 dgv_medicine.Rows(i).Cells(0).Value = CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_type") & ""))
 
             End If
             ' The type comes from the medicine record, so it is locked even when no type was
             ' written.
             dgv_medicine.Rows(i).Cells(0).ReadOnly = True
-            If CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_dosetype") & "")) > 0 Then
+            If Val(Trim(ds.Tables(0).Rows(0).Item("medicine_dosetype") & "")) > 0 Then
                 dgv_medicine.Rows(i).Cells(4).Value = CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_dosetype") & ""))
             End If
-            If CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_doseqty") & "")) > 0 Then
+            If Val(Trim(ds.Tables(0).Rows(0).Item("medicine_doseqty") & "")) > 0 Then
                 dgv_medicine.Rows(i).Cells(2).Value = CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_doseqty") & ""))
             End If
-            If CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_precaution") & "")) > 0 Then
+            If Val(Trim(ds.Tables(0).Rows(0).Item("medicine_precaution") & "")) > 0 Then
                 dgv_medicine.Rows(i).Cells(5).Value = CInt(Trim(ds.Tables(0).Rows(0).Item("medicine_precaution") & ""))
             End If
 
