@@ -108,6 +108,9 @@ Public Class UserTests
                                                     nu.txt_shift1_to.Focus()
                                                     kept.Add(nu.txt_shift1_from.Text)
                                                     nu.txt_shift1_from.Focus() : nu.txt_shift1_from.Text = "09:00"
+                                                    nu.txt_shift1_to.Focus() : nu.txt_shift1_to.Text = "08:45"
+                                                    nu.txt_shift2_from.Focus()
+                                                    kept.Add(nu.txt_shift1_to.Text)
                                                     nu.txt_shift1_to.Focus() : nu.txt_shift1_to.Text = "09:30"
                                                     nu.txt_shift2_from.Focus()
                                                     kept.Add(nu.txt_shift1_to.Text)
@@ -122,7 +125,7 @@ Public Class UserTests
             Assert.Contains("Invalid Time", TestApp.Messages)
             Assert.Contains(" To Time Must be Greater Than From Time ", TestApp.Messages)
             Assert.Contains("Second shift from time must be greater than first shift to time", TestApp.Messages)
-            Assert.Equal(New String() {"", "", "", "12:00,"}, kept.Select(Function(s) s.Replace(" ", "").Trim(":"c)).ToArray())
+            Assert.Equal(New String() {"", "", "", "09:30", "12:00,"}, kept.Select(Function(s) s.Replace(" ", "").Trim(":"c)).ToArray())
             Assert.Equal(1L, TestApp.Scalar("select count(*) from Login where user_name='asha'"))
         Finally
             TestApp.CloseAll()
