@@ -52,9 +52,9 @@ Public Class frm_SetupInstall
             End If
         Else
             If Me.tdbpass = "" Then
-                str_con = "Data Source=" & tdbpath & ";Initial Catalog=" & tdbname & ";Integrated Security=True;Pooling=False;Connect Timeout=300000"
+                str_con = "Data Source=" & tdbpath & ";Initial Catalog=" & tdbname & ";Integrated Security=True;Pooling=False"
             Else
-                str_con = "Data Source=" & Me.tdbpath & ";Initial Catalog=" & Me.tdbname & ";User Id=" & Me.tdbusername & ";Password=" & Me.tdbpass & ";Integrated Security=False;Connect Timeout=300000"
+                str_con = "Data Source=" & Me.tdbpath & ";Initial Catalog=" & Me.tdbname & ";User Id=" & Me.tdbusername & ";Password=" & Me.tdbpass & ";Integrated Security=False"
             End If
         End If
         rs_con.Open(str_con, "", "", -1)
@@ -522,13 +522,14 @@ Public Class frm_SetupInstall
                     Dim str As String = ""
                     ' This check uses Windows authentication against master, not the user name and
                     ' password entered on the form.
-                    Dim str_con As String = "Data Source=" & Trim(Me.txt_server.Text) & ";Initial Catalog=Master;Integrated Security=True;Pooling=False;Connect Timeout=30000"
+                    Dim str_con As String = "Data Source=" & Trim(Me.txt_server.Text) & ";Initial Catalog=Master;Integrated Security=True;Pooling=False"
                     Dim sqlcon As New SqlConnection(str_con)
                     sqlcon.Open()
                     If sqlcon.State = ConnectionState.Closed Then
                         MessageBox.Show("Invalid Server Name")
                         txt_server.Text = ""
                     End If
+                    sqlcon.Close()
                 End If
                 Dim str1 As String = ""
                 Dim odbccon As Odbc.OdbcConnection
@@ -536,11 +537,13 @@ Public Class frm_SetupInstall
                     str1 = "DSN=" & Trim(Me.txt_server.Text) & ";Pwd=YOUR_DB_PASSWORD"
                     odbccon = New System.Data.Odbc.OdbcConnection(str1)
                     odbccon.Open()
+                    odbccon.Close()
                 End If
                 If opt_dsnsql.Checked = True Then
                     str1 = "DSN=" & Trim(Me.txt_server.Text)
                     odbccon = New System.Data.Odbc.OdbcConnection(str1)
                     odbccon.Open()
+                    odbccon.Close()
                 End If
             End If
         Catch ex As Exception
@@ -551,8 +554,9 @@ Public Class frm_SetupInstall
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_browser.Click
 
-        OpenFileDialog1.ShowDialog()
-        txt_server.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            txt_server.Text = OpenFileDialog1.FileName
+        End If
     End Sub
 
     Private Sub txt_licno_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_licno.KeyPress
