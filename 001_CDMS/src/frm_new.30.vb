@@ -248,7 +248,7 @@ Partial Public Class frm_new
                 Dim rng As Excel.Range = ws.Range("C" & ii + jj)
                 ' Shows the first three characters of the type plus a dot, e.g. "Tablet" gives
                 ' "Tab.". A type under three characters is kept whole.
-                rng.FormulaR1C1 = Microsoft.VisualBasic.Left$(Trim(rspres.Tables(0).Rows(m).Item("type") & ""), 3) & "." & Trim(rspres.Tables(0).Rows(m).Item("name")) & _
+                rng.FormulaR1C1 = Microsoft.VisualBasic.Left$(Trim(rspres.Tables(0).Rows(m).Item("type") & ""), 3) & "." & Trim(rspres.Tables(0).Rows(m).Item("name") & "") & _
                 " " & Trim(rspres.Tables(0).Rows(m).Item("qty") & "") & " " & Trim(rspres.Tables(0).Rows(m).Item("remark") & "") & "  " & Trim(rspres.Tables(0).Rows(m).Item("dose") & "") & _
                 "  " & Trim(rspres.Tables(0).Rows(m).Item("days") & "") & " Day  " & Trim(rspres.Tables(0).Rows(m).Item("prec") & "")
                 jj = jj + 1
