@@ -4,7 +4,7 @@ Partial Public Class frm_new
     Inherits System.Windows.Forms.Form
 
     Dim rp_flag As Boolean = False
-    Dim ws As New Excel.Worksheet
+    Dim ws As Excel.Worksheet
     ''' <summary>
     ''' Created with the form, so Excel starts at construction, not at export.
     ''' </summary>
