@@ -399,6 +399,7 @@ Partial Public Class frm_new
         ' which grid the key came from.
         If (dgv_other.CurrentCell.ColumnIndex = 1 Or dgv_other.CurrentCell.ColumnIndex = 0) And e.Control Is Nothing = False Then
             Dim tb As TextBox = CType(e.Control, TextBox)
+            RemoveHandler tb.KeyPress, AddressOf Me.TextBox_KeyPress
             AddHandler tb.KeyPress, AddressOf Me.TextBox_KeyPress
             gridname = "chkup"
         Else
