@@ -230,6 +230,7 @@ Partial Public Class frm_new
     Private Sub dgv_appmt_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgv_appmt.EditingControlShowing
         If ((dgv_appmt.CurrentCell.ColumnIndex = 0 Or dgv_appmt.CurrentCell.ColumnIndex = 1 Or dgv_appmt.CurrentCell.ColumnIndex = 2 Or dgv_appmt.CurrentCell.ColumnIndex = 3) And e.Control IsNot Nothing) Then
             Dim explicitTextBox As TextBox = CType(e.Control, TextBox)
+            RemoveHandler explicitTextBox.KeyPress, New KeyPressEventHandler(AddressOf TextBox_KeyPress)
             AddHandler explicitTextBox.KeyPress, New KeyPressEventHandler(AddressOf TextBox_KeyPress)
             gridname = "appmt"
         Else
