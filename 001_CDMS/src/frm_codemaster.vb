@@ -274,6 +274,7 @@ Public Class frm_codemaster
     Private Sub dgv_codemaster_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgv_codemaster.EditingControlShowing
         If (dgv_codemaster.CurrentCell.ColumnIndex = 0 Or dgv_codemaster.CurrentCell.ColumnIndex = 1 Or dgv_codemaster.CurrentCell.ColumnIndex = 5) And Not e.Control Is Nothing Then
             Dim tb As TextBox = CType(e.Control, TextBox)
+            RemoveHandler tb.KeyPress, New KeyPressEventHandler(AddressOf TextBox_KeyPress)
             AddHandler tb.KeyPress, New KeyPressEventHandler(AddressOf TextBox_KeyPress)
         End If
     End Sub
