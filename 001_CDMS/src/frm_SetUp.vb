@@ -398,7 +398,7 @@ Public Class frm_SetUp
             ' Val reads only the digits before the ':', so this compares hours alone. "09:30" and
             ' "09:45" both give 9, so a to-time in the same hour as the from-time is rejected as
             ' not greater.
-            If Val(txt_shift1_to.Text) < Val(txt_shift1_from.Text) Or Val(txt_shift1_to.Text) = Val(txt_shift1_from.Text) Then
+            If Val(Replace(txt_shift1_to.Text, ":", "")) < Val(Replace(txt_shift1_from.Text, ":", "")) Or Val(Replace(txt_shift1_to.Text, ":", "")) = Val(Replace(txt_shift1_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift1_to.Text = ""
                 txt_shift1_to.Focus()
@@ -474,7 +474,7 @@ Public Class frm_SetUp
 
     Private Sub txt_shift2_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift2_to.Validated
         If Len(txt_shift2_from.Text) = 5 Then
-            If Val(txt_shift2_to.Text) < Val(txt_shift2_from.Text) Or Val(txt_shift2_to.Text) = Val(txt_shift2_from.Text) Then
+            If Val(Replace(txt_shift2_to.Text, ":", "")) < Val(Replace(txt_shift2_from.Text, ":", "")) Or Val(Replace(txt_shift2_to.Text, ":", "")) = Val(Replace(txt_shift2_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift2_to.Text = ""
             Else : Exit Sub
@@ -550,7 +550,7 @@ Public Class frm_SetUp
 
     Private Sub txt_shift3_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift3_to.Validated
         If Len(txt_shift3_from.Text) = 5 Then
-            If Val(txt_shift3_to.Text) < Val(txt_shift3_from.Text) Or Val(txt_shift3_to.Text) = Val(txt_shift3_from.Text) Then
+            If Val(Replace(txt_shift3_to.Text, ":", "")) < Val(Replace(txt_shift3_from.Text, ":", "")) Or Val(Replace(txt_shift3_to.Text, ":", "")) = Val(Replace(txt_shift3_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift3_to.Text = ""
                 txt_shift3_to.Focus()
@@ -623,7 +623,7 @@ Public Class frm_SetUp
 
     Private Sub txt_shift4_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift4_to.Validated
         If Len(txt_shift4_from.Text) = 5 Then
-            If Val(txt_shift4_to.Text) < Val(txt_shift4_from.Text) Or Val(txt_shift4_to.Text) = Val(txt_shift4_from.Text) Then
+            If Val(Replace(txt_shift4_to.Text, ":", "")) < Val(Replace(txt_shift4_from.Text, ":", "")) Or Val(Replace(txt_shift4_to.Text, ":", "")) = Val(Replace(txt_shift4_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift4_to.Text = ""
                 txt_shift4_to.Focus()
