@@ -119,6 +119,10 @@ Public Class AppointmentTests
             Dim frm As frm_new = Doctor()
             PlanDay(frm, Day, "", "", "", "")
             Assert.Contains(TestApp.Messages, Function(m) m.Contains("Please Enter Following Data") AndAlso m.Contains("Atleast One From Time"))
+            ' An interval of 0 minutes would never reach the to-time.
+            frm.txt_interval.Text = "0"
+            frm.btn_ok.PerformClick()
+            Assert.Contains(TestApp.Messages, Function(m) m.Contains(".Interval Time."))
             Enter(frm.txt_date, Date.Today.AddDays(-1).ToString("dd/MM/yyyy"))
             Assert.Contains("Appointment of this Date is Closed", TestApp.Messages)
             ' The morning starts between 07 and 12.
@@ -129,6 +133,9 @@ Public Class AppointmentTests
             Enter(frm.txt_fromtime, "09:00")
             Enter(frm.txt_totime, "08:30")
             Assert.Contains(" To Time Must be Greater Than From Time ", TestApp.Messages)
+            ' A to-time later in the same hour is kept.
+            Enter(frm.txt_totime, "09:30")
+            Assert.Equal("09:30", frm.txt_totime.Text)
             Enter(frm.txt_totime, "10:00")
             ' Each shift starts after the earlier shifts end.
             Enter(frm.txt_fromnoon, "09:30")

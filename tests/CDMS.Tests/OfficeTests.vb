@@ -110,8 +110,17 @@ Public Class OfficeTests
             c.txt_dob.Text = "31/02/2020"
             Raise(c.txt_dob, "OnValidating", New CancelEventArgs())
             Assert.Contains("Invalid Date", TestApp.Messages)
+            ' Leaving the locked id box keeps what is typed; after a save an id typed there is looked up.
+            c.txt_name.Text = "asha rao"
+            Raise(c.txt_id, "OnValidated", EventArgs.Empty)
+            Assert.Equal({"1", "asha rao"}, {c.txt_id.Text, c.txt_name.Text})
             c.btn_cancel.PerformClick()
             Assert.Equal(0L, CLng(TestApp.Scalar("select count(*) from contact")))
+            AddContact(c, "asha rao", "asha@mail.com", "pune", "9800000004")
+            AddContact(c, "vijay nair", "vijay@mail.com", "pune", "9800000005")
+            c.txt_id.Text = "1"
+            Raise(c.txt_id, "OnValidated", EventArgs.Empty)
+            Assert.Equal("Asha Rao", c.txt_name.Text)
             TestApp.Messages.Clear()
             TestApp.Forms.frm_new.TabControl1.SelectedIndex = 4
             TestApp.Pump()

@@ -69,6 +69,8 @@ Public Class PatientTests
             f.txt_followup.Text = Module1.dat1.AddDays(7).ToString("dd/MM/yyyy")
             f.txt_recommended.Text = "Dr Rao"
             f.dgv_new_test.Rows(0).Cells(0).Value = True
+            ' The examination grid lists the groups' parameters only, not every code.
+            Assert.Equal({"BP"}, f.dgv_other.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).Where(Function(v) v <> ""))
             Dim bp = f.dgv_other.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "BP")
             bp.Cells(1).Value = "120/80"
             ' Each line typed into the new row, its lists picked; the current cell stays in the line.
@@ -145,6 +147,23 @@ Public Class PatientTests
             ' A patient with no visit shows nobody else's visit.
             Search(f, "Bala")
             Assert.Equal("", f.txt_name.Text)
+            ' Two matches: the window stays for a pick; a day that does not exist in its date filter is refused.
+            Registered(3, "Kiran") : Registered(4, "Kiran")
+            Dim failure As Exception = Nothing
+            TestApp.OnModal = Function(w As Form)
+                                  Dim h = CType(w, frm_helpwindow)
+                                  Try
+                                      h.txt_fld6.Focus() : h.txt_fld6.Text = "31/04/2026" : h.txt_fld7.Focus()
+                                  Catch ex As Exception
+                                      failure = ex
+                                  End Try
+                                  h.txt_fld6.Text = ""
+                                  h.Close()
+                                  Return True
+                              End Function
+            Search(f, "Kiran")
+            Assert.Null(failure)
+            Assert.Contains("Invalid Date", TestApp.Messages)
         Finally
             TestApp.CloseAll()
         End Try
