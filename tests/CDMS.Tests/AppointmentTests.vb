@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Issue 6: the appointment jobs A1-A6, B1-B3, B5 on frm_new's "Appointment" and
+' Planning, booking, blocking, cancelling and reopening days and today's list on frm_new's "Appointment" and
 ' "Today's Appointment" tabs, then the rules they rest on.
 <Collection("forms")>
 Public Class AppointmentTests
@@ -27,7 +27,7 @@ Public Class AppointmentTests
         Return CLng(TestApp.Scalar("select count(*) from Appointment where " & where))
     End Function
 
-    ' A2: the new-slots panel for the doctor shown in cmb_doctor1, a morning and an evening.
+    ' The new-slots panel for the doctor shown in cmb_doctor1, a morning and an evening.
     Private Shared Sub PlanDay(ByVal frm As frm_new, ByVal d As String, ByVal from1 As String, ByVal to1 As String, ByVal from3 As String, ByVal to3 As String)
         frm.TabControl1.SelectedIndex = 1
         frm.btn_add.PerformClick()
@@ -44,7 +44,7 @@ Public Class AppointmentTests
     End Sub
 
     <Fact>
-    Public Sub A1A2PlanADayForEachDoctorAndSeeIt()
+    Public Sub PlanADayForEachDoctorAndSeeIt()
         Try
             Dim frm As frm_new = Doctor()
             PlanDay(frm, Day, "09:00", "10:00", "17:00", "17:30")
@@ -62,7 +62,7 @@ Public Class AppointmentTests
     End Sub
 
     <Fact>
-    Public Sub A3BooksPatientsAndSavesTheGrid()
+    Public Sub BooksPatientsAndSavesTheGrid()
         Try
             Dim frm As frm_new = Doctor()
             PlanDay(frm, Day, "09:00", "09:30", "", "")
@@ -89,7 +89,7 @@ Public Class AppointmentTests
     End Sub
 
     <Fact>
-    Public Sub A4BlocksAndUnblocksDays()
+    Public Sub BlocksAndUnblocksDays()
         Try
             Dim frm As frm_new = Doctor()
             Dim d1 As String = Date.Today.AddDays(5).ToString("dd/MM/yyyy"), d2 As String = Date.Today.AddDays(6).ToString("dd/MM/yyyy")
@@ -156,7 +156,7 @@ Public Class AppointmentTests
         End Try
     End Sub
 
-    ' A5/A6: the cancel or reopen panel for Day, for the chosen shifts, without mail (ReminderTests
+    ' The cancel or reopen panel for Day, for the chosen shifts, without mail (ReminderTests
     ' sends it).
     Private Shared Sub CancelOrReopen(ByVal frm As frm_new, ByVal open As Button, ByVal go As Button, ByVal allShifts As Boolean)
         open.PerformClick()
@@ -168,7 +168,7 @@ Public Class AppointmentTests
     End Sub
 
     <Fact>
-    Public Sub A5A6CancelAndReopenADay()
+    Public Sub CancelAndReopenADay()
         Try
             Dim frm As frm_new = Doctor()
             PlanDay(frm, Day, "09:00", "09:30", "17:00", "17:00")
@@ -191,7 +191,7 @@ Public Class AppointmentTests
         End Try
     End Sub
 
-    ' B2: a same-day appointment through the Today's Appointment panel.
+    ' A same-day appointment through the Today's Appointment panel.
     Private Shared Sub Book(ByVal frm As frm_new, ByVal name As String, ByVal type As String, ByVal regno As String)
         frm.TabControl1.SelectedIndex = 0
         frm.btn_todays_new_appmt.PerformClick()
@@ -204,7 +204,7 @@ Public Class AppointmentTests
     End Sub
 
     <Fact>
-    Public Sub B1B2B3B5TodaysListBookJoinAndOpen()
+    Public Sub TodaysListBookJoinAndOpen()
         Try
             Dim frm As frm_new = Doctor()
             TestApp.RunSql(Module1.tdbpath, "insert into Registration(reg_no,reg_name,reg_sex) values(7,'Kiran','Female')")
@@ -213,17 +213,17 @@ Public Class AppointmentTests
             Assert.Equal(2, TestApp.Messages.Where(Function(m) m = "Successfully Saved").Count())
             Assert.Equal({"Meena", "Kiran"}, frm.dgv_today.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).Where(Function(v) v <> ""))
             Assert.Equal(2L, Count("appmt_shift='M' and appmt_drname=" & Module1.drsrno & " and appmt_date='" & Module1.Insert_Date(Module1.global_date) & "'"))
-            ' B1: the afternoon list is empty, ALL lists both.
+            ' The afternoon list is empty, ALL lists both.
             frm.cmb_shift.SelectedIndex = 2
             Assert.Equal(0, frm.dgv_today.Rows.Cast(Of DataGridViewRow).Count(Function(r) CStr(r.Cells(1).Value) <> ""))
             frm.cmb_shift.SelectedIndex = 1
-            ' B3: Kiran arrives.
+            ' Kiran arrives.
             frm.dgv_today.CurrentCell = frm.dgv_today.Rows(1).Cells(8)
             frm.dgv_today.CurrentCell.Value = True
             frm.dgv_today.BeginEdit(False)
             frm.dgv_today.EndEdit()
             Assert.Equal("T", TestApp.Scalar("select appmt_join from Appointment where appmt_regno=7"))
-            ' B5: a double-click on the reg no opens the patient tab.
+            ' A double-click on the reg no opens the patient tab.
             frm.dgv_today.CurrentCell = frm.dgv_today.Rows(1).Cells(9)
             GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.dgv_today, {New DataGridViewCellEventArgs(9, 1)})
             Assert.Equal(2, frm.TabControl1.SelectedIndex)

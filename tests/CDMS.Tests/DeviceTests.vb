@@ -1,7 +1,7 @@
 Imports System.IO
 
-' C8 voice note (winmm stand-in), C10 profile photo (Form1 over the avicap32/user32 stand-ins),
-' C11 doctor availability board.
+' The voice note (winmm stand-in), the profile photo (Form1 over the avicap32/user32 stand-ins),
+' the doctor availability board.
 <Collection("forms")>
 Public Class DeviceTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
-' Issue 4: frm_new's designer Part3/Part4 place every control the code uses.
+' frm_new's designer Part3/Part4 place every control the code uses.
 <Collection("forms")>
 Public Class FrmNewLayoutTests
 
@@ -14,7 +14,7 @@ Public Class FrmNewLayoutTests
             Assert.True(frm.Visible)
             Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
             Dim bad As New List(Of String)
-            ' Every control of the form, the unplaced list of issue 4 among them.
+            ' Every control of the form, those once left unplaced among them.
             For Each fld As FieldInfo In GetType(frm_new).GetFields(flags)
                 Dim c = TryCast(fld.GetValue(frm), Control)
                 If c IsNot Nothing AndAlso (c.Parent Is Nothing OrElse c.Width = 0 OrElse c.Height = 0) Then bad.Add(fld.Name)

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Mono.Data.Sqlite
 
-' L10: Uninstall against the licence server stand-in (stubs/licence/refuse.py
+' Uninstall against the licence server stand-in (stubs/licence/refuse.py
 ' on 127.0.0.1:1433), which refuses every login: it refuses at once and nothing changes.
 <Collection("forms")>
 Public Class LicenceTests
@@ -28,7 +28,7 @@ Public Class LicenceTests
         End Using
     End Function
 
-    ' L7: on an empty store the licence dialog asks for a key; the licence server refuses it:
+    ' On an empty store the licence dialog asks for a key; the licence server refuses it:
     ' "Server Not Found", nothing registered, and the program is told to end.
     <Fact>
     Public Sub RegistrationIsRefused()
@@ -57,7 +57,7 @@ Public Class LicenceTests
         End Try
     End Sub
 
-    ' L10: Uninstall goes to the licence server first; refused, the installation stays as it was.
+    ' Uninstall goes to the licence server first; refused, the installation stays as it was.
     <Fact>
     Public Sub UninstallIsRefused()
         Try

@@ -1,4 +1,4 @@
-' L1/L2: the start, a user made by New User, the login that reaches the MDI with frm_new.
+' The start, a user made by New User, the login that reaches the MDI with frm_new.
 <Collection("forms")>
 Public Class LoginTests
 

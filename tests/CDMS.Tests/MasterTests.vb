@@ -40,7 +40,7 @@ Friend Module UserInput
 
 End Module
 
-' M1-M3: the code lists, the examination groups and the medicine master, from frm_new's tabs.
+' The code lists, the examination groups and the medicine master, from frm_new's tabs.
 <Collection("forms")>
 Public Class MasterTests
 

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.IO
 
-' O1-O5: address book, diary, e-mail with the contact search, address print.
+' Address book, diary, e-mail with the contact search, address print.
 <Collection("forms")>
 Public Class OfficeTests
 

@@ -1,4 +1,4 @@
-' C1-C7: the patient/visit tab (TabPage3) of frm_new with frm_helpwindow for look-ups.
+' The patient/visit tab (TabPage3) of frm_new with frm_helpwindow for look-ups.
 <Collection("forms")>
 Public Class PatientTests
 

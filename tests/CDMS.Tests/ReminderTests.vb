@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Net
 
-' S1-S3 (SMS through the gateway stand-in) and the mails of A5, A6 and O3 (SMTP stand-in).
+' The SMS reminders (gateway stand-in) and the mails of cancel, reopen and the E-mail form (SMTP stand-in).
 <Collection("forms")>
 Public Class ReminderTests
 
@@ -151,7 +151,7 @@ Public Class ReminderTests
                 f.btn_appmt_cancelation.PerformClick()
                 Assert.Contains("Appointments Cancelled", TestApp.Messages)
                 Assert.Equal({"meena@example.com, uma@example.com"}, smtp.MailTo())
-                ' A6: the reopened appointments get the reopen mail.
+                ' The reopened appointments get the reopen mail.
                 f.Button3.PerformClick()
                 MailPanel(f, smtp)
                 f.BTN_REOPEN.PerformClick()

@@ -1,10 +1,10 @@
 Imports System.IO
 
-' R1-R11 and C9: the Report tab's PREPARE (and VIEW, PRINT, CANCEL) and the prescription print,
+' The Report tab's PREPARE (and VIEW, PRINT, CANCEL) and the prescription print,
 ' each read back from the workbook the Excel stand-in saved under C:\Reports.
 ' The visits, masters and appointments are seeded with plain SQL in the form the program's own
 ' saves write them (frm_new.10.vb visit save, frm_medicine, frm_codemaster, the appointment
-' grid): those saves are other jobs (C4, M1-M3, A3), not the ones under test here.
+' grid): those saves have their own tests (PatientTests, MasterTests, AppointmentTests).
 <Collection("forms")>
 Public Class ReportTests
 
@@ -63,7 +63,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R1DateWiseExaminationDataForAGroup()
+    Public Sub DateWiseExaminationDataForAGroup()
         Try
             Dim f As frm_new = Open()
             f.txt_ptno.Text = "1"
@@ -76,7 +76,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R2FollowUp()
+    Public Sub FollowUpReport()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rdb_FUP), "Doctor Name: ADMIN", "10/03/2026|1|Ravi Kumar|9800000001|ravi@x.in", "Doctor Name: Dr asha", "12/03/2026|2|Meena Shah|9800000002|meena@x.in")
@@ -87,7 +87,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R3RecommendedBy()
+    Public Sub RecommendedByReport()
         Try
             Dim f As frm_new = Open()
             Dim got = Prepare(f, f.rdb_recby)
@@ -101,7 +101,7 @@ Public Class ReportTests
 
     ' Total Days is the sum of the prescribed days, per drug and per company.
     <Fact>
-    Public Sub R4DrugWiseConsumption()
+    Public Sub DrugWiseConsumption()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rdb_drug), "ADMIN", "Cipla|Paracetamol|1|5", "||1|5", "Sun|Cetirizine|1|3", "||1|3",
@@ -113,7 +113,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R5CompanyWiseConsumption()
+    Public Sub CompanyWiseConsumption()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rdb_company), "ADMIN", "Cipla||1|5", "Sun||1|3", "Dr asha", "Cipla||2|10")
@@ -123,7 +123,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R6PatientDetail()
+    Public Sub PatientDetail()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rb_pres), "ADMIN",
@@ -138,7 +138,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R7AppointmentDetail()
+    Public Sub AppointmentDetail()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rb_appmt), "ADMIN", "02/03/2026|09:30|Morning|New|RAVI KUMAR|ravi@x.in|9800000001",
@@ -149,7 +149,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R8DailyPatientSummary()
+    Public Sub DailyPatientSummary()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rb_dpr), "ADMIN", "1|Mr. Ravi Kumar|12 Hill Rd|9800000001|02/03/2026|200",
@@ -161,7 +161,7 @@ Public Class ReportTests
 
     ' Detail by investigation, then the summary's count per investigation.
     <Fact>
-    Public Sub R9PeriodicalInvestigation()
+    Public Sub PeriodicalInvestigation()
         Try
             Dim f As frm_new = Open()
             f.rb_diag.Checked = True
@@ -181,7 +181,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R10InvestigationCentreWise()
+    Public Sub InvestigationCentreWise()
         Try
             Dim f As frm_new = Open()
             f.rb_dcenter.Checked = True
@@ -195,7 +195,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub R11FeesWithTotals()
+    Public Sub FeesWithTotals()
         Try
             Dim f As frm_new = Open()
             Rows(Prepare(f, f.rdb_fees), "Doctor Name: ADMIN", "02/03/2026|1|Ravi Kumar|200|50|250", "Total|||200|50|250",
@@ -207,9 +207,9 @@ Public Class ReportTests
         End Try
     End Sub
 
-    ' C9: the visit in the Registration tab (reg no and visit srno as browsing a visit sets them).
+    ' The visit in the Registration tab (reg no and visit srno as browsing a visit sets them).
     <Fact>
-    Public Sub C9PrescriptionPrint()
+    Public Sub PrescriptionPrint()
         Try
             Dim f As frm_new = Open()
             f.TabControl1.SelectedTab = f.TabPage3

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Mono.Data.Sqlite
 
-' L3-L10: users, password, set-up, the login screen's panels, and the installation dialog
+' Users, password, set-up, the login screen's panels, and the installation dialog
 ' (interops frm_SetupInstall) with the licence server that is never there.
 <Collection("forms")>
 Public Class UserTests
@@ -63,7 +63,7 @@ Public Class UserTests
         TestApp.OnModal = Nothing
     End Sub
 
-    ' L3: Edit User, opened after a New User in the same session of the login screen (the same form),
+    ' Edit User, opened after a New User in the same session of the login screen (the same form),
     ' loads the user typed on the login screen and saves the change; only a name typed in Add mode
     ' is checked as taken.
     <Fact>
@@ -91,7 +91,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L3 rules: required fields, a name already taken, and the shift times.
+    ' New User rules: required fields, a name already taken, and the shift times.
     <Fact>
     Public Sub NewUserRules()
         Try
@@ -132,7 +132,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L4: Change Password; a wrong old password is "Invalid User" and changes nothing.
+    ' Change Password; a wrong old password is "Invalid User" and changes nothing.
     <Fact>
     Public Sub ChangePassword()
         Try
@@ -155,7 +155,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L5: ADMIN's Set Up saves twice (insert or update) and reloads; what its hidden boxes hold
+    ' ADMIN's Set Up saves twice (insert or update) and reloads; what its hidden boxes hold
     ' (doctor, fees, shifts) survives the saves.
     <Fact>
     Public Sub SetUpSavesAndReloads()
@@ -187,7 +187,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L5 rule: the second shift starts after the first one ends, whatever its own end. (Set Up's
+    ' Set Up rule: the second shift starts after the first one ends, whatever its own end. (Set Up's
     ' designer hides its shift boxes; they are shown here to reach the form's own checks.)
     <Fact>
     Public Sub SetUpSecondShiftAfterFirst()
@@ -219,7 +219,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L6: Help panel (Set Up only for ADMIN), About panel and back.
+    ' Help panel (Set Up only for ADMIN), About panel and back.
     <Fact>
     Public Sub AboutAndHelpPanels()
         Try
@@ -239,7 +239,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L8: Not Yet, offered when the store says prj_activate = 'A', stamps the demo and goes on.
+    ' Not Yet, offered when the store says prj_activate = 'A', stamps the demo and goes on.
     ' Installed 40 days ago (the store's stamp and the database's install_date, which LOGIN counts
     ' from), the demo has expired: LOGIN is refused and the program ends.
     <Fact>
@@ -269,7 +269,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L1: the installation dialog closed by its close box, nothing registered, ends the program as
+    ' The installation dialog closed by its close box, nothing registered, ends the program as
     ' Cancel does, within the login screen's Load (showing it then fails, as at the start): no
     ' login screen is left for LOGIN, nor any other window.
     <Fact>
@@ -286,7 +286,7 @@ Public Class UserTests
         End Try
     End Sub
 
-    ' L9: the DSN choice opens the DSN (an unknown one is refused), is saved, and after a restart
+    ' The DSN choice opens the DSN (an unknown one is refused), is saved, and after a restart
     ' the login screen reads its user through ODBC (the wrong password, then the right one filling
     ' Work As), and so do the screens of the main window.
     <Fact>
