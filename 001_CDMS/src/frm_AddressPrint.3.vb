@@ -142,7 +142,7 @@ Partial Public Class frm_AddressPrint
         End If
         On Error GoTo 0
         fsoo = Nothing
-        ws.Range("A1:Q" & x).Borders.LineStyle = 1
+        ws.Range("A1:Q" & x).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
         ws.Range("A1:Z" & x).WrapText = True
 
         With ws.PageSetup

@@ -199,7 +199,7 @@ Partial Public Class frm_AddressPrint
                 ws.Range("A" & Ri + 5 & ":E" & Ri + 5).RowHeight = 12
                 ws.Range("A" & Ri + 4 & ":E" & Ri + 4).RowHeight = 12
                 ws.Range("A" & Ri + 1 & ":E" & Ri + 3).RowHeight = 12
-                ws.Range("A" & Ri + 8 & ":E" & Ri + 8).Borders.LineStyle = 1
+                ws.Range("A" & Ri + 8 & ":E" & Ri + 8).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
 
                 rowno = rowno + 1
 WithOutabort:
@@ -316,7 +316,7 @@ WithOutabort:
                     ws.Range("G" & Ri + 5 & ":K" & Ri + 5).RowHeight = 12
                     ws.Range("G" & Ri + 4 & ":K" & Ri + 4).RowHeight = 12
                     ws.Range("G" & Ri + 1 & ":K" & Ri + 3).RowHeight = 12
-                    ws.Range("G" & Ri + 8 & ":K" & Ri + 8).Borders.LineStyle = 1
+                    ws.Range("G" & Ri + 8 & ":K" & Ri + 8).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
 
                     rowno = rowno + 1
                     Ri = Ri + 9
@@ -436,7 +436,7 @@ WithOutabort:
                 ws.Range("A" & Ri + 5 & ":C" & Ri + 5).RowHeight = 12
                 ws.Range("A" & Ri + 4 & ":C" & Ri + 4).RowHeight = 12
                 ws.Range("A" & Ri + 1 & ":C" & Ri + 3).RowHeight = 12
-                ws.Range("A" & Ri + 8 & ":C" & Ri + 8).Borders.LineStyle = 1
+                ws.Range("A" & Ri + 8 & ":C" & Ri + 8).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
 
                 rowno = rowno + 1
 WOabort:
@@ -519,7 +519,7 @@ WOabort:
                 ws.Range("E" & Ri + 5 & ":G" & Ri + 5).RowHeight = 12
                 ws.Range("E" & Ri + 4 & ":G" & Ri + 4).RowHeight = 12
                 ws.Range("E" & Ri + 1 & ":G" & Ri + 3).RowHeight = 12
-                ws.Range("E" & Ri + 8 & ":G" & Ri + 8).Borders.LineStyle = 1
+                ws.Range("E" & Ri + 8 & ":G" & Ri + 8).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
 
                 rowno = rowno + 1
 
@@ -603,7 +603,7 @@ abort2:
                 ws.Range("I" & Ri + 5 & ":K" & Ri + 5).RowHeight = 12
                 ws.Range("I" & Ri + 4 & ":K" & Ri + 4).RowHeight = 12
                 ws.Range("I" & Ri + 1 & ":K" & Ri + 3).RowHeight = 12
-                ws.Range("I" & Ri + 8 & ":K" & Ri + 8).Borders.LineStyle = 1
+                ws.Range("I" & Ri + 8 & ":K" & Ri + 8).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
 
                 rowno = rowno + 1
                 Ri = Ri + 9

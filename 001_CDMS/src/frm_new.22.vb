@@ -107,9 +107,9 @@ Partial Public Class frm_new
 
     Public Sub Page_SetUp_Diagnosis()
         ' CurrentRow_No is joined into the address as text, so a value of 25 with last_col "H"
-        ' gives "A1:H25". -4108 is Excel's centre constant.
-        ws.Range("A1:" & last_col & CurrentRow_No).Borders.LineStyle = 1
-        ws.Range("A1:" & last_col & CurrentRow_No).VerticalAlignment = -4108
+        ' gives "A1:H25".
+        ws.Range("A1:" & last_col & CurrentRow_No).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
+        ws.Range("A1:" & last_col & CurrentRow_No).VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
         App_Excel.ActiveWindow.Zoom = 100
         ws.PageSetup.Zoom = 80
         App_Excel.ActiveWindow.DisplayZeros = False
@@ -187,8 +187,8 @@ Partial Public Class frm_new
     Public Sub Page_SetUp_DCenter()
 
         ' The centre report measures its last column with col_str, not last_col.
-        ws.Range("A1:" & col_str & CurrentRow_No).Borders.LineStyle = 1
-        ws.Range("A1:" & col_str & CurrentRow_No).VerticalAlignment = -4108
+        ws.Range("A1:" & col_str & CurrentRow_No).Borders.LineStyle = Excel.XlLineStyle.xlContinuous
+        ws.Range("A1:" & col_str & CurrentRow_No).VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
         App_Excel.ActiveWindow.Zoom = 100
         ws.PageSetup.Zoom = 80
         App_Excel.ActiveWindow.DisplayZeros = False

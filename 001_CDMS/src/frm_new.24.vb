@@ -124,7 +124,7 @@ Partial Public Class frm_new
                 rs_sel = Getdata(tmp_str)
                 If rs_sel.Tables(0).Rows.Count > 0 Then
                     CurrentRow_No = CurrentRow_No + 1
-                    ws.Range("A" & CurrentRow_No).Interior.Color = 12632256.0
+                    ws.Range("A" & CurrentRow_No).Interior.Color = Color_HeaderBack
                     ws.Range("A" & CurrentRow_No).FormulaR1C1 = "Date"
                     ws.Range("A" & CurrentRow_No).ColumnWidth = 10
                     tmp_col = 65
@@ -139,7 +139,7 @@ Partial Public Class frm_new
                         Else
                             col_str = Chr(tmp_col)
                         End If
-                        ws.Range(col_str & CurrentRow_No).Interior.Color = 12632256.0
+                        ws.Range(col_str & CurrentRow_No).Interior.Color = Color_HeaderBack
                         ws.Range(col_str & CurrentRow_No).FormulaR1C1 = UCase(rs_sel.Tables(0).Rows(sel_row)("code_name").ToString & "")
                         ws.Range(col_str & CurrentRow_No).ColumnWidth = 12
                         tmp_arr(tmp_index) = rs_sel.Tables(0).Rows(sel_row)("code_srno") & Space(10) & col_str
@@ -202,12 +202,12 @@ Partial Public Class frm_new
         ws.Range("a1:e1").HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         ws.Range("a1:e1").FormulaR1C1 = heading
         ws.Range("a1:e1").Font.Bold = True
-        ws.Range("a1:e1").Interior.Color = 12632256.0
+        ws.Range("a1:e1").Interior.Color = Color_HeaderBack
         ws.Range("a2:e2").MergeCells = True
         ws.Range("a2:e2").HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         ws.Range("a2:e2").FormulaR1C1 = "From Date : " & txt_rptfrom.Text & " To Date : " & txt_rpto.Text & ""
         ws.Range("a2:e2").Font.Bold = True
-        ws.Range("a2:e2").Interior.Color = 12632256.0
+        ws.Range("a2:e2").Interior.Color = Color_HeaderBack
         App_Excel.ActiveWindow.Zoom = 100
         ' Hides zero values in the active window.
         App_Excel.ActiveWindow.DisplayZeros = False

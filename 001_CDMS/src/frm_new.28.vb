@@ -119,7 +119,7 @@ Partial Public Class frm_new
         ' The masked box text is written as typed, without being parsed as a date.
         ws.Range("A2").FormulaR1C1 = "From Date : " & txt_rptfrom.Text & " To Date : " & txt_rpto.Text
 
-        ws.Range("A" & CurrentRow_No & ":" & col_str & CurrentRow_No).Interior.Color = 12632256.0
+        ws.Range("A" & CurrentRow_No & ":" & col_str & CurrentRow_No).Interior.Color = Color_HeaderBack
         ws.Range("A" & CurrentRow_No & ":" & col_str & CurrentRow_No).VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
         ws.Range("A" & CurrentRow_No & ":" & col_str & CurrentRow_No).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         ws.Range("A" & CurrentRow_No & ":" & col_str & CurrentRow_No).Font.Bold = True
@@ -243,7 +243,7 @@ Partial Public Class frm_new
 
         ws.Range("A2").FormulaR1C1 = "From Date : " & txt_rptfrom.Text & " To Date : " & txt_rpto.Text
 
-        ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).Interior.Color = 12632256.0
+        ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).Interior.Color = Color_HeaderBack
         ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
         ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).Font.Bold = True
@@ -285,7 +285,7 @@ Partial Public Class frm_new
 
         ws.Range("A2").FormulaR1C1 = "From Date : " & txt_rptfrom.Text & " To Date : " & txt_rpto.Text
 
-        ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).Interior.Color = 12632256.0
+        ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).Interior.Color = Color_HeaderBack
         ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).VerticalAlignment = Excel.XlVAlign.xlVAlignCenter
         ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
         ws.Range("A" & CurrentRow_No & ":" & last_col & CurrentRow_No).Font.Bold = True
