@@ -13,11 +13,11 @@ Partial Public Class frm_new
         End If
         Dim str, strinsert, tablename, flname, strgroupby, orderby, st1, strgroupby1 As String
         Dim ds, ds2, Ds_main As New DataSet
-        Dim row_count, row_count_count, avg_row_count As Integer
+        Dim row_count, drug_rows, days_sum As Integer
         Dim avr As Double
-        Dim today_date, prestr As String
+        Dim doctor_key, prestr As String
         Dim i As Integer
-        Dim pestr, comp, drug_count, drug_days As String
+        Dim pestr, comp, drug_key, drug_days As String
         Dim rw_cnt, dy_sum As Integer
         ' Starting with " 1=1 " lets every later filter be added with a leading "and", whether or
         ' not a date filter came first.
@@ -25,8 +25,8 @@ Partial Public Class frm_new
         strgroupby = ""
         strgroupby1 = ""
         orderby = ""
-        row_count_count = 0
-        avg_row_count = 0
+        drug_rows = 0
+        days_sum = 0
         rw_cnt = 0
         dy_sum = 0
         comp = ""
@@ -78,9 +78,8 @@ Partial Public Class frm_new
             While row_count < ds.Tables(0).Rows.Count
                 dy_sum = 0
                 rw_cnt = 0
-                ' today_date holds the doctor key (check_by), not a date. A bold merged A:D row
-                ' with the doctor's name opens each doctor block.
-                today_date = Trim(ds.Tables(0).Rows(row_count)("check_by") & "")
+                ' A bold merged A:D row with the doctor's name opens each doctor block.
+                doctor_key = Trim(ds.Tables(0).Rows(row_count)("check_by") & "")
                 CurrentRow_No = CurrentRow_No + 1
 
                 ws.Range("A" & CurrentRow_No & ":D" & CurrentRow_No).MergeCells = True
@@ -89,21 +88,20 @@ Partial Public Class frm_new
                 ' Each nested loop stops on the row count as well as on its key. Its While
                 ' condition reads Rows(row_count), which would fail past the last row. Exit While
                 ' leaves only the innermost loop, so every level checks again.
-                While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date
+                While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = doctor_key
                     CurrentRow_No = CurrentRow_No + 1
                     comp = ds.Tables(0).Rows(row_count)("medicine_company") & ""
                     rw_cnt = 0
                     dy_sum = 0
-                    While (Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp)
-                        ' drug_count holds the drug's medicine_srno key, not a count.
-                        drug_count = Trim(ds.Tables(0).Rows(row_count)("medicine_srno") & "")
-                        avg_row_count = 0
-                        row_count_count = 0
-                        While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp And ds.Tables(0).Rows(row_count)("medicine_srno") & "" = drug_count
-                            row_count_count = row_count_count + 1
+                    While (Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = doctor_key And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp)
+                        drug_key = Trim(ds.Tables(0).Rows(row_count)("medicine_srno") & "")
+                        days_sum = 0
+                        drug_rows = 0
+                        While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = doctor_key And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp And ds.Tables(0).Rows(row_count)("medicine_srno") & "" = drug_key
+                            drug_rows = drug_rows + 1
                             ws.Range("A" & CurrentRow_No & ":B" & CurrentRow_No).MergeCells = True
                             ws.Range("A" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("medicine_company") & "")
-                            avg_row_count = avg_row_count + Val(ds.Tables(0).Rows(row_count)("pm_days") & "")
+                            days_sum = days_sum + Val(ds.Tables(0).Rows(row_count)("pm_days") & "")
                             row_count = row_count + 1
                             If row_count = ds.Tables(0).Rows.Count Then
                                 Exit While
@@ -111,8 +109,8 @@ Partial Public Class frm_new
                         End While
                         ' rw_cnt and dy_sum add up all drugs of one company, and they are reset at
                         ' each new company.
-                        rw_cnt = rw_cnt + row_count_count
-                        dy_sum = dy_sum + avg_row_count
+                        rw_cnt = rw_cnt + drug_rows
+                        dy_sum = dy_sum + days_sum
                         If row_count = ds.Tables(0).Rows.Count Then
                             Exit While
                         End If
@@ -144,18 +142,18 @@ Partial Public Class frm_new
         End If
         Dim str, strinsert, tablename, flname, strgroupby, orderby, st1, strgroupby1 As String
         Dim ds, ds2, Ds_main As New DataSet
-        Dim row_count, row_count_count, avg_row_count As Integer
+        Dim row_count, drug_rows, days_sum As Integer
         Dim avr As Double
-        Dim today_date, prestr As String
+        Dim doctor_key, prestr As String
         Dim i As Integer
-        Dim pestr, comp, drug_count, drug_days As String
+        Dim pestr, comp, drug_key, drug_days As String
         Dim rw_cnt, dy_sum As Integer
         prestr = " 1=1 "
         strgroupby = ""
         strgroupby1 = ""
         orderby = ""
-        row_count_count = 0
-        avg_row_count = 0
+        drug_rows = 0
+        days_sum = 0
         rw_cnt = 0
         dy_sum = 0
         comp = ""
@@ -199,36 +197,36 @@ Partial Public Class frm_new
             CurrentRow_No = CurrentRow_No + 1
             dy_sum = 0
             rw_cnt = 0
-            today_date = Trim(ds.Tables(0).Rows(row_count)("check_by") & "")
+            doctor_key = Trim(ds.Tables(0).Rows(row_count)("check_by") & "")
             ws.Range("A" & CurrentRow_No & ":D" & CurrentRow_No).MergeCells = True
             ws.Range("A" & CurrentRow_No & ":D" & CurrentRow_No).Font.Bold = True
             ws.Range("A" & CurrentRow_No & ":D" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("doctor_name") & "")
 
-            While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date
+            While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = doctor_key
                 comp = ds.Tables(0).Rows(row_count)("medicine_company") & ""
                 rw_cnt = 0
                 dy_sum = 0
-                While (Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp)
-                    drug_count = Trim(ds.Tables(0).Rows(row_count)("medicine_srno") & "")
+                While (Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = doctor_key And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp)
+                    drug_key = Trim(ds.Tables(0).Rows(row_count)("medicine_srno") & "")
                     ' Each drug gets its own row: A is the company, B the drug name, C its
                     ' prescription count, D its total.
                     CurrentRow_No = CurrentRow_No + 1
-                    avg_row_count = 0
-                    row_count_count = 0
-                    While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = today_date And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp And ds.Tables(0).Rows(row_count)("medicine_srno") & "" = drug_count
-                        row_count_count = row_count_count + 1
+                    days_sum = 0
+                    drug_rows = 0
+                    While Trim(ds.Tables(0).Rows(row_count)("check_by") & "") = doctor_key And ds.Tables(0).Rows(row_count)("medicine_company") & "" = comp And ds.Tables(0).Rows(row_count)("medicine_srno") & "" = drug_key
+                        drug_rows = drug_rows + 1
                         ws.Range("A" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("medicine_company") & "")
                         ws.Range("B" & CurrentRow_No).FormulaR1C1 = Trim(ds.Tables(0).Rows(row_count)("medicine_name") & "")
-                        avg_row_count = avg_row_count + Val(ds.Tables(0).Rows(row_count)("pm_days") & "")
+                        days_sum = days_sum + Val(ds.Tables(0).Rows(row_count)("pm_days") & "")
                         row_count = row_count + 1
                         If row_count = ds.Tables(0).Rows.Count Then
                             Exit While
                         End If
                     End While
-                    ws.Range("C" & CurrentRow_No).FormulaR1C1 = row_count_count
-                    ws.Range("D" & CurrentRow_No).FormulaR1C1 = avg_row_count
-                    rw_cnt = rw_cnt + row_count_count
-                    dy_sum = dy_sum + avg_row_count
+                    ws.Range("C" & CurrentRow_No).FormulaR1C1 = drug_rows
+                    ws.Range("D" & CurrentRow_No).FormulaR1C1 = days_sum
+                    rw_cnt = rw_cnt + drug_rows
+                    dy_sum = dy_sum + days_sum
                     If row_count = ds.Tables(0).Rows.Count Then
                         Exit While
                     End If
