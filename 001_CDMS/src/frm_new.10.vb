@@ -13,7 +13,7 @@ Partial Public Class frm_new
         If drworkas = "Staff" Then Exit Sub
         Dim compare_stmt As String
         Dim ds As New DataSet
-        Dim global_date As String
+        Dim exam_date As String
         Dim symptoms As String
         Dim remarks As String
         Dim diagnosis As String
@@ -41,15 +41,15 @@ Partial Public Class frm_new
         Dim r_m As Integer
         Dim r_n As Integer
         Dim s As Integer
-        Dim current_shift As Integer
+        Dim visit_srno As Integer
 
-        global_date = Microsoft.VisualBasic.Left(Trim(cmb_exam_date.Text), 10)
-        If global_date = "" Then global_date = Module1.global_date
+        exam_date = Microsoft.VisualBasic.Left(Trim(cmb_exam_date.Text), 10)
+        If exam_date = "" Then exam_date = Module1.global_date
         If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1))
         If tmp_drsrno = 0 Then tmp_drsrno = drsrno
         ' Saving is allowed only for the session's own date, shift and doctor. An empty exam date
         ' or shift falls back to the session values, and tmp_drsrno 0 means the current doctor.
-        If global_date <> Module1.global_date Or Lbl_shift.Text <> UCase(Microsoft.VisualBasic.Left(global_shift, 1)) Or tmp_drsrno <> drsrno Then
+        If exam_date <> Module1.global_date Or Lbl_shift.Text <> UCase(Microsoft.VisualBasic.Left(global_shift, 1)) Or tmp_drsrno <> drsrno Then
             Exit Sub
         End If
 
@@ -99,7 +99,7 @@ Partial Public Class frm_new
         i_rowno = 0
         n_s = 0
         var_flag = 0
-        global_date = ""
+        exam_date = ""
         Try
             Dim appropriate As Boolean
             ' A True result ends the save before anything is written.
@@ -109,13 +109,13 @@ Partial Public Class frm_new
             End If
             If Trim(txt_regno.Text) <> "" Then
                 mode = "EDIT"
-                global_date = Microsoft.VisualBasic.Left(Trim(cmb_exam_date.Text), 10)
-                If global_date = "" Then global_date = Module1.global_date
+                exam_date = Microsoft.VisualBasic.Left(Trim(cmb_exam_date.Text), 10)
+                If exam_date = "" Then exam_date = Module1.global_date
                 If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1))
 
                 ' Edits are refused for any date other than today's. When save_from_other is set,
                 ' the save still stops, but no message is shown.
-                If global_date <> Module1.global_date Then
+                If exam_date <> Module1.global_date Then
                     If save_from_other = "" Then
                         MessageBox.Show("Permission Denied To Edit in Previous Date or on another doctors details")
                         flag_count = 0
@@ -181,9 +181,9 @@ Partial Public Class frm_new
             ' An edit of an existing visit deletes the visit's child rows and writes them again
             ' below from the grids, so every grid must hold the full set and not just the changes.
             If mode = "EDIT" And Val(txt_srno.Text) <> 0 Then
-                If global_date = "" Then global_date = Module1.global_date
+                If exam_date = "" Then exam_date = Module1.global_date
                 If Lbl_shift.Text = "" Then Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1))
-                If global_date = Module1.global_date And Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1)) And tmp_drsrno = drsrno Then
+                If exam_date = Module1.global_date And Lbl_shift.Text = UCase(Microsoft.VisualBasic.Left(global_shift, 1)) And tmp_drsrno = drsrno Then
                     aa = "delete from Registration_medicine where pm_checkby=" & Val(txt_srno.Text) & " "
                     IUD(aa)
                     aa = ""
@@ -198,10 +198,9 @@ Partial Public Class frm_new
                     IUD(aa)
                     aa = "Delete from Regd1 where regd_srno=" & Val(txt_srno.Text) & " "
                     IUD(aa)
-                    ' From here on current_shift holds the visit's dsrno, not a shift. Every child
-                    ' row (regd1, Registration_gt, Registration_medicine, Attachment) is keyed by
-                    ' it.
-                    current_shift = CInt(txt_srno.Text)
+                    ' Every child row (regd1, Registration_gt, Registration_medicine, Attachment) is
+                    ' keyed by the visit's dsrno.
+                    visit_srno = CInt(txt_srno.Text)
                 End If
             Else
                 ' A new visit with no pending amount starts with the whole package cost pending.
@@ -213,7 +212,7 @@ Partial Public Class frm_new
                 ' the first matching row is used.
                 aa = "Select * from Registration_d where reg_no=" & Val(txt_regno.Text) & " and examination_date='" & Insert_Date(Module1.global_date) & "'and shift='" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "' and check_by=" & drsrno & " "
                 ds = Getdata(aa)
-                current_shift = Val(ds.Tables(0).Rows(0).Item("dsrno").ToString & "")
+                visit_srno = Val(ds.Tables(0).Rows(0).Item("dsrno").ToString & "")
             End If
 
             ' Mid is 1-based, so row k takes characters 50k+1 to 50k+50 of each field; a shorter
@@ -222,7 +221,7 @@ Partial Public Class frm_new
                 symptoms = Mid(ssymptoms, r_m, 50)
                 diagnosis = Mid(sdiagnosis, r_m, 50)
                 remarks = Mid(sremarks, r_m, 50)
-                aa = "insert into regd1(symptoms,remark,diagnose,regd_srno)values('" & SqlText(symptoms) & "','" & SqlText(remarks) & "','" & SqlText(diagnosis) & "'," & current_shift & ")"
+                aa = "insert into regd1(symptoms,remark,diagnose,regd_srno)values('" & SqlText(symptoms) & "','" & SqlText(remarks) & "','" & SqlText(diagnosis) & "'," & visit_srno & ")"
                 IUD(aa)
                 r_m += 50
             Next
@@ -366,7 +365,7 @@ Partial Public Class frm_new
                 ' and later marks the checkup flags.
                 If Trim(dgv_other.Rows(test_no).Cells(1).Value) = "" Then
                 Else
-                    aa = "insert into Registration_gt(reg_no,pg_code,pg_value,pg_id,pg_examdate,pg_regdc,pg_shift,pg_checkby)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_other.Rows(test_no).Cells(2).Value)) & "','" & SqlText(Trim(dgv_other.Rows(test_no).Cells(1).Value)) & "','G','" & Insert_Date(Module1.global_date) & "','" & SqlText(dgv_other.Rows(test_no).Cells(3).Value) & "','" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "'," & current_shift & ")"
+                    aa = "insert into Registration_gt(reg_no,pg_code,pg_value,pg_id,pg_examdate,pg_regdc,pg_shift,pg_checkby)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_other.Rows(test_no).Cells(2).Value)) & "','" & SqlText(Trim(dgv_other.Rows(test_no).Cells(1).Value)) & "','G','" & Insert_Date(Module1.global_date) & "','" & SqlText(dgv_other.Rows(test_no).Cells(3).Value) & "','" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "'," & visit_srno & ")"
                     IUD(aa)
                     c_s = c_s + 1
                 End If
@@ -376,7 +375,7 @@ Partial Public Class frm_new
                 ' Only tests ticked in cell 0 are saved. pg_id comes from cell 3, which is 'T' for
                 ' codes added above.
                 If dgv_new_test.Rows(ui).Cells(0).Value = True Then
-                    aa = "insert into Registration_gt(reg_no,pg_code,pg_id,pg_examdate,pg_regdc,pg_checkby,pg_shift,pg_value)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(2).Value)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(3).Value)) & "','" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(4).Value)) & "'," & current_shift & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(5).Value)) & "')"
+                    aa = "insert into Registration_gt(reg_no,pg_code,pg_id,pg_examdate,pg_regdc,pg_checkby,pg_shift,pg_value)values(" & Val(txt_regno.Text) & ",'" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(2).Value)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(3).Value)) & "','" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(4).Value)) & "'," & visit_srno & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "','" & SqlText(Trim(dgv_new_test.Rows(ui).Cells(5).Value)) & "')"
                     IUD(aa)
                     l_s = l_s + 1
                 End If
@@ -385,7 +384,7 @@ Partial Public Class frm_new
                 ' Medicine rows with cell 9 ticked are left out of the visit.
                 If Trim(dgv_medicine.Rows(test_no).Cells(1).Value) <> "" And dgv_medicine.Rows(test_no).Cells(9).Value = False Then
                     aa = "insert into Registration_medicine(pm_regno,pm_medicine,pm_type,pm_does,pm_doseqty,pm_precaution,pm_examdate,pm_days,pm_remark,pm_checkby,pm_shift)values"
-                    aa = aa & "(" & Val(txt_regno.Text) & "," & Val(dgv_medicine.Rows(test_no).Cells(6).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(0).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(4).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(2).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(5).Value) & ",'" & Insert_Date(Module1.global_date) & "'," & Val(dgv_medicine.Rows(test_no).Cells(8).Value) & ",'" & SqlText(Trim(dgv_medicine.Rows(test_no).Cells(3).Value)) & "'," & current_shift & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "')"
+                    aa = aa & "(" & Val(txt_regno.Text) & "," & Val(dgv_medicine.Rows(test_no).Cells(6).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(0).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(4).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(2).Value) & "," & Val(dgv_medicine.Rows(test_no).Cells(5).Value) & ",'" & Insert_Date(Module1.global_date) & "'," & Val(dgv_medicine.Rows(test_no).Cells(8).Value) & ",'" & SqlText(Trim(dgv_medicine.Rows(test_no).Cells(3).Value)) & "'," & visit_srno & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "')"
                     IUD(aa)
                     m_s = m_s + 1
                 End If
@@ -395,7 +394,7 @@ Partial Public Class frm_new
                 ' to be saved.
                 If dgv_attachment.Rows(ui).Cells(2).Value = True Then
                 ElseIf CStr(dgv_attachment.Rows(ui).Cells(0).Value) <> "" Then
-                    aa = "insert into Attachment(regno,examinedate,path,title,checkby,shift)values(" & Val(txt_regno.Text) & ",'" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(1).Value)) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(0).Value)) & "'," & current_shift & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "')"
+                    aa = "insert into Attachment(regno,examinedate,path,title,checkby,shift)values(" & Val(txt_regno.Text) & ",'" & Insert_Date(Module1.global_date) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(1).Value)) & "','" & SqlText(Trim(dgv_attachment.Rows(ui).Cells(0).Value)) & "'," & visit_srno & ",'" & UCase(Microsoft.VisualBasic.Left(global_shift, 1)) & "')"
                     IUD(aa)
                 End If
             Next
@@ -453,7 +452,7 @@ Partial Public Class frm_new
                 Next
             End If
             mode = "EDIT"
-            current_srno = current_shift
+            current_srno = visit_srno
             show_data()
         Catch ex As Exception
 
