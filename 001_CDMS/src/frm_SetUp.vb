@@ -301,7 +301,7 @@ Public Class frm_SetUp
         If e.KeyChar = Chr(13) Then SendKeys.Send(Chr(9))
     End Sub
 
-    Private Sub txt_shift1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_shift1_from.KeyPress
+    Private Sub txt_shift1_from_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_shift1_from.KeyPress
         e.Handled = True
         If e.KeyChar = Chr(8) Then e.Handled = False
         If e.KeyChar >= Chr(45) And e.KeyChar <= Chr(57) Then e.Handled = False
@@ -328,7 +328,7 @@ Public Class frm_SetUp
     ''' <summary>
     ''' Wired to txt_shift2_from, not to any third-shift box.
     ''' </summary>
-    Private Sub txt_shift3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_shift2_from.KeyPress
+    Private Sub txt_shift2_from_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_shift2_from.KeyPress
         e.Handled = True
         If e.KeyChar = Chr(8) Then e.Handled = False
         If e.KeyChar >= Chr(45) And e.KeyChar <= Chr(57) Then e.Handled = False

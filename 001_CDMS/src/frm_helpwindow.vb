@@ -121,7 +121,7 @@ Public Class frm_helpwindow
         End Try
     End Function
 
-    Private Sub btn_find(ByVal sender As Object, ByVal e As EventArgs) Handles bt_find.Click
+    Private Sub bt_find_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bt_find.Click
         Try
             tmp_flag = "F"
             If chk_fromleft.Checked = True Then

@@ -409,7 +409,7 @@ Public Class frm_login
         frm_uninstall.ShowDialog()
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_help.Click
+    Private Sub btn_help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_help.Click
         If UCase(txt_uname.Text) = "ADMIN" Then
             Button2.Enabled = True
         Else
@@ -470,7 +470,7 @@ Public Class frm_login
         End If
     End Sub
 
-    Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         GroupBox3.Visible = False
         GroupBox2.Visible = True
     End Sub

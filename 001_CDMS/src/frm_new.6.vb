@@ -1,7 +1,7 @@
 Partial Public Class frm_new
     Inherits System.Windows.Forms.Form
 
-    Private Sub rb_true_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_true.CheckedChanged
+    Private Sub rb_true_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_true.CheckedChanged
         If rb_true.Checked = True Then
             lbl_portno.Visible = True
             lbl_hostname.Visible = True

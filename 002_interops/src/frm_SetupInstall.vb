@@ -552,7 +552,7 @@ Public Class frm_SetupInstall
         End Try
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_browser.Click
+    Private Sub btn_browser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_browser.Click
 
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             txt_server.Text = OpenFileDialog1.FileName
