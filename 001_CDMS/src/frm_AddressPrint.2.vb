@@ -18,13 +18,13 @@ Partial Public Class frm_AddressPrint
 		tran_code = ""
 		' Output stays English until a language option changes it.
 		Print_option = "E"
-		fillAllCombow()
+		fillAllCombos()
 	End Sub
 	''' <summary>
 	''' Fills the five filter lists with the distinct stored values in sorted order. If a query
 	''' fails, that list and the ones after it keep whatever they held before.
 	''' </summary>
-	Private Sub fillAllCombow()
+	Private Sub fillAllCombos()
 		Dim ds As DataSet
 		Dim x As Integer
         Dim y As Integer

@@ -5,7 +5,7 @@ Partial Public Class frm_AddressPrint
     Inherits System.Windows.Forms.Form
 
 #Region "printing"
-    Private Sub print_stikers()
+    Private Sub print_stickers()
 
         Dim Print_size As String = "8x2"
         Dim address_fontsize As Integer

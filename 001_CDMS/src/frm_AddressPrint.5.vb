@@ -11,7 +11,7 @@ Partial Public Class frm_AddressPrint
     Private Sub btn_prepare_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_prepare.Click
         btn_prepare.Enabled = False
         If opt_label.Checked = True Then
-            print_stikers()
+            print_stickers()
         Else
             Print_Data()
         End If

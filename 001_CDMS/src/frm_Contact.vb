@@ -28,7 +28,7 @@ Public Class frm_Contact
     ''' </summary>
     Private Sub frm_Contact_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mode = ""
-        Call fillAllCombow()
+        Call fillAllCombos()
         Call fillContactGrid()
         Call clear_controll()
 
@@ -76,7 +76,7 @@ Public Class frm_Contact
     ''' an empty entry and skips blank or null values. Any error stops the remaining lists from
     ''' filling and is not reported.
     ''' </summary>
-    Private Sub fillAllCombow()
+    Private Sub fillAllCombos()
         Try
             Dim ds As DataSet
             Dim i As Integer
@@ -697,7 +697,7 @@ Public Class frm_Contact
             txt_id.ReadOnly = False
             ' Refreshing the combos lets newly typed cities, categories and similar values show up
             ' as suggestions.
-            Call fillAllCombow()
+            Call fillAllCombos()
             Call fillContactGrid()
             ' After any save the screen moves to the highest id, not necessarily to the record
             ' just edited.
