@@ -30,7 +30,7 @@ Partial Public Class frm_new
     Dim prev_date As String = ""
     Dim prev_old_date As String = ""
     Dim flag_count As Integer = 0
-    Dim global_tfld1 As String = ""
+    Dim checkup_group As String = ""
 
     Public Sub New()
         InitializeComponent()

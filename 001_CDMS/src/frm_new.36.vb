@@ -323,7 +323,7 @@ Partial Public Class frm_new
         ' dgv_new_checkup_CellClick. Editing any other column clears the flag.
         If e.ColumnIndex = 1 Then
             dgv_other.CurrentRow.Cells(5).Value = "Y"
-            dgv_other.CurrentRow.Cells(3).Value = global_tfld1
+            dgv_other.CurrentRow.Cells(3).Value = checkup_group
         Else
             dgv_other.CurrentRow.Cells(5).Value = ""
         End If
@@ -357,12 +357,12 @@ Partial Public Class frm_new
         End If
         ' Column 2 of the clicked checkup row is the group key. Only rows of dgv_other whose
         ' column 3 matches it stay visible.
-        global_tfld1 = dgv_new_checkup.CurrentRow.Cells(2).Value
+        checkup_group = dgv_new_checkup.CurrentRow.Cells(2).Value
         Dim i As Integer
         ' Stops at Count - 2, so the final row is never hidden or shown by this loop. When the
         ' grid allows adding rows, that row is the new-entry row.
         For i = 0 To dgv_other.Rows.Count - 2
-            If Trim(dgv_other.Rows(i).Cells(3).Value) <> global_tfld1 Then
+            If Trim(dgv_other.Rows(i).Cells(3).Value) <> checkup_group Then
                 dgv_other.Rows(i).Visible = False
             Else
                 dgv_other.Rows(i).Visible = True

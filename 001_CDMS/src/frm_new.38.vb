@@ -47,7 +47,7 @@ Partial Public Class frm_new
         Dim sqry As String
         Dim strupdate As String
         Dim responseStream As Stream
-        Dim weaRe As WebRequest
+        Dim webReq As WebRequest
         Dim receiveStream As StreamReader
         sqry = ""
         sqry = "select * from sms where sms_id='BD' and sms_date='" & Insert_Date(global_date) & "'"
@@ -61,14 +61,14 @@ Partial Public Class frm_new
                 phone = phone + dgv_bday.Rows(i).Cells(1).Value + ","
             End If
         Next
-        Dim uname As String = ""
+        Dim to_numbers As String = ""
         If Len(phone) > 1 Then
-            uname = Microsoft.VisualBasic.Left(phone, Len(phone) - 1)
+            to_numbers = Microsoft.VisualBasic.Left(phone, Len(phone) - 1)
         End If
-        url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&api_password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + uname + "&message=Many Many Happy Returns of the day &priority=4"
+        url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&api_password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + to_numbers + "&message=Many Many Happy Returns of the day &priority=4"
         Try
-            weaRe = WebRequest.Create(url)
-            responseStream = weaRe.GetResponse.GetResponseStream()
+            webReq = WebRequest.Create(url)
+            responseStream = webReq.GetResponse.GetResponseStream()
             receiveStream = New StreamReader(responseStream)
             receiveStream.Close()
         Catch ex As Exception
@@ -298,7 +298,7 @@ Partial Public Class frm_new
     Private Sub btn_ok_app_Click(sender As Object, e As System.EventArgs) Handles btn_ok_app.Click
         Dim ds As New DataSet
         Dim Responsestream As System.IO.Stream
-        Dim weaRe As System.Net.WebRequest
+        Dim webReq As System.Net.WebRequest
         Dim ReceiveStream As System.IO.StreamReader
 
         Try
@@ -322,8 +322,8 @@ Partial Public Class frm_new
                     If Trim(ds.Tables(0).Rows(i)("appmt_contact").ToString + "") <> "" Then
                         phone = Trim(ds.Tables(0).Rows(i)("appmt_contact").ToString + "")
                         url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + phone + "&message=We are pleased to inform you that appointment of " + Trim(ds.Tables(0).Rows(i)("appmt_with").ToString + "") + " are having at " & Select_Date((ds.Tables(0).Rows(i)("appmt_date").ToString + "")) & "   " & select_time((ds.Tables(0).Rows(i)("appmt_time").ToString + "")) & " &priority=4"
-                        weaRe = WebRequest.Create(url)
-                        Responsestream = weaRe.GetResponse.GetResponseStream()
+                        webReq = WebRequest.Create(url)
+                        Responsestream = webReq.GetResponse.GetResponseStream()
                         ReceiveStream = New StreamReader(Responsestream)
                         ReceiveStream.Close()
                     End If
@@ -390,7 +390,7 @@ Partial Public Class frm_new
     Private Sub btn_folo_alert_Click(sender As Object, e As System.EventArgs) Handles btn_folo_alert.Click
         Dim ds As New DataSet
         Dim Responsestream As System.IO.Stream
-        Dim weaRe As System.Net.WebRequest
+        Dim webReq As System.Net.WebRequest
         Dim ReceiveStream As System.IO.StreamReader
 
         Try
@@ -414,8 +414,8 @@ Partial Public Class frm_new
                     If Trim(ds.Tables(0).Rows(i)("reg_contactno").ToString + "") <> "" Then
                         phone = Trim(ds.Tables(0).Rows(i)("reg_contactno").ToString + "")
                         url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + phone + "&message=We are pleased to inform you that as per your health record your re-examine date is  " & Select_Date((ds.Tables(0).Rows(i)("follow_up").ToString + "")) & " .So you may plan your checkup accordingly.&priority=4"
-                        weaRe = WebRequest.Create(url)
-                        Responsestream = weaRe.GetResponse.GetResponseStream()
+                        webReq = WebRequest.Create(url)
+                        Responsestream = webReq.GetResponse.GetResponseStream()
                         ReceiveStream = New StreamReader(Responsestream)
                         ReceiveStream.Close()
                     End If
