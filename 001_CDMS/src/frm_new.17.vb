@@ -456,7 +456,7 @@ Partial Public Class frm_new
 #Region "Medicine"
     Private Sub btn_fst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_fst.Click
         If rb_prev_user.Checked = True Then
-            current_regtno = Current_Num1("Registration_medicine", "pm_regno", current_regtno, "F")
+            current_regtno = Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "F")
             ' A result of 0 leaves the displayed record unchanged.
             If current_regtno <> 0 Then
                 show_user_medicine()
@@ -466,7 +466,7 @@ Partial Public Class frm_new
         ' This check is separate from the one above, so both branches run if both buttons are
         ' checked.
         If rb_same_pt.Checked = True Then
-            current_examdate = Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "F")
+            current_examdate = Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "F")
             ' current_examdate is a String compared with 0 as a number, so text that is not
             ' numeric raises an exception here.
             If current_examdate <> 0 Then

@@ -50,7 +50,7 @@ Partial Public Class frm_new
     ''' Steps through patients with a prescription on global_date: F first, P the largest number
     ''' below Sr_No, N the smallest above it, L the last.
     ''' </summary>
-    Private Function Current_Num1(ByVal tab_Name As String, ByVal col_Name As String, ByVal Sr_No As Double, ByVal Nav_Type As String) As Double
+    Private Function Current_Prescribed_Regno(ByVal tab_Name As String, ByVal col_Name As String, ByVal Sr_No As Double, ByVal Nav_Type As String) As Double
         Dim cmd_next As New SqlCommand()
         Dim da_next As New SqlDataAdapter()
         Dim ds_next As New DataSet()
@@ -69,11 +69,11 @@ Partial Public Class frm_new
         If ds_next.Tables(0).Rows.Count > 0 Then
             ' The value is always read from pm_regno, so col_Name must be pm_regno for a result to
             ' come back.
-            Current_Num1 = ds_next.Tables(0).Rows(0).Item("pm_regno") & ""
+            Current_Prescribed_Regno = ds_next.Tables(0).Rows(0).Item("pm_regno") & ""
         Else
             ' With no further row, Sr_No comes back unchanged, so stepping past either end keeps
             ' the current patient.
-            Current_Num1 = Sr_No
+            Current_Prescribed_Regno = Sr_No
         End If
         ds_next.Clear()
         ds_next = Nothing
@@ -82,7 +82,7 @@ Partial Public Class frm_new
     ''' Steps through this patient's exam dates in the same F/P/N/L way; Sr_No is compared as quoted
     ''' text.
     ''' </summary>
-    Private Function Current_Num2(ByVal tab_Name As String, ByVal col_Name As String, ByVal Sr_No As String, ByVal Nav_Type As String) As Double
+    Private Function Current_Prescription_Date(ByVal tab_Name As String, ByVal col_Name As String, ByVal Sr_No As String, ByVal Nav_Type As String) As Double
         Dim ds_next As New DataSet()
         sqry = ""
         If Nav_Type = "F" Then
@@ -98,9 +98,9 @@ Partial Public Class frm_new
         ds_next = Getdata(sqry)
         If ds_next.Tables(0).Rows.Count > 0 Then
             ' The value is always read from pm_examdate, so col_Name must be pm_examdate.
-            Current_Num2 = ds_next.Tables(0).Rows(0).Item("pm_examdate") & ""
+            Current_Prescription_Date = ds_next.Tables(0).Rows(0).Item("pm_examdate") & ""
         Else
-            Current_Num2 = Sr_No
+            Current_Prescription_Date = Sr_No
         End If
         ds_next.Clear()
         ds_next = Nothing
@@ -148,13 +148,13 @@ Partial Public Class frm_new
     Private Sub btn_prev_one_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_prev_one.Click
         ' A result of 0 is treated as nothing found and skips the reload.
         If rb_prev_user.Checked = True Then
-            current_regtno = Current_Num1("Registration_medicine", "pm_regno", current_regtno, "P")
+            current_regtno = Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "P")
             If current_regtno <> 0 Then
                 show_user_medicine()
             End If
         End If
         If rb_same_pt.Checked = True Then
-            current_examdate = Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "P")
+            current_examdate = Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "P")
             If current_examdate <> 0 Then
                 show_user_medicine()
             End If
@@ -163,13 +163,13 @@ Partial Public Class frm_new
     End Sub
     Private Sub btn_next_one_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_next_one.Click
         If rb_prev_user.Checked = True Then
-            current_regtno = Current_Num1("Registration_medicine", "pm_regno", current_regtno, "N")
+            current_regtno = Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "N")
             If current_regtno <> 0 Then
                 show_user_medicine()
             End If
         End If
         If rb_same_pt.Checked = True Then
-            current_examdate = Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "N")
+            current_examdate = Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "N")
             If current_examdate <> 0 Then
                 show_user_medicine()
             End If
@@ -177,13 +177,13 @@ Partial Public Class frm_new
     End Sub
     Private Sub btn_lst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_lst.Click
         If rb_prev_user.Checked = True Then
-            current_regtno = Current_Num1("Registration_medicine", "pm_regno", current_regtno, "L")
+            current_regtno = Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "L")
             If current_regtno <> 0 Then
                 show_user_medicine()
             End If
         End If
         If rb_same_pt.Checked = True Then
-            current_examdate = Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "L")
+            current_examdate = Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "L")
             If current_examdate <> 0 Then
                 show_user_medicine()
             End If
@@ -234,7 +234,7 @@ Partial Public Class frm_new
         ' CheckedChanged fires for the button losing its check too; only the newly checked one
         ' loads data.
         If rb_prev_user.Checked = True Then
-            current_regtno = Current_Num1("Registration_medicine", "pm_regno", current_regtno, "L")
+            current_regtno = Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "L")
             show_user_medicine()
         End If
     End Sub
@@ -242,7 +242,7 @@ Partial Public Class frm_new
         msave = 1
         dgv_repeat.Rows.Clear()
         If rb_same_pt.Checked = True Then
-            current_examdate = Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "L")
+            current_examdate = Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "L")
             show_user_medicine()
         End If
     End Sub
@@ -265,7 +265,7 @@ Partial Public Class frm_new
             rb_same_pt.Visible = False
             rb_same_pt.Checked = False
             rb_prev_user.Checked = True
-            current_regtno = Current_Num1("Registration_medicine", "pm_regno", current_regtno, "L")
+            current_regtno = Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "L")
 
         Else
             txt_rep_date.Text = ""
@@ -278,7 +278,7 @@ Partial Public Class frm_new
             rb_prev_user.Checked = False
             ' Index 0 requires the exam date list to have at least one item.
             cmb_exam_date.SelectedIndex = 0
-            current_examdate = Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "L")
+            current_examdate = Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "L")
         End If
         show_user_medicine()
 

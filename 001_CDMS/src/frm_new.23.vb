@@ -98,7 +98,7 @@ Partial Public Class frm_new
 
             ws.PageSetup.Zoom = 85
             ws.Range("A1:H" & CurrentRow_No).WrapText = True
-            Page_SetUp1()
+            Page_SetUp_List()
         End If
 
     End Sub
@@ -188,7 +188,7 @@ Partial Public Class frm_new
 
         ws.PageSetup.Zoom = 85
         ws.Range("A1:E" & CurrentRow_No).WrapText = True
-        Page_SetUp1()
+        Page_SetUp_List()
 
     End Sub
 

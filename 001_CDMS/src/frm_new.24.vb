@@ -212,7 +212,7 @@ Partial Public Class frm_new
         ' Hides zero values in the active window.
         App_Excel.ActiveWindow.DisplayZeros = False
         ws.PageSetup.Zoom = 85
-        Page_SetUp1()
+        Page_SetUp_List()
     End Sub
     Sub RecommendedBy()
         Dim rs As New DataSet
@@ -309,6 +309,6 @@ Partial Public Class frm_new
         ws.PageSetup.Zoom = 85
         ' Wraps long recommendation text inside columns A to D.
         ws.Range("A1:D" & CurrentRow_No).WrapText = True
-        Page_SetUp1()
+        Page_SetUp_List()
     End Sub
 End Class

@@ -172,7 +172,7 @@ rtry:
         ws.PageSetup.Zoom = 85
         ws.Range("A1:" & "F" & CurrentRow_No).WrapText = True
 
-        Page_SetUp1()
+        Page_SetUp_List()
 
     End Sub
 

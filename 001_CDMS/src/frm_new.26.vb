@@ -164,7 +164,7 @@ Partial Public Class frm_new
             .Range("A1:G" & CurrentRow_No).WrapText = True
         End With
 
-        Page_SetUp1()
+        Page_SetUp_List()
 
         ''''''''''''''''''''''''''''''''' NEW REPORT END ''''''''''''''''''''''''''''''
 

@@ -136,7 +136,7 @@ Partial Public Class frm_new
     ''' Always spans A to F. Unused columns are hidden with width 0 instead of removed, so last_col
     ''' and the merged ranges stay the same in every mode.
     ''' </summary>
-    Private Sub Write_Headings1()
+    Private Sub Write_Headings_Diagnosis()
 
 
         CurrentRow_No = 4

@@ -9,7 +9,7 @@ Partial Public Class frm_new
     ''' detail layout uses fixed columns A to E. The summary layout uses one column per test code
     ''' after the centre column.
     ''' </summary>
-    Private Sub Write_Headings2()
+    Private Sub Write_Headings_DCenter()
 
         Dim Ascii As Integer
         Dim ds As DataSet
@@ -129,7 +129,7 @@ Partial Public Class frm_new
     ''' Writes headings for the examination detail report. Optional columns F to K are hidden rather
     ''' than removed when their box is unchecked.
     ''' </summary>
-    Private Sub Write_Heading_new()
+    Private Sub Write_Headings_PatientDetail()
 
         CurrentRow_No = 3
 

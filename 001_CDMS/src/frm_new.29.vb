@@ -8,7 +8,7 @@ Imports System.IO.StringReader
 Partial Public Class frm_new
     Inherits System.Windows.Forms.Form
 
-    Sub Page_SetUp_new()
+    Sub Page_SetUp_PatientDetail()
         Dim FSO As Scripting.FileSystemObject
         Dim Result As Boolean
 
@@ -107,7 +107,7 @@ Partial Public Class frm_new
     ''' <summary>
     ''' The caller must set heading to the report title first; this appends the timestamp to it.
     ''' </summary>
-    Public Sub Page_SetUp1()
+    Public Sub Page_SetUp_List()
         Dim FSO As Scripting.FileSystemObject
         Dim Result As Boolean
         ' With last_col "H" and CurrentRow_No 25 the range is "A1:H25".

@@ -102,7 +102,7 @@ Partial Public Class frm_new
         wb.Worksheets(1).Activate()
         ws = wb.ActiveSheet
 
-        Write_Heading_new()
+        Write_Headings_PatientDetail()
         ' Rows 1 to 3 belong to the heading, so the first doctor row lands on row 4.
         CurrentRow_No = 3
         While i < dsReport.Tables(0).Rows.Count
@@ -249,7 +249,7 @@ Partial Public Class frm_new
 
         ' Wrapping covers a fixed block up to Z1000; rows beyond 1000 are not wrapped.
         ws.Range("A1:Z1000").WrapText = True
-        Page_SetUp_new()
+        Page_SetUp_PatientDetail()
     End Sub
 
 

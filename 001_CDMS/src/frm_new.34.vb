@@ -65,7 +65,7 @@ Partial Public Class frm_new
             ws = wb.ActiveSheet
             CurrentRow_No = 1
 
-            Write_Headings2()
+            Write_Headings_DCenter()
             If chk_summary.Checked = True Then
                 While i < dataset3.Tables(0).Rows.Count
                     rowcount1 = 0

@@ -74,7 +74,7 @@ Partial Public Class frm_new
                 ws = wb.ActiveSheet
 
                 CurrentRow_No = 1
-                Write_Headings1()
+                Write_Headings_Diagnosis()
                 Dim ptno, Codename, doctorname, registration_no As String
                 Dim patientcnt, reg_dept, i3 As Integer
                 If chk_summary.Checked = True Then

@@ -523,7 +523,7 @@ Partial Public Class frm_new
             rb_same_pt.Visible = False
             rb_same_pt.Checked = False
             rb_prev_user.Checked = True
-            current_regtno = CInt(Current_Num1("Registration_medicine", "pm_regno", current_regtno, "L"))
+            current_regtno = CInt(Current_Prescribed_Regno("Registration_medicine", "pm_regno", current_regtno, "L"))
 
 
 
@@ -535,7 +535,7 @@ Partial Public Class frm_new
             rb_same_pt.Checked = True
             rb_prev_user.Checked = False
             cmb_exam_date.SelectedIndex = 0
-            current_examdate = CStr(Current_Num2("Registration_medicine", "pm_examdate", current_examdate, "L"))
+            current_examdate = CStr(Current_Prescription_Date("Registration_medicine", "pm_examdate", current_examdate, "L"))
 
         End If
 
