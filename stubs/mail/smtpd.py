@@ -1,6 +1,7 @@
 #!/usr/bin/python3
 """Stand-in for the outside SMTP server (smtp.gmail.com and the like) that CDMS's mail forms send
-to (frm_new.5.vb, frm_new.35.vb, frm_email.vb): no such server can be had on this machine.
+to (frm_new.BlockAndCancelDays.vb, frm_new.PeriodicalInvestigationAndReopen.vb, frm_email.vb):
+no such server can be had on this machine.
 
 An SMTP server on 127.0.0.1 built on Debian's python3-aiosmtpd. It offers STARTTLS (the forms
 send with EnableSsl, which is STARTTLS) with a self-signed certificate for localhost made by

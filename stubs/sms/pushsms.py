@@ -1,6 +1,7 @@
 #!/usr/bin/python3
 """Stand-in for the SMS gateway that CDMS's reminders call (http://cp.indiasms.com/pushsms.php,
-frm_new.37.vb and frm_new.38.vb): the gateway can't be had on this machine.
+frm_new.DoctorBoardAndBirthdaySms.vb and frm_new.SmsAlerts.vb): the gateway can't be had on this
+machine.
 
 A plain HTTP server on 127.0.0.1 that a run reaches as its HTTP proxy (CDMS.exe.config
 system.net/defaultProxy, or WebRequest.DefaultWebProxy in a test), so the fixed URL in the code

@@ -3,7 +3,7 @@ Imports System.IO
 ' The Report tab's PREPARE (and VIEW, PRINT, CANCEL) and the prescription print,
 ' each read back from the workbook the Excel stand-in saved under C:\Reports.
 ' The visits, masters and appointments are seeded with plain SQL in the form the program's own
-' saves write them (frm_new.10.vb visit save, frm_medicine, frm_codemaster, the appointment
+' saves write them (frm_new.VisitSave.vb visit save, frm_medicine, frm_codemaster, the appointment
 ' grid): those saves have their own tests (PatientTests, MasterTests, AppointmentTests).
 <Collection("forms")>
 Public Class ReportTests
