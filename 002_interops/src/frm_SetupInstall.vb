@@ -52,9 +52,9 @@ Public Class frm_SetupInstall
             End If
         Else
             If Me.tdbpass = "" Then
-                str_con = "Data Source=" & tdbpath & ";Initial Catalog=" & tdbname & ";Integrated Security=True;Pooling=False"
+                str_con = "Data Source=" & tdbpath & ";Initial Catalog=" & tdbname & ";Integrated Security=True;Pooling=False;Connect Timeout=300000"
             Else
-                str_con = "Data Source=" & Me.tdbpath & ";Initial Catalog=" & Me.tdbname & ";User Id=" & Me.tdbusername & ";Password=" & Me.tdbpass & ";Integrated Security=False"
+                str_con = "Data Source=" & Me.tdbpath & ";Initial Catalog=" & Me.tdbname & ";User Id=" & Me.tdbusername & ";Password=" & Me.tdbpass & ";Integrated Security=False;Connect Timeout=300000"
             End If
         End If
         rs_con.Open(str_con, "", "", -1)
