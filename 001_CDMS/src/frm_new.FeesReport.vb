@@ -101,7 +101,8 @@ rtry:
             dr_total_f = 0
             dr_total_rec = 0
             ' Rows for one doctor must be adjacent for this grouping to work, which the query's
-            ' order by doctor name and then doctor id provides; each doctor gets one heading and one total row.
+            ' order by doctor name and then doctor id provides; each doctor gets one heading and
+            ' one total row.
             While docid = ds.Tables(0).Rows(i)("check_by").ToString
 
                 CurrentRow_No = CurrentRow_No + 1

@@ -335,7 +335,7 @@ End Sub
 
     Private Sub txt_shift1_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift1_to.Validated
         If Len(txt_shift1_from.Text) = 5 Then
-            If time_minutes(txt_shift1_to.Text) <= time_minutes(txt_shift1_from.Text) Then
+            If Val(Replace(txt_shift1_to.Text, ":", "")) <= Val(Replace(txt_shift1_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift1_to.Text = ""
                 txt_shift1_to.Focus()
@@ -349,7 +349,7 @@ End Sub
 
     Private Sub txt_shift2_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift2_to.Validated
         If Len(txt_shift2_from.Text) = 5 Then
-            If time_minutes(txt_shift2_to.Text) <= time_minutes(txt_shift2_from.Text) Then
+            If Val(Replace(txt_shift2_to.Text, ":", "")) <= Val(Replace(txt_shift2_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift2_to.Text = ""
 
@@ -457,7 +457,7 @@ End Sub
 
     Private Sub txt_shift3_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift3_to.Validated
         If Len(txt_shift3_from.Text) = 5 Then
-            If time_minutes(txt_shift3_to.Text) <= time_minutes(txt_shift3_from.Text) Then
+            If Val(Replace(txt_shift3_to.Text, ":", "")) <= Val(Replace(txt_shift3_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift3_to.Text = ""
                 txt_shift3_to.Focus()
@@ -507,7 +507,7 @@ End Sub
 
     Private Sub txt_shift4_to_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_shift4_to.Validated
         If Len(txt_shift4_from.Text) = 5 Then
-            If time_minutes(txt_shift4_to.Text) <= time_minutes(txt_shift4_from.Text) Then
+            If Val(Replace(txt_shift4_to.Text, ":", "")) <= Val(Replace(txt_shift4_from.Text, ":", "")) Then
                 MessageBox.Show(" To Time Must be Greater Than From Time ")
                 txt_shift4_to.Text = ""
                 txt_shift4_to.Focus()
@@ -547,10 +547,6 @@ End Sub
     Private Sub txt_user_name_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_user_name.TextChanged
 
     End Sub
-
-    Private Function time_minutes(ByVal t As String) As Double
-        Return Val(Mid(t, 1, 2)) * 60 + Val(Mid(t, 4, 2))
-    End Function
 
 
 End Class
