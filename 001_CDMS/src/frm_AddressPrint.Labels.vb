@@ -8,8 +8,8 @@ Partial Public Class frm_AddressPrint
     Private Sub print_stickers()
 
         Dim Print_size As String = "8x2"
-        Dim address_fontsize As Integer
-        Dim address_fonttype As String
+        Dim address_fontsize As Integer = font_size
+        Dim address_fonttype As String = font_name
         Dim Formclose As Boolean
 
         Dim ds As New DataSet

@@ -361,9 +361,9 @@ Partial Public Class frm_new
             End If
 
             strsql = " insert into Appointment(appmt_time,appmt_with,appmt_contact,appmt_email,appmt_date,appmt_id,appmt_type,appmt_shift,appmt_regno,appmt_drname)values"
-            strsql = strsql & "('" & Insert_time(Trim(dgv_appmt.Rows(j).Cells(0).Value)) & "','" & Trim(dgv_appmt.Rows(j).Cells(1).Value) & "','" & Trim(dgv_appmt.Rows(j).Cells(2).Value) & "','" & Trim(dgv_appmt.Rows(j).Cells(3).Value) & "','" & Insert_Date(dgv_appmt.Rows(j).Cells(4).Value) & "'," & Trim(dgv_appmt.Rows(j).Cells(5).Value) & ",'" & Trim(dgv_appmt.Rows(j).Cells(6).Value) & "','" & Microsoft.VisualBasic.Left(dgv_appmt.Rows(j).Cells(11).Value, 1) & "'," & Trim(dgv_appmt.Rows(j).Cells(9).Value) & "," & cmb_doctor.SelectedValue & ")"
+            strsql = strsql & "(?,?,?,?,?," & Trim(dgv_appmt.Rows(j).Cells(5).Value) & ",?,?," & Trim(dgv_appmt.Rows(j).Cells(9).Value) & "," & cmb_doctor.SelectedValue & ")"
             
-            IUD(strsql)
+            IUD(strsql, Insert_time(Trim(dgv_appmt.Rows(j).Cells(0).Value)), Trim(dgv_appmt.Rows(j).Cells(1).Value), Trim(dgv_appmt.Rows(j).Cells(2).Value), Trim(dgv_appmt.Rows(j).Cells(3).Value), Insert_Date(dgv_appmt.Rows(j).Cells(4).Value), Trim(dgv_appmt.Rows(j).Cells(6).Value), Microsoft.VisualBasic.Left(dgv_appmt.Rows(j).Cells(11).Value, 1))
         Next
      
         filldate()

@@ -381,7 +381,7 @@ Partial Public Class frm_new
             If rb_true.Checked = True Then
 
 
-                str2 = "select appmt_email from Appointment where appmt_date='" & dt & "' and appmt_status='C'"
+                str2 = "select appmt_email from Appointment where appmt_date='" & dt & "' and appmt_status='C' and appmt_drname=" & cmb_doctor2.SelectedValue & " and" & str3 & ""
 
                 ds_mail = New DataSet
                 ds_mail = Getdata(str2)

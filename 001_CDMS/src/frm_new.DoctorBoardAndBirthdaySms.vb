@@ -243,11 +243,16 @@ Partial Public Class frm_new
             For i = 0 To dgv_bday.Rows.Count - 1
                 If Not Trim(dgv_bday.Rows(i).Cells(1).Value) = "" Then
                     str_to = dgv_bday.Rows(i).Cells(1).Value
-                    taburl = "http://cp.indiasms.com/pushsms.php?username=" & sms_uname & "&password=" & sms_pwd & "&sender=" & sms_uid & "&to=" & str_to & "&message=Many Many Happy Returns of the day &priority=4"
-                    wreq = System.Net.WebRequest.Create(taburl)
-                    istr = wreq.GetResponse().GetResponseStream
-                    SrReader = New StreamReader(istr)
-                    SrReader.Close()
+                    taburl = "http://cp.indiasms.com/pushsms.php?username=" & Uri.EscapeDataString(sms_uname) & "&password=" & Uri.EscapeDataString(sms_pwd) & "&sender=" & Uri.EscapeDataString(sms_uid) & "&to=" & Uri.EscapeDataString(str_to) & "&message=Many Many Happy Returns of the day &priority=4"
+                    Try
+                        wreq = System.Net.WebRequest.Create(taburl)
+                        istr = wreq.GetResponse().GetResponseStream
+                        SrReader = New StreamReader(istr)
+                        SrReader.Close()
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
+                        Exit Sub
+                    End Try
 
                 End If
             Next
@@ -276,11 +281,16 @@ Partial Public Class frm_new
                     End If
 
 
-                    taburl = "http://cp.indiasms.com/pushsms.php?username=" & sms_uname & "&password=" & sms_pwd & "&sender=" & sms_uid & "&to=" & str_to & "&message=Many Many Happy Returns of the day &shtime=" & key & "-" & 10 & "&priority=4"
-                    wreq1 = System.Net.WebRequest.Create(taburl)
-                    istr1 = wreq1.GetResponse().GetResponseStream
-                    SrReader = New StreamReader(istr1)
-                    SrReader.Close()
+                    taburl = "http://cp.indiasms.com/pushsms.php?username=" & Uri.EscapeDataString(sms_uname) & "&password=" & Uri.EscapeDataString(sms_pwd) & "&sender=" & Uri.EscapeDataString(sms_uid) & "&to=" & Uri.EscapeDataString(str_to) & "&message=Many Many Happy Returns of the day &shtime=" & key & "-" & 10 & "&priority=4"
+                    Try
+                        wreq1 = System.Net.WebRequest.Create(taburl)
+                        istr1 = wreq1.GetResponse().GetResponseStream
+                        SrReader = New StreamReader(istr1)
+                        SrReader.Close()
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
+                        Exit Sub
+                    End Try
                 End If
 
             Next
@@ -440,10 +450,15 @@ Partial Public Class frm_new
 
             End If
 
-            taburl = "http://cp.indiasms.com/pushsms.php?username=sample_user&api_password=YOUR_API_PASSWORD&sender=SAMPLE&to=" & key & "&message=Hello happy bday &shtime=" & txt_cal_date.Text & "-" & txt_cal_time.Text & "&priority=4"
-            wreq1 = System.Net.WebRequest.Create(taburl)
-            istr1 = wreq1.GetResponse().GetResponseStream
-            SrReader = New StreamReader(istr1)
+            taburl = "http://cp.indiasms.com/pushsms.php?username=sample_user&api_password=YOUR_API_PASSWORD&sender=SAMPLE&to=" & Uri.EscapeDataString(key) & "&message=Hello happy bday &shtime=" & txt_cal_date.Text & "-" & txt_cal_time.Text & "&priority=4"
+            Try
+                wreq1 = System.Net.WebRequest.Create(taburl)
+                istr1 = wreq1.GetResponse().GetResponseStream
+                SrReader = New StreamReader(istr1)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
+            End Try
 
             sql = ""
 

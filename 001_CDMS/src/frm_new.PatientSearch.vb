@@ -310,14 +310,14 @@ Partial Public Class frm_new
                     End If
                     ' The appointment is linked to the new number before the Registration row
                     ' exists. tmpp_regno below is read back from this cell, not from regno.
+2901:
                     dgv_today.CurrentRow.Cells(9).Value = regno
                     Dim str As String
                     str = "update Appointment set appmt_regno=" & regno & " where appmt_id=" & Val(dgv_today.CurrentRow.Cells(5).Value) & ""
                     Call IUD(str)
-2901:
-                    ' The insert is retried from here with the next number whenever it fails, so
-                    ' the row can land on a number above the one already written to the
-                    ' appointment and to cell 9.
+                    ' The insert is retried from the link above with the next number while its number
+                    ' is taken, so the appointment and cell 9 hold the number stored. Any other
+                    ' failure ends here.
                     If Trim(dgv_today.CurrentRow.Cells(16).Value) = "Male" Then
                         Dim s As String
                         s = "insert into Registration (reg_no,reg_name,reg_contactno,reg_date,reg_examdate,reg_emailid,reg_sex,reg_initial) values"
@@ -325,6 +325,7 @@ Partial Public Class frm_new
                         ' and email are doubled so they stay inside the SQL string literals.
                         s = s + "(" & CStr(regno) & ",'" & Replace(StrConv(Trim(CStr(dgv_today.CurrentRow.Cells(1).Value)), VbStrConv.ProperCase), "'", "''") & "','" & Replace(Trim(CStr(dgv_today.CurrentRow.Cells(2).Value)), "'", "''") & "','" & Insert_Date(global_date) & "','" & Insert_Date(global_date) & "','" & Replace(Trim(CStr(dgv_today.CurrentRow.Cells(3).Value)), "'", "''") & "','" & Replace(CStr(dgv_today.CurrentRow.Cells(16).Value), "'", "''") & "','Mr.')"
                         If Not IUD(s) Then
+                            If Val(Getdata(reg).Tables(0).Rows(0).Item("maxno").ToString) < regno Then MessageBox.Show("Record not saved") : Exit Sub
                             regno = regno + 1
                             GoTo 2901
                         End If
@@ -333,6 +334,7 @@ Partial Public Class frm_new
                         s1 = "insert into Registration (reg_no,reg_name,reg_contactno,reg_date,reg_examdate,reg_emailid,reg_sex,reg_initial) values"
                         s1 = s1 + "(" & CStr(regno) & ",'" & Replace(StrConv(Trim(CStr(dgv_today.CurrentRow.Cells(1).Value)), VbStrConv.ProperCase), "'", "''") & "','" & Replace(Trim(CStr(dgv_today.CurrentRow.Cells(2).Value)), "'", "''") & "','" & Insert_Date(global_date) & "','" & Insert_Date(global_date) & "','" & Replace(Trim(CStr(dgv_today.CurrentRow.Cells(3).Value)), "'", "''") & "','" & Replace(CStr(dgv_today.CurrentRow.Cells(16).Value), "'", "''") & "','Ms.')"
                         If Not IUD(s1) Then
+                            If Val(Getdata(reg).Tables(0).Rows(0).Item("maxno").ToString) < regno Then MessageBox.Show("Record not saved") : Exit Sub
                             regno = regno + 1
                             GoTo 2901
                         End If

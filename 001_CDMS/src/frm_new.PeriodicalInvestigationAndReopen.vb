@@ -203,7 +203,7 @@ exit_loop:
             IUD(str_query)
             count = 0
             If rb_true.Checked = True Then
-                str_query = "select appmt_email from Appointment where appmt_date='" & str_fromdate & "' and appmt_status=''"
+                str_query = "select appmt_email from Appointment where appmt_date='" & str_fromdate & "' and appmt_status='' and appmt_drname=" & cmb_doctor2.SelectedValue & " and" & wherecls
                 ds = New DataSet
                 ds = Getdata(str_query)
                 If ds.Tables(0).Rows.Count > 0 Then

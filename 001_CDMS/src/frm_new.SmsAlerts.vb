@@ -65,7 +65,7 @@ Partial Public Class frm_new
         If Len(phone) > 1 Then
             to_numbers = Microsoft.VisualBasic.Left(phone, Len(phone) - 1)
         End If
-        url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&api_password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + to_numbers + "&message=Many Many Happy Returns of the day &priority=4"
+        url = "http://cp.indiasms.com/pushsms.php?username=" + Uri.EscapeDataString(sms_uname) + "&api_password=" + Uri.EscapeDataString(sms_pwd) + "&sender=" + Uri.EscapeDataString(sms_uid) + "&to=" + Uri.EscapeDataString(to_numbers) + "&message=Many Many Happy Returns of the day &priority=4"
         Try
             webReq = WebRequest.Create(url)
             responseStream = webReq.GetResponse.GetResponseStream()
@@ -321,7 +321,7 @@ Partial Public Class frm_new
 
                     If Trim(ds.Tables(0).Rows(i)("appmt_contact").ToString + "") <> "" Then
                         phone = Trim(ds.Tables(0).Rows(i)("appmt_contact").ToString + "")
-                        url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + phone + "&message=We are pleased to inform you that appointment of " + Trim(ds.Tables(0).Rows(i)("appmt_with").ToString + "") + " are having at " & Select_Date((ds.Tables(0).Rows(i)("appmt_date").ToString + "")) & "   " & select_time((ds.Tables(0).Rows(i)("appmt_time").ToString + "")) & " &priority=4"
+                        url = "http://cp.indiasms.com/pushsms.php?username=" + Uri.EscapeDataString(sms_uname) + "&password=" + Uri.EscapeDataString(sms_pwd) + "&sender=" + Uri.EscapeDataString(sms_uid) + "&to=" + Uri.EscapeDataString(phone) + "&message=We are pleased to inform you that appointment of " + Uri.EscapeDataString(Trim(ds.Tables(0).Rows(i)("appmt_with").ToString + "")) + " are having at " & Select_Date((ds.Tables(0).Rows(i)("appmt_date").ToString + "")) & "   " & select_time((ds.Tables(0).Rows(i)("appmt_time").ToString + "")) & " &priority=4"
                         webReq = WebRequest.Create(url)
                         Responsestream = webReq.GetResponse.GetResponseStream()
                         ReceiveStream = New StreamReader(Responsestream)
@@ -413,7 +413,7 @@ Partial Public Class frm_new
 
                     If Trim(ds.Tables(0).Rows(i)("reg_contactno").ToString + "") <> "" Then
                         phone = Trim(ds.Tables(0).Rows(i)("reg_contactno").ToString + "")
-                        url = "http://cp.indiasms.com/pushsms.php?username=" + sms_uname + "&password=" + sms_pwd + "&sender=" + sms_uid + "&to=" + phone + "&message=We are pleased to inform you that as per your health record your re-examine date is  " & Select_Date((ds.Tables(0).Rows(i)("follow_up").ToString + "")) & " .So you may plan your checkup accordingly.&priority=4"
+                        url = "http://cp.indiasms.com/pushsms.php?username=" + Uri.EscapeDataString(sms_uname) + "&password=" + Uri.EscapeDataString(sms_pwd) + "&sender=" + Uri.EscapeDataString(sms_uid) + "&to=" + Uri.EscapeDataString(phone) + "&message=We are pleased to inform you that as per your health record your re-examine date is  " & Select_Date((ds.Tables(0).Rows(i)("follow_up").ToString + "")) & " .So you may plan your checkup accordingly.&priority=4"
                         webReq = WebRequest.Create(url)
                         Responsestream = webReq.GetResponse.GetResponseStream()
                         ReceiveStream = New StreamReader(Responsestream)

@@ -142,8 +142,8 @@ Partial Public Class frm_new
             End If
 
             Dim s_name As String
-            ' The insert is retried with the next number until it succeeds, so the number shown in
-            ' txt_regno is the one actually stored.
+            ' The insert is retried with the next number while its number is taken, so the number
+            ' shown in txt_regno is the one actually stored. Any other failure ends the save.
             While True
                 ' The title check ignores case, e.g. "MRS. ABC" leaves " ABC", which is trimmed
                 ' and proper-cased to "Abc". "BABY" has no dot, so it is cut as four characters.
@@ -164,6 +164,11 @@ Partial Public Class frm_new
                     t_add_stmt = t_add_stmt & "'," & Val(txt_cost.Text) & "," & Val(txt_recpt.Text) & ")"
                     If IUD(t_add_stmt) = True Then
                         Exit While
+                    End If
+                    If Val(Getdata(compare_stmt).Tables(0).Rows(0).Item("maxno").ToString) < Val(txt_regno.Text) Then
+                        txt_regno.Text = ""
+                        MessageBox.Show("Record not saved")
+                        Exit Sub
                     End If
                     s += 1
                     txt_regno.Text = s
@@ -348,10 +353,10 @@ Partial Public Class frm_new
                     ds = Getdata(test_name)
                     If ds.Tables(0).Rows.Count > 0 Then
                         dgv_medicine.Rows(test_no).Cells(6).Value = Trim(ds.Tables(0).Rows(0).Item("medicine_srno").ToString)
-                        ' Only this row and the rows after it get the new medicine_srno. Earlier
-                        ' rows with the same name were already handled on their own pass.
+                        ' Only this row and the rows after it with the same name and type get the new
+                        ' medicine_srno. Earlier rows with the same name were already handled on their own pass.
                         For r_n = test_no To dgv_medicine.RowCount - 1
-                            If Trim(dgv_medicine.Rows(test_no).Cells(1).Value) = Trim(dgv_medicine.Rows(r_n).Cells(1).Value) And Trim(dgv_medicine.Rows(test_no).Cells(1).Value) <> "" Then
+                            If Trim(dgv_medicine.Rows(test_no).Cells(1).Value) = Trim(dgv_medicine.Rows(r_n).Cells(1).Value) And Trim(dgv_medicine.Rows(test_no).Cells(1).Value) <> "" And Val(dgv_medicine.Rows(r_n).Cells(0).Value) = medicine_type_no Then
                                 dgv_medicine.Rows(r_n).Cells(6).Value = Trim(ds.Tables(0).Rows(0).Item("medicine_srno").ToString)
                             End If
                         Next
@@ -455,7 +460,7 @@ Partial Public Class frm_new
             current_srno = visit_srno
             show_data()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -12,7 +12,7 @@ Public Class PatientTests
                        "insert into Code_m(code_name,code_id,code_dc,code_arrangeno) values('CBC','T','CITY LAB',1),('VITALS','G','',1);" &
                        "insert into Code_m(code_name,code_id,code_dc) select 'BP','G',code_srno from Code_m where code_name='VITALS';" &
                        "insert into Medicine_m(medicine_name,medicine_type,medicine_dosetype,medicine_doseqty,medicine_precaution,medicine_arrangeno,medicine_days) values('PARACETAMOL',1,2,3,4,1,5);" &
-                       "insert into Code_m(code_name,code_id) values('1-1-1','D')")
+                       "insert into Code_m(code_name,code_id) values('1-1-1','D'),('SYRUP','MT')")
         Dim f As frm_new = Forms.frm_new
         f.TabControl1.SelectedIndex = 2
         f.btn_add_reg.PerformClick()
@@ -268,8 +268,15 @@ Public Class PatientTests
                 TypeCell(f.dgv_medicine, 1, c(0), c(1))
             Next
             TypeCell(f.dgv_medicine, 0, 4, "")
+            ' The same new name once more, as another type: a medicine of its own.
+            TypeCell(f.dgv_medicine, f.dgv_medicine.NewRowIndex, 1, "NEW SYRUP")
+            TestApp.Pump()
+            For Each c In {({0, "SYRUP"}), ({2, "ONE"}), ({4, "1-0-1"}), ({5, "AFTER FOOD"})}
+                TypeCell(f.dgv_medicine, 2, c(0), c(1))
+            Next
             f.btn_save_reg.PerformClick()
-            Assert.Equal("NEW SYRUP:1,3,2,4|PARACETAMOL:1,3,0,4", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||pm_type||','||pm_doseqty||','||pm_does||','||pm_precaution n from Registration_medicine join Medicine_m on pm_medicine=medicine_srno order by medicine_name)"))
+            Assert.Equal("NEW SYRUP:1|NEW SYRUP:9", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||medicine_type n from Medicine_m where medicine_name='NEW SYRUP' order by medicine_type)"))
+            Assert.Equal("NEW SYRUP:1,3,2,4|NEW SYRUP:9,3,2,4|PARACETAMOL:1,3,0,4", TestApp.Scalar("select group_concat(n,'|') from (select medicine_name||':'||pm_type||','||pm_doseqty||','||pm_does||','||pm_precaution n from Registration_medicine join Medicine_m on pm_medicine=medicine_srno order by n)"))
         Finally
             TestApp.CloseAll()
         End Try

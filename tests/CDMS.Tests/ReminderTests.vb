@@ -60,13 +60,26 @@ Public Class ReminderTests
     Public Sub BirthdaySmsGoesToEachNumberOnceADay()
         Using gw As New StandIn("stubs/sms/pushsms.py")
             Try
-                Dim f As frm_new = Doctor()
+                ' The gateway password as typed in Set Up, with characters that a URL reserves.
+                Dim frm As frm_login = LoginTests.StartWithUser("asha", "pw1", "Doctor")
+                TestApp.RunSql(Module1.tdbpath, "update setup set sms_upwd='pw#1&2'")
+                LoginTests.LogIn(frm, "asha", "pw1", "Doctor")
+                Dim f As frm_new = Forms.frm_new
                 Dim dob As String = "1980" & Strings.Right(Module1.Insert_Date(Module1.global_date), 4)
                 TestApp.RunSql(Module1.tdbpath, "insert into Registration(reg_no,reg_name,reg_contactno,reg_dob) values (1,'Meena','9800000001','" & dob & "'),(2,'Ravi','9800000002','" & dob & "'),(3,'Nandu','','" & dob & "'),(4,'Uma','9800000004','19800101')")
+                ' A gateway that can't be reached is told, and nothing is logged as sent.
+                WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:1")
+                TestApp.Messages.Clear()
+                f.btn_alert.PerformClick()
+                f.btn_bday_send.PerformClick()
+                Assert.Equal(1, TestApp.Messages.Count)
+                Assert.Equal(0L, TestApp.Scalar("select count(*) from Sms"))
+                WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & gw.Port)
                 f.btn_alert.PerformClick()
                 f.btn_bday_send.PerformClick()
                 Dim sent = gw.Sms()
                 Assert.Equal({"9800000001", "9800000002"}, sent.Select(Function(x) x(0)))
+                Assert.All(sent, Sub(x) Assert.Contains("&password=pw%231%262&", x(2)))
                 Assert.All(sent, Sub(x) Assert.Equal("Many Many Happy Returns of the day ", x(1)))
                 ' A second send the same day is refused.
                 f.btn_alert.PerformClick()
@@ -144,7 +157,9 @@ Public Class ReminderTests
             Try
                 Dim f As frm_new = Doctor()
                 Dim d As String = Module1.Insert_Date(Tomorrow)
-                Appointments("(1,'Meena','','meena@example.com','" & d & "','1030','M',2,NULL),(2,'Ravi','','','" & d & "','1100','M',2,NULL),(3,'Uma','','uma@example.com','" & d & "','1130','E',2,NULL)")
+                ' Another doctor's appointments that day, one cancelled before, are not this doctor's.
+                Appointments("(1,'Meena','','meena@example.com','" & d & "','1030','M',2,NULL),(2,'Ravi','','','" & d & "','1100','M',2,NULL),(3,'Uma','','uma@example.com','" & d & "','1130','E',2,NULL)," &
+                             "(4,'Kiran','','kiran@example.com','" & d & "','1030','M',1,'C'),(5,'Anil','','anil@example.com','" & d & "','1100','M',1,'')")
                 f.TabControl1.SelectedIndex = 1
                 f.btn_cancellation.PerformClick()
                 MailPanel(f, smtp)
@@ -156,7 +171,7 @@ Public Class ReminderTests
                 MailPanel(f, smtp)
                 f.BTN_REOPEN.PerformClick()
                 Assert.Contains("Reopen Cancelled Appointment", TestApp.Messages)
-                Assert.Equal(0L, TestApp.Scalar("select count(*) from Appointment where appmt_status='C'"))
+                Assert.Equal(0L, TestApp.Scalar("select count(*) from Appointment where appmt_status='C' and appmt_drname=2"))
                 Assert.Equal({"meena@example.com, uma@example.com", "meena@example.com, uma@example.com"}, smtp.MailTo())
             Finally
                 TestApp.CloseAll()
