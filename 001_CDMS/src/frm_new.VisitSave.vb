@@ -353,8 +353,9 @@ Partial Public Class frm_new
                     ds = Getdata(test_name)
                     If ds.Tables(0).Rows.Count > 0 Then
                         dgv_medicine.Rows(test_no).Cells(6).Value = Trim(ds.Tables(0).Rows(0).Item("medicine_srno").ToString)
-                        ' Only this row and the rows after it with the same name and type get the new
-                        ' medicine_srno. Earlier rows with the same name were already handled on their own pass.
+                        ' Only this row and the rows after it with the same name and type get the
+                        ' new medicine_srno. Earlier rows with the same name were already handled on
+                        ' their own pass.
                         For r_n = test_no To dgv_medicine.RowCount - 1
                             If Trim(dgv_medicine.Rows(test_no).Cells(1).Value) = Trim(dgv_medicine.Rows(r_n).Cells(1).Value) And Trim(dgv_medicine.Rows(test_no).Cells(1).Value) <> "" And Val(dgv_medicine.Rows(r_n).Cells(0).Value) = medicine_type_no Then
                                 dgv_medicine.Rows(r_n).Cells(6).Value = Trim(ds.Tables(0).Rows(0).Item("medicine_srno").ToString)
